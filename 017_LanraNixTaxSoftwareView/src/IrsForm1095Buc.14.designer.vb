@@ -1,0 +1,55 @@
+Partial Class IrsForm1095Buc
+    Inherits System.Windows.Forms.UserControl
+
+    Public WithEvents Label74 As Label
+    Friend WithEvents Panel165 As Panel
+    Friend WithEvents chkIs20April As CheckBox
+    Public WithEvents txtL24_Name As TextBox
+    Friend WithEvents Panel163 As Panel
+    Friend WithEvents chkIs20July As CheckBox
+    Friend WithEvents Panel164 As Panel
+    Friend WithEvents chkIs20May As CheckBox
+    Public WithEvents txtL24_TIN As TextBox
+    Friend WithEvents Panel161 As Panel
+    Friend WithEvents chkIs20Aug As CheckBox
+    Friend WithEvents Panel162 As Panel
+    Friend WithEvents chkIs20Dec As CheckBox
+    Public WithEvents DtpL24_Dob As TextBox
+    Friend WithEvents Panel159 As Panel
+    Friend WithEvents chkIs20Oct As CheckBox
+    Friend WithEvents Panel160 As Panel
+    Friend WithEvents chkIs20Sep As CheckBox
+    Friend WithEvents chkIs24AllMonths As CheckBox
+    Friend WithEvents Panel158 As Panel
+    Friend WithEvents chkIs20Nov As CheckBox
+    Friend WithEvents chkIs23Nov As CheckBox
+    Friend WithEvents Panel189 As Panel
+    Public WithEvents txtL21_Name As TextBox
+    Public WithEvents Label72 As Label
+    Friend WithEvents Panel168 As Panel
+    Friend WithEvents chkIs20June As CheckBox
+    Friend WithEvents chkIs23Feb As CheckBox
+    Friend WithEvents chkIs23Mar As CheckBox
+    Friend WithEvents chkIs23April As CheckBox
+    Friend WithEvents chkIs23May As CheckBox
+    Friend WithEvents Panel145 As Panel
+    Friend WithEvents chkIs19Aug As CheckBox
+    Friend WithEvents chkIs23July As CheckBox
+    Friend WithEvents Panel48 As Panel
+    Friend WithEvents chkIs19Oct As CheckBox
+    Friend WithEvents Panel144 As Panel
+    Friend WithEvents chkIs19Sep As CheckBox
+    Friend WithEvents chkIs23Dec As CheckBox
+    Friend WithEvents Panel47 As Panel
+    Friend WithEvents chkIs19Nov As CheckBox
+    Friend WithEvents chkIs23Aug As CheckBox
+    Friend WithEvents Panel172 As Panel
+    Public WithEvents txtL20_TIN As TextBox
+    Friend WithEvents Panel173 As Panel
+    Public WithEvents txtL20_Name As TextBox
+    Public WithEvents Label69 As Label
+    Friend WithEvents chkIs23Sep As CheckBox
+    Friend WithEvents Panel169 As Panel
+    Friend WithEvents chkIs20Jan As CheckBox
+    Friend WithEvents Panel170 As Panel
+End Class

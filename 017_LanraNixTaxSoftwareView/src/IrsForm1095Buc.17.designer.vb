@@ -1,0 +1,65 @@
+Partial Class IrsForm1095Buc
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents Panel279 As System.Windows.Forms.Panel
+    Friend WithEvents Panel280 As System.Windows.Forms.Panel
+    Public WithEvents Label92 As System.Windows.Forms.Label
+    Friend WithEvents Panel276 As System.Windows.Forms.Panel
+    Friend WithEvents Panel277 As System.Windows.Forms.Panel
+    Public WithEvents Label81 As System.Windows.Forms.Label
+    Friend WithEvents Panel258 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs23June As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel149 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs19April As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel260 As System.Windows.Forms.Panel
+    Public WithEvents Label76 As System.Windows.Forms.Label
+    Public WithEvents Label75 As System.Windows.Forms.Label
+    Friend WithEvents Panel147 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs19July As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel148 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs19May As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel150 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs19Mar As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel152 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs19June As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel153 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs19Jan As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel155 As System.Windows.Forms.Panel
+    Public WithEvents DtpL19_Dob As System.Windows.Forms.TextBox
+    Friend WithEvents Panel156 As System.Windows.Forms.Panel
+    Public WithEvents txtL19_TIN As System.Windows.Forms.TextBox
+    Friend WithEvents Panel151 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs19Feb As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel157 As System.Windows.Forms.Panel
+    Public WithEvents txtL19_Name As System.Windows.Forms.TextBox
+    Public WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents Panel259 As System.Windows.Forms.Panel
+    Friend WithEvents Panel154 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs19AllMonths As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel26 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs18Nov As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel28 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs18Oct As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel265 As System.Windows.Forms.Panel
+    Friend WithEvents Panel29 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs18Sep As System.Windows.Forms.CheckBox
+    Public WithEvents Label80 As System.Windows.Forms.Label
+    Friend WithEvents Panel32 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs18Aug As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel264 As System.Windows.Forms.Panel
+    Friend WithEvents Panel33 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs18Dec As System.Windows.Forms.CheckBox
+    Public WithEvents Label79 As System.Windows.Forms.Label
+    Friend WithEvents Panel34 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs18July As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel263 As System.Windows.Forms.Panel
+    Friend WithEvents Panel35 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs18May As System.Windows.Forms.CheckBox
+    Public WithEvents Label78 As System.Windows.Forms.Label
+    Friend WithEvents Panel36 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs18April As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel262 As System.Windows.Forms.Panel
+    Friend WithEvents Panel39 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs18Mar As System.Windows.Forms.CheckBox
+
+End Class

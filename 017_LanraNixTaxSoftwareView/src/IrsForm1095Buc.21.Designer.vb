@@ -1,0 +1,56 @@
+Partial Class IrsForm1095Buc
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents chkIs34May As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel288 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs34April As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel289 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs34Mar As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel290 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs34Feb As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel291 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs34June As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel292 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs34Jan As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel293 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs34AllMonths As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel294 As System.Windows.Forms.Panel
+    Public WithEvents DtpL34_Dob As System.Windows.Forms.TextBox
+    Friend WithEvents Panel295 As System.Windows.Forms.Panel
+    Public WithEvents txtL34_TIN As System.Windows.Forms.TextBox
+    Friend WithEvents Panel296 As System.Windows.Forms.Panel
+    Public WithEvents txtL34_Name As System.Windows.Forms.TextBox
+    Public WithEvents Label94 As System.Windows.Forms.Label
+    Friend WithEvents Panel297 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33Nov As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel298 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33Oct As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel299 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33Sep As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel300 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33Aug As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel301 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33Dec As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel302 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33July As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel303 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33May As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel304 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33April As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel305 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33Mar As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel306 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33Feb As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel307 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33June As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel308 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33Jan As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel309 As System.Windows.Forms.Panel
+    Friend WithEvents chkIs33AllMonths As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel310 As System.Windows.Forms.Panel
+    Public WithEvents DtpL33_Dob As System.Windows.Forms.TextBox
+    Friend WithEvents Panel311 As System.Windows.Forms.Panel
+    Public WithEvents txtL33_TIN As System.Windows.Forms.TextBox
+    Friend WithEvents chkIsVoid As CheckBox
+    Friend WithEvents chkIsCorrected As CheckBox
+End Class

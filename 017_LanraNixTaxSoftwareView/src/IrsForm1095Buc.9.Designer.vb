@@ -1,0 +1,59 @@
+Partial Class IrsForm1095Buc
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents chkIs29June As System.Windows.Forms.CheckBox
+    Friend WithEvents lblL34_Suffix As System.Windows.Forms.Label
+    Friend WithEvents lblL34_LastName As System.Windows.Forms.Label
+    Friend WithEvents lblL34_MI As System.Windows.Forms.Label
+    Friend WithEvents chkIs27Oct As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIs27Nov As System.Windows.Forms.CheckBox
+    Public WithEvents txtL28_Name As System.Windows.Forms.TextBox
+    Public WithEvents Label66 As System.Windows.Forms.Label
+    Public WithEvents txtL28_TIN As System.Windows.Forms.TextBox
+    Public WithEvents DtpL28_Dob As System.Windows.Forms.TextBox
+    Friend WithEvents chkIs28AllMonths As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIs28Jan As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIs28June As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIs28Feb As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIs28Mar As System.Windows.Forms.CheckBox
+    Friend WithEvents lblL34_FirstName As System.Windows.Forms.Label
+    Friend WithEvents chkIs29Feb As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIs28April As System.Windows.Forms.CheckBox
+    Friend WithEvents lblL33_Suffix As System.Windows.Forms.Label
+    Friend WithEvents lblL33_LastName As System.Windows.Forms.Label
+    Friend WithEvents lblL33_MI As System.Windows.Forms.Label
+    Friend WithEvents lblL33_FirstName As System.Windows.Forms.Label
+    Friend WithEvents lblL32_Suffix As System.Windows.Forms.Label
+    Friend WithEvents lblL32_LastName As System.Windows.Forms.Label
+    Friend WithEvents lblL32_MI As System.Windows.Forms.Label
+    Friend WithEvents chkIs29Jan As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIs29AllMonths As System.Windows.Forms.CheckBox
+    Friend WithEvents lblL32_FirstName As System.Windows.Forms.Label
+    Friend WithEvents chkIs28May As System.Windows.Forms.CheckBox
+    Public WithEvents DtpL29_Dob As System.Windows.Forms.TextBox
+    Friend WithEvents lblL31_Suffix As System.Windows.Forms.Label
+    Friend WithEvents lblL31_LastName As System.Windows.Forms.Label
+    Friend WithEvents lblL31_MI As System.Windows.Forms.Label
+    Friend WithEvents lblL31_FirstName As System.Windows.Forms.Label
+    Friend WithEvents lblL30_Suffix As System.Windows.Forms.Label
+    Friend WithEvents chkIs28July As System.Windows.Forms.CheckBox
+    Friend WithEvents lblL30_LastName As System.Windows.Forms.Label
+    Public WithEvents txtL29_TIN As System.Windows.Forms.TextBox
+    Friend WithEvents chkIs28Dec As System.Windows.Forms.CheckBox
+    Friend WithEvents lblL30_MI As System.Windows.Forms.Label
+    Friend WithEvents lblL30_FirstName As System.Windows.Forms.Label
+    Friend WithEvents lblL29_Suffix As System.Windows.Forms.Label
+    Friend WithEvents lblL29_LastName As System.Windows.Forms.Label
+    Friend WithEvents lblL27_FirstName As System.Windows.Forms.Label
+    Public WithEvents Label99 As System.Windows.Forms.Label
+    Friend WithEvents chkIs28Nov As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIs28Oct As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIs28Sep As System.Windows.Forms.CheckBox
+    Friend WithEvents lblL29_MI As System.Windows.Forms.Label
+    Friend WithEvents lblL29_FirstName As System.Windows.Forms.Label
+    Friend WithEvents lblL28_Suffix As System.Windows.Forms.Label
+    Friend WithEvents lblL28_LastName As System.Windows.Forms.Label
+    Friend WithEvents lblL28_MI As System.Windows.Forms.Label
+    Friend WithEvents lblL28_FirstName As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,67 @@
+Partial Class IrsForm1099DivUc
+    Inherits System.Windows.Forms.UserControl
+
+    Public WithEvents Label49 As System.Windows.Forms.Label
+    Public WithEvents txtCountryPossession As System.Windows.Forms.TextBox
+    Friend WithEvents Panel20 As System.Windows.Forms.Panel
+    Public WithEvents Label53 As System.Windows.Forms.Label
+    Public WithEvents Label51 As System.Windows.Forms.Label
+    Public WithEvents Label52 As System.Windows.Forms.Label
+    Public WithEvents txtAmtForeignTax As System.Windows.Forms.TextBox
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Public WithEvents Label28 As System.Windows.Forms.Label
+    Public WithEvents Label25 As System.Windows.Forms.Label
+    Public WithEvents txtAmtNonCashLiquidation As System.Windows.Forms.TextBox
+    Public WithEvents Label47 As System.Windows.Forms.Label
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Public WithEvents Label55 As System.Windows.Forms.Label
+    Public WithEvents Label54 As System.Windows.Forms.Label
+    Public WithEvents txtAmtCashLiquidation As System.Windows.Forms.TextBox
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents txtAmtExpenses As System.Windows.Forms.TextBox
+    Friend WithEvents Panel13 As System.Windows.Forms.Panel
+    Public WithEvents Label42 As System.Windows.Forms.Label
+    Public WithEvents Label18 As System.Windows.Forms.Label
+    Public WithEvents Label24 As System.Windows.Forms.Label
+    Public WithEvents txtAmtFederalTax As System.Windows.Forms.TextBox
+    Friend WithEvents Panel17 As System.Windows.Forms.Panel
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Panel19 As System.Windows.Forms.Panel
+    Public WithEvents txtAmtQualifiedDividends As System.Windows.Forms.TextBox
+    Public WithEvents Label73 As System.Windows.Forms.Label
+    Public WithEvents Label72 As System.Windows.Forms.Label
+    Public WithEvents Label70 As System.Windows.Forms.Label
+    Public WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Panel27 As System.Windows.Forms.Panel
+    Public WithEvents Label66 As System.Windows.Forms.Label
+    Public WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents Panel26 As System.Windows.Forms.Panel
+    Public WithEvents Label67 As System.Windows.Forms.Label
+    Public WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents Panel25 As System.Windows.Forms.Panel
+    Friend WithEvents Panel21 As System.Windows.Forms.Panel
+    Public WithEvents Label60 As System.Windows.Forms.Label
+    Public WithEvents Label58 As System.Windows.Forms.Label
+    Public WithEvents Label59 As System.Windows.Forms.Label
+    Public WithEvents txtAmtBondInterest As System.Windows.Forms.TextBox
+    Friend WithEvents Panel22 As System.Windows.Forms.Panel
+    Public WithEvents Label63 As System.Windows.Forms.Label
+    Public WithEvents Label61 As System.Windows.Forms.Label
+    Public WithEvents Label62 As System.Windows.Forms.Label
+    Public WithEvents txtAmtExemptInterest As System.Windows.Forms.TextBox
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Public WithEvents txtRecipientNameSuffix As System.Windows.Forms.TextBox
+    Public WithEvents Label43 As System.Windows.Forms.Label
+    Public WithEvents txtRecipientNameFirst As System.Windows.Forms.TextBox
+    Public WithEvents txtRecipientNameLast As System.Windows.Forms.TextBox
+    Public WithEvents txtRecipientNameMiddleInitial As System.Windows.Forms.TextBox
+    Friend WithEvents Panel14 As System.Windows.Forms.Panel
+    Public WithEvents txtAmtTotalDividends As System.Windows.Forms.TextBox
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents txtTaxpayerNo As System.Windows.Forms.TextBox
+    Public WithEvents txtCompanyName As System.Windows.Forms.TextBox
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+
+End Class

@@ -1,0 +1,64 @@
+Partial Class IrsForm1099NecUc
+    Inherits System.Windows.Forms.UserControl
+
+
+    Friend WithEvents chkIsCorrected As CheckBox
+    Friend WithEvents chkIsVoid As CheckBox
+    Public WithEvents txtRecipientNameMiddleInitial As TextBox
+    Public WithEvents txtRecipientNameLast As TextBox
+    Public WithEvents txtRecipientNameFirst As TextBox
+    Public WithEvents txtRecipientNameSuffix As TextBox
+    Public WithEvents txtStateIncome2 As TextBox
+    Public WithEvents txtStateIncome1 As TextBox
+    Public WithEvents txtStateId2 As TextBox
+    Public WithEvents txtStateCode2 As TextBox
+    Public WithEvents txtStateTaxWithheld1 As TextBox
+    Public WithEvents txtStateId1 As TextBox
+    Public WithEvents txtFilerAddressLine1 As System.Windows.Forms.TextBox
+    Public WithEvents txtFilerAddressLine2 As System.Windows.Forms.TextBox
+    Public WithEvents txtFilerAddressCityStateZip As System.Windows.Forms.TextBox
+    Public WithEvents txtFilerPhone As System.Windows.Forms.TextBox
+    Public WithEvents txtFilerFederalTaxId As TextBox
+    Public WithEvents txtRecipientTaxId As TextBox
+    Public WithEvents txtRecipientAddressLine1 As System.Windows.Forms.TextBox
+    Public WithEvents txtRecipientAddressLine2 As System.Windows.Forms.TextBox
+    Public WithEvents txtRecipientAddressCityStateCountryPostalCode As System.Windows.Forms.TextBox
+    Public WithEvents txtStateTaxWithheld2 As TextBox
+    Public WithEvents txtStateCode1 As TextBox
+    Public WithEvents lblEfileMsg As System.Windows.Forms.Label
+    Public WithEvents lblInstruction As System.Windows.Forms.Label
+    Public WithEvents Label42 As System.Windows.Forms.Label
+    Public WithEvents Label41 As System.Windows.Forms.Label
+    Public WithEvents Label40 As System.Windows.Forms.Label
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents lblClientId As System.Windows.Forms.Label
+    Friend WithEvents lbId As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents Panel10 As System.Windows.Forms.Panel
+    Friend WithEvents Panel11 As System.Windows.Forms.Panel
+    Friend WithEvents Panel12 As System.Windows.Forms.Panel
+    Friend WithEvents Panel22 As System.Windows.Forms.Panel
+    Friend WithEvents Panel23 As System.Windows.Forms.Panel
+    Friend WithEvents Panel24 As System.Windows.Forms.Panel
+    Public WithEvents txtCompanyName As System.Windows.Forms.TextBox
+    Public WithEvents Label24 As System.Windows.Forms.Label
+    Public WithEvents Label37 As System.Windows.Forms.Label
+    Public WithEvents Label59 As System.Windows.Forms.Label
+    Public WithEvents Label60 As System.Windows.Forms.Label
+    Public WithEvents Label61 As System.Windows.Forms.Label
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents lblFormYear As System.Windows.Forms.Label
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents Label8 As System.Windows.Forms.Label
+    Public WithEvents Label45 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,55 @@
+Partial Class MdiHost
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MainCommonDialogSave As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents MainCommonDialogOpen As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents MainCommonDialogPreview As PrintPreviewDialog
+    Friend WithEvents MainCommonDialogPrint As System.Drawing.Printing.PrintDocument
+    Public WithEvents MainMenuStrip1 As System.Windows.Forms.MenuStrip
+    Public WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuData As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuManageFilersAndRecipients As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuPayeeErr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FTECalculator As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuTaxForm As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuNonEmpForm As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSepTax6 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuACA As ToolStripMenuItem
+    Public WithEvents mnuSepTax7 As ToolStripSeparator
+    Public WithEvents mnuPrint As ToolStripMenuItem
+    Public WithEvents mnuTaxPrint As ToolStripMenuItem
+    Public WithEvents mnuEfile As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEfileAccount As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuElectronicFiling As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEfileProgress As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEfileSite As ToolStripMenuItem
+    Public WithEvents mnuEfileSettings As ToolStripMenuItem
+    Public WithEvents mnuBenefit As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReports As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuPayerInfo As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuMaintenance As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuBakRes As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDivider1 As ToolStripSeparator
+    Public WithEvents mnuImportLastYear As ToolStripMenuItem
+    Public WithEvents mnuImportCurrentYear As ToolStripMenuItem
+    Public WithEvents mnuDivider2 As ToolStripSeparator
+    Public WithEvents mnuTaxPrinter As ToolStripMenuItem
+    Public WithEvents mnuDivider3 As ToolStripSeparator
+    Public WithEvents mnuUpdate As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDivider4 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuRegister As ToolStripMenuItem
+    Public WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuUserGuide As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuTutorial As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuVideo As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuInstructions As ToolStripMenuItem
+    Public WithEvents mnuDeadlines As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuRequest As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuAboutTaxSoftware As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPopup1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItemNonEmp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemEmp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemACA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer As System.Windows.Forms.Timer
+End Class
