@@ -11,7 +11,7 @@ Partial Public Class QueryBuilder
     ''' it must already be a quoted SQL string. A view stores the format that was current when
     ''' its CREATE VIEW ran, and later changes here do not alter an existing view.
     ''' </summary>
-    Private Shared DecimalString As String
+    Private Shared DecimalString As String = "'%.2f'"
 
 #Region "up coming release 2024 changes for states"
     ''' <summary>
