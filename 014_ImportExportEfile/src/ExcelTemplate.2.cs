@@ -5,7 +5,6 @@ using System.Linq;
 
 namespace ImportExport.Efile {
     public partial class ExcelTemplate {
-        private uint SuppDataRowStyleId;
 
         /// <summary>
         /// Generates the supplemental rows.

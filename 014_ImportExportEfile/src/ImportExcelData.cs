@@ -183,10 +183,10 @@ namespace ImportExport.Efile
                                     // TRUE options leave the enum at its zero value.
                                     if (optionsToConsider.Count == 1)
                                     {
-                                        // Looks up the header cell in the same column on row 2 to
+                                        // Looks up the header cell in the same column on row 1 to
                                         // recover the enum member name from its "Property.Member"
                                         // header text.
-                                        string firstCell = string.Concat(GetColumnFromReference(optionsToConsider[0].CellReference), 2);
+                                        string firstCell = string.Concat(GetColumnFromReference(optionsToConsider[0].CellReference), ImportConstants.ColumnNameRow);
                                         // The header name is split on '.' and the part after the
                                         // first dot is parsed as the enum member name, so
                                         // "Status.Active" yields Active.
