@@ -14,11 +14,11 @@ Public Module EnumUtil
     End Function
 
     ''' <summary>
-    ''' One entry a member, in declaration order: Key is the member, Value its description, so a
+    ''' One entry a value (aliases share their value's entry), in declaration order: Key is the member, Value its description, so a
     ''' combo box binds DisplayMember "Value" and ValueMember "Key".
     ''' </summary>
     Public Function GetListEnumDescriptions(Of T As Structure)() As List(Of KeyValuePair(Of T, String))
-        Return [Enum].GetValues(GetType(T)).Cast(Of T)().
+        Return [Enum].GetValues(GetType(T)).Cast(Of T)().Distinct().
             Select(Function(v) New KeyValuePair(Of T, String)(v, GetEnumDescription(CType(CObj(v), [Enum])))).ToList()
     End Function
 

@@ -18,6 +18,7 @@ Partial Friend Class MdiHost
         None
         Downloading
         Downloaded
+        NotDownloaded = None
     End Enum
 
 #Region "Menu Handlers"
