@@ -4,9 +4,9 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Reflection;
 using LanviLor.Forms2020;
-using WelmeTixData.Forms2020;
-using WelmeTixInterfaces;
-using WelmeTixInterfaces.Forms2020;
+using FireFormData.Forms2020;
+using FireFormInterfaces;
+using FireFormInterfaces.Forms2020;
 
 namespace LanviLor.Forms2020
 {

@@ -3,8 +3,8 @@ using System.Collections.Generic;
 using System.Drawing.Printing;
 using System.Linq;
 using System.Reflection;
-using WelmeTixInterfaces;
-using WelmeTixInterfaces.Forms2020;
+using FireFormInterfaces;
+using FireFormInterfaces.Forms2020;
 using System.IO;
 
 namespace LanviLor.Forms2020
@@ -46,7 +46,7 @@ namespace LanviLor.Forms2020
             var data = new List<List<FieldData>>();
             foreach (var form in typedForms)
             {
-                WelmeTixData.Forms2020._1099_MISC parsedForm = form as WelmeTixData.Forms2020._1099_MISC;
+                FireFormData.Forms2020._1099_MISC parsedForm = form as FireFormData.Forms2020._1099_MISC;
                 data.Add(parsedForm.ToFieldData());
             }
 
@@ -88,7 +88,7 @@ namespace LanviLor.Forms2020
             var data = new List<List<FieldData>>();
             foreach (var form in typedForms)
             {
-                WelmeTixData.Forms2020._1099_MISC parsedForm = form as WelmeTixData.Forms2020._1099_MISC;
+                FireFormData.Forms2020._1099_MISC parsedForm = form as FireFormData.Forms2020._1099_MISC;
                 data.Add(parsedForm.ToFieldData());
             }
 

@@ -1,6 +1,6 @@
-using WelmeTixData.Forms2020;
-using WelmeTixInterfaces;
-using WelmeTixInterfaces.Forms2020;
+using FireFormData.Forms2020;
+using FireFormInterfaces;
+using FireFormInterfaces.Forms2020;
 using System;
 using System.Collections.Generic;
 using System.IO;
