@@ -32,6 +32,12 @@ namespace FireFormInterfaces
     {
     }
 
+    /// <summary>Marks a form interface whose records share one tab of an e-file workbook (014 reads it by name).</summary>
+    [AttributeUsage(AttributeTargets.Interface)]
+    public class DataInterfaceAttribute : Attribute
+    {
+    }
+
     /// <summary>Names the database operations class of a form data class.</summary>
     [AttributeUsage(AttributeTargets.Class)]
     public class DataOperationClassAttribute : Attribute

@@ -1,12 +1,14 @@
 using System;
+using System.ComponentModel.DataAnnotations;
 
 namespace FireFormInterfaces.Forms2020
 {
     // Each form interface holds the members the database operations classes read and write through it.
+    [DataInterface]
     public interface I_1099_MISC
     {
         bool? _2nd_TIN_not_ { get; set; }
-        string Account_number_ { get; set; }
+        [MaxLength(20)] string Account_number_ { get; set; }
         bool? CORRECTED_ { get; set; }
         decimal? Crop_insurance_proceeds_ { get; set; }
         decimal? Excess_golden_parachute_ { get; set; }
@@ -18,28 +20,28 @@ namespace FireFormInterfaces.Forms2020
         decimal? Medical_and_health_ { get; set; }
         decimal? Nonqualified_deferred_compensation_ { get; set; }
         decimal? Other_income_ { get; set; }
-        string Payer_email_ { get; set; }
+        [MaxLength(50)] string Payer_email_ { get; set; }
         bool? Payer_made_direct_ { get; set; }
-        string PAYERS_city_ { get; set; }
-        string PAYERS_country_ { get; set; }
-        string PAYERS_name_1_ { get; set; }
-        string PAYERS_postal_code_ { get; set; }
-        string PAYERS_state_ { get; set; }
-        string PAYERS_street_address_1_ { get; set; }
-        string PAYERS_street_address_2_ { get; set; }
-        string PAYERS_telephone_no_ { get; set; }
-        string PAYERS_TIN_ { get; set; }
-        string Recipient_email_ { get; set; }
-        string Recipient_phone_ { get; set; }
-        string RECIPIENTS_city_ { get; set; }
-        string RECIPIENTS_country_ { get; set; }
-        string RECIPIENTS_name_1_ { get; set; }
-        string RECIPIENTS_name_2_ { get; set; }
-        string RECIPIENTS_postal_code_ { get; set; }
-        string RECIPIENTS_state_ { get; set; }
-        string RECIPIENTS_street_address_1_ { get; set; }
-        string RECIPIENTS_street_address_2_ { get; set; }
-        string RECIPIENTS_TIN_ { get; set; }
+        [MaxLength(60)] string PAYERS_city_ { get; set; }
+        [MaxLength(100)] string PAYERS_country_ { get; set; }
+        [MaxLength(40)] string PAYERS_name_1_ { get; set; }
+        [MaxLength(15)] string PAYERS_postal_code_ { get; set; }
+        [MaxLength(25)] string PAYERS_state_ { get; set; }
+        [MaxLength(250)] string PAYERS_street_address_1_ { get; set; }
+        [MaxLength(250)] string PAYERS_street_address_2_ { get; set; }
+        [MaxLength(25)] string PAYERS_telephone_no_ { get; set; }
+        [MaxLength(11)] string PAYERS_TIN_ { get; set; }
+        [MaxLength(250)] string Recipient_email_ { get; set; }
+        [MaxLength(25)] string Recipient_phone_ { get; set; }
+        [MaxLength(60)] string RECIPIENTS_city_ { get; set; }
+        [MaxLength(100)] string RECIPIENTS_country_ { get; set; }
+        [MaxLength(250)] string RECIPIENTS_name_1_ { get; set; }
+        [MaxLength(250)] string RECIPIENTS_name_2_ { get; set; }
+        [MaxLength(15)] string RECIPIENTS_postal_code_ { get; set; }
+        [MaxLength(25)] string RECIPIENTS_state_ { get; set; }
+        [MaxLength(250)] string RECIPIENTS_street_address_1_ { get; set; }
+        [MaxLength(250)] string RECIPIENTS_street_address_2_ { get; set; }
+        [MaxLength(11)] string RECIPIENTS_TIN_ { get; set; }
         decimal? Rents_ { get; set; }
         decimal? Royalties_ { get; set; }
         decimal? Section_409A_deferrals_ { get; set; }
@@ -51,8 +53,8 @@ namespace FireFormInterfaces.Forms2020
         decimal? State_tax_withheld_B_ { get; set; }
         string StatePayers_state_a1_ { get; set; }
         string StatePayers_state_b1_ { get; set; }
-        string StatePayers_state_no_A_ { get; set; }
-        string StatePayers_state_no_B_ { get; set; }
+        [MaxLength(20)] string StatePayers_state_no_A_ { get; set; }
+        [MaxLength(20)] string StatePayers_state_no_B_ { get; set; }
         decimal? Substitute_payments_ { get; set; }
         bool? VOID_ { get; set; }
     }
