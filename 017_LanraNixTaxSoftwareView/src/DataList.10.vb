@@ -4,9 +4,6 @@ Imports LanraNix.TaxSoftware.Enums
 Partial Friend Class DataList
     Inherits System.Windows.Forms.Form
 
-    Public Property SelectedFiler As FilerVm
-    Public Property SelectedIrsForm As IrsFormType
-
     ''' <summary>
     ''' Reloads the ready-for-filing grid and the summary form for the chosen filing method. W-2 and
     ''' 1099 leave the screen unchanged. SelectedFiler must already be set for any summary form that

@@ -78,12 +78,6 @@ Partial Friend Class DataList
     Public ColName As String
     Private Const SelectPayer As String = "Select Payer"
 
-    ''' <summary>
-    ''' The entries are numeric IrsFormType values converted to the enum, so renumbering the enum
-    ''' silently changes which forms this list holds.
-    ''' </summary>
-    Private ReadOnly _listOfSpecialIrsForms As New List(Of IrsFormType) From {4, 1, 2, 5, 39, 40}
-
 #Region "Temporarily Hold UserControls"
 
     ''' <summary>

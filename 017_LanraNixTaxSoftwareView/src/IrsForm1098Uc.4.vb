@@ -275,7 +275,7 @@ Partial Public Class IrsForm1098Uc
     ''' The value is kept until the next key, so a later change made in code right after a Backspace
     ''' is also skipped.
     ''' </summary>
-    Private Sub dtpOrigination_KeyDown(sender As Object, e As KeyEventArgs) Handles dtpOrigination.KeyDown
+    Private Sub dtpOrigination_KeyDown(sender As Object, e As KeyEventArgs) Handles dtpOrigination.KeyDown, dtpAcquisition.KeyDown
         _changeCode = e.KeyCode
     End Sub
 

@@ -379,7 +379,7 @@ Partial Public Class IrsForm1099MiscUc
             ' This runs whatever the dialog returned. An empty error list means the save
             ' succeeded.
             sR.CheckSave = "return"
-            Dim dtRetError As List(Of String) = sR.SaveData()
+            Dim dtRetError As Dictionary(Of String, String) = sR.SaveData()
             If dtRetError.Count = 0 Then
                 dl.CollectingRecipients()
                 ' After a successful save, the first not-ready row is selected and loaded.

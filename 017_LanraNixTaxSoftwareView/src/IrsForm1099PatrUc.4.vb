@@ -107,7 +107,7 @@ Partial Public Class IrsForm1099PatrUc
             ' selecting the first row.
             newRecipient.CheckSave = "return"
 
-            Dim errMessages As List(Of ErrorMessageVm) = newRecipient.SaveData()
+            Dim errMessages As Dictionary(Of String, String) = newRecipient.SaveData()
 
             If errMessages.Count = 0 Then
                 host.CollectingRecipients()

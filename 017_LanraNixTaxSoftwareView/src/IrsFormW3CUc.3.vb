@@ -239,7 +239,7 @@ Partial Public Class IrsFormW3CUc
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub TextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtThirdPartyTaxCorrect.TextChanged, txtFilerName.TextChanged
         BChange = True
     End Sub
 
@@ -280,7 +280,7 @@ Partial Public Class IrsFormW3CUc
     ''' Checking Yes or No clears the other. Unchecking one does not check the other, so both may
     ''' end up unchecked. This depends on the exact control names.
     ''' </summary>
-    Private Sub CheckYesNo_Checked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckYesNo_Checked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbIsYes.Click, cbIsNo.Click
         Dim Chk As CheckBox = DirectCast(sender, CheckBox)
         If Chk.Checked Then
             If Chk.Name = "cbIsYes" Then

@@ -114,7 +114,7 @@ Partial Public Class IrsFormW3CUc
         End If
     End Sub
 
-    Private Sub dtpOrigination_KeyDown(sender As Object, e As KeyEventArgs) Handles dptReturnDate.KeyDown
+    Private Sub dtpOrigination_KeyDown(sender As Object, e As KeyEventArgs) Handles dptReturnDate.KeyDown, txtFaxNum.KeyDown, txtPhoneNum.KeyDown
         _changeCode = e.KeyCode
     End Sub
 

@@ -61,7 +61,6 @@ Partial Friend Class TaxPrint
     Private WithEvents _vm As PrintTaxForms
     Private WithEvents _testPrint As PopupMessageVm
 
-    Public Property StrFormLink As String
 #End Region
 
     Public Sub New(ByVal currentMdiHostVm As MdiHostVm, Optional currentFiler As FilerVm = Nothing, Optional formType As String = Nothing)

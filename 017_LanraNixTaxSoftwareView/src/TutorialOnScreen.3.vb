@@ -205,8 +205,6 @@ Partial Friend Class TutorialOnScreen
     End Sub
 
 
-    Private WithEvents Vm As TutorialOnScreenVm
-
     Private Sub frmTutorial_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         If Me.InvokeRequired Then

@@ -72,8 +72,6 @@ Partial Friend Class TutorialOnScreen
     Public WithEvents Label57 As Label
     Public WithEvents Label56 As Label
 
-    Private Property Vm As New TutorialOnScreenVm
-
     <DebuggerNonUserCode()>
     Public Sub New()
         InitializeComponent()
