@@ -22,7 +22,7 @@ Namespace View.WinForms
 
         ''' <summary>
         ''' Asks where to save, then writes a workbook whose first row holds the Excel column
-        ''' names TemplateRelation lists for taxForm (a form type such as 1099-DIV).
+        ''' names TemplateRelation lists for the recipients and for taxForm (a form type such as 1099-DIV).
         ''' </summary>
         Public Function SaveFileDialogExcel(taxForm As String, filer As String, initialDirectory As String, title As String) As String
             Dim fileName As String = ShowDialog(New SaveFileDialog(), "Excel Workbook (*.xlsx)|*.xlsx", initialDirectory, title,
@@ -43,8 +43,9 @@ Namespace View.WinForms
 
         Friend Sub WriteTemplate(fileName As String, taxForm As String)
             Dim connectionString As String = ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ToString()
-            Dim columns As DataTable = DbUtils.ExecuteSqLiteDataset(connectionString, "SELECT ExcelName FROM TemplateRelation WHERE FormType = @FormType ORDER BY Id",
-                                                                    {New SQLiteParameter("@FormType", taxForm)}).Tables(0)
+            ' A form's template starts with the recipient columns of "Recipients List", then its own.
+            Dim columns As DataTable = DbUtils.ExecuteSqLiteDataset(connectionString, "SELECT ExcelName FROM TemplateRelation WHERE FormType = @FormType OR (FormType = @Recipients AND FormDBName = 'BusinessEntity') ORDER BY FormType <> @Recipients, Id",
+                                                                    {New SQLiteParameter("@FormType", taxForm), New SQLiteParameter("@Recipients", "Recipients List")}).Tables(0)
             Using doc As SpreadsheetDocument = SpreadsheetDocument.Create(fileName, SpreadsheetDocumentType.Workbook)
                 Dim workbookPart = doc.AddWorkbookPart()
                 workbookPart.Workbook = New Workbook()
