@@ -135,6 +135,40 @@ Partial Friend Class MdiHost
             Case EnumUtil.GetEnumDescription(IrsFormType.W2CForm)
                 eType = IrsFormType.W2CForm
                 widthWindow = 1140
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsFormW3)
+                eType = IrsFormType.IrsFormW3
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsFormW3C)
+                eType = IrsFormType.IrsFormW3C
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm1098E)
+                eType = IrsFormType.IrsForm1098E
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm1098T)
+                eType = IrsFormType.IrsForm1098T
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm1099A)
+                eType = IrsFormType.IrsForm1099A
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm1099B)
+                eType = IrsFormType.IrsForm1099B
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm1099Cap)
+                eType = IrsFormType.IrsForm1099Cap
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm1099Ltc)
+                eType = IrsFormType.IrsForm1099Ltc
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm1099Oid)
+                eType = IrsFormType.IrsForm1099Oid
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm1099Q)
+                eType = IrsFormType.IrsForm1099Q
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm1099S)
+                eType = IrsFormType.IrsForm1099S
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsFormW2G)
+                eType = IrsFormType.IrsFormW2G
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm3921)
+                eType = IrsFormType.IrsForm3921
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm3922)
+                eType = IrsFormType.IrsForm3922
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm5498)
+                eType = IrsFormType.IrsForm5498
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm5498Esa)
+                eType = IrsFormType.IrsForm5498Esa
+            Case EnumUtil.GetEnumDescription(IrsFormType.IrsForm5498Sa)
+                eType = IrsFormType.IrsForm5498Sa
             ' An unmatched caption leaves eType at 0, which skips the whole block that opens the
             ' list.
             Case Else

@@ -110,10 +110,13 @@ Public Class MdiHostVm
         Return If(PreparerFlag("IsRegistered"), "True", "False")
     End Function
 
-    ''' <summary>True when the Setting row holds the XL status an upgrade key gives.</summary>
+    ''' <summary>The series of the LaserLink XL product keys in SoftwareProductKey.</summary>
+    Private Const XlKeySeries As String = "7951 8432"
+
+    ''' <summary>True when the Preparer's product key is a known key of the LaserLink XL series.</summary>
     Public Function CheckXLversion() As Boolean
-        Dim rows = Query("SELECT Status FROM Setting ORDER BY Id LIMIT 1").Rows
-        Return rows.Count > 0 AndAlso rows(0)(0).ToString().Equals("XL", StringComparison.OrdinalIgnoreCase)
+        Return Query("SELECT 1 FROM Preparer JOIN SoftwareProductKey ON SoftwareProductKey.CodeNumber = Preparer.ProductKey " &
+                     "WHERE Preparer.ProductKey LIKE @Series", New SQLiteParameter("@Series", XlKeySeries & "%")).Rows.Count > 0
     End Function
 
     ''' <summary>True when a web.config ships in the program folder (the key upgrade is offered then).</summary>

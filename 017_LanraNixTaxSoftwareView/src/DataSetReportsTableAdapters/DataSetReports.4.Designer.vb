@@ -147,8 +147,7 @@ Namespace DataSetReportsTableAdapters
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Private Sub InitConnection()
             Me._connection = New Global.System.Data.SQLite.SQLiteConnection()
-            Me._connection.ConnectionString = "data source=C:\TaxSolutions\TaxSoftware\TaxSoftware-QA_20200401\TaxSoftware-2020\" & _ 
-                "LanraNix.TaxSoftware.View\Database\DataFile\TaxSoftware_2020.db"
+            Me._connection.ConnectionString = Global.System.Configuration.ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ConnectionString
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
@@ -375,8 +374,7 @@ Namespace DataSetReportsTableAdapters
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Private Sub InitConnection()
             Me._connection = New Global.System.Data.SQLite.SQLiteConnection()
-            Me._connection.ConnectionString = "data source=C:\TaxSolutions\TaxSoftware\TaxSoftware-QA_20200401\TaxSoftware-2020\" & _ 
-                "LanraNix.TaxSoftware.View\Database\DataFile\TaxSoftware_2020.db"
+            Me._connection.ConnectionString = Global.System.Configuration.ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ConnectionString
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _

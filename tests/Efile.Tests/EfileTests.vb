@@ -1,0 +1,163 @@
+Imports System.Configuration
+Imports System.Data.SQLite
+Imports System.Diagnostics
+Imports System.Net
+Imports LanraNix.TaxSoftware.ViewModel
+Imports LanraNix.Utilities
+
+''' <summary>Starts the e-file service stand-in (stubs/efile-service) on the port of the EfileApiUrl setting.</summary>
+Public Class EfileServiceFixture
+    Implements IDisposable
+
+    Private ReadOnly _service As Process = Process.Start(New ProcessStartInfo("mono", "EfileService.exe " & New Uri(ConfigurationManager.AppSettings("EfileApiUrl")).Port) With {
+        .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory, .UseShellExecute = False, .RedirectStandardOutput = True})
+
+    Public Sub New()
+        _service.StandardOutput.ReadLine()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _service.Kill()
+    End Sub
+End Class
+
+''' <summary>
+''' The e-file jobs as the screens join them (CreateAcount, LoginIn, EfileForms, EfileProgress),
+''' against the stand-in, on a database built fresh from the shipped script for each test.
+''' </summary>
+Public Class EfileTests
+    Implements IClassFixture(Of EfileServiceFixture)
+
+    Private ReadOnly _connection As String = ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ToString()
+    Private ReadOnly _host As New MdiHostVm
+    Private ReadOnly _email As String = Guid.NewGuid().ToString("N") & "@example.com"
+
+    Public Sub New(service As EfileServiceFixture)
+        Dim folder = AppDomain.CurrentDomain.BaseDirectory
+        SQLiteConnection.ClearAllPools()
+        File.Delete(Path.Combine(folder, "Database", "DataFile", "TaxSoftware_2020.db"))
+        DbUtils.ExecuteSqLiteDataset(_connection, File.ReadAllText(Path.Combine(folder, "TaxSoftware_2020.sql")))
+    End Sub
+
+    Private ReadOnly Property BaseUrl As String
+        Get
+            Return _host.BaseUrl_PROD
+        End Get
+    End Property
+
+    Private ReadOnly Property Site As String
+        Get
+            Return _host.GetEFile1Site(String.Empty)
+        End Get
+    End Property
+
+    Private Function Sql(text As String, ParamArray values As Object()) As Long
+        Dim parameters = values.Select(Function(v, i) New SQLiteParameter("@p" & i, v)).ToArray()
+        Return CLng(DbUtils.ExecuteSqLiteDataset(_connection, text & "; SELECT last_insert_rowid();", parameters).Tables(0).Rows(0)(0))
+    End Function
+
+    ''' <summary>A payer with its recipients (one 1099-MISC each when rents are given); returns the Filer Id.</summary>
+    Private Function AddPayer(name As String, recipients As String(), Optional rents As Decimal() = Nothing) As Long
+        Dim filerId = Sql("INSERT INTO Filer (FilerEntityId) VALUES (@p0)",
+                          Sql("INSERT INTO BusinessEntity (EntityName1, EntityName2, TaxId, AddressStreetLine1, AddressCity, AddressStateOrProvince, AddressPostalCode, CompIsSelfComp) VALUES (@p0, '', @p1, '1 Main St', 'Albany', 'NY', '12207', 0)",
+                              name, DataEncryption.Encrypt("12-3456789")))
+        For i = 0 To recipients.Length - 1
+            Dim entity = Sql("INSERT INTO BusinessEntity (PersNameFirst, PersNameLast, TaxId, AddressCity, AddressStateOrProvince, CompIsSelfComp) VALUES (@p0, 'Roe', @p1, 'Troy', 'NY', 0)",
+                             recipients(i), DataEncryption.Encrypt("123-45-67" & (10 + i)))
+            Dim recipientId = Sql("INSERT INTO Recipient (RecipientEntityId, FilerId) VALUES (@p0, @p1)", entity, filerId)
+            If rents IsNot Nothing Then Sql("INSERT INTO IrsFormData1099Misc (RecipientId, AmtRent, TaxYear) VALUES (@p0, @p1, 2020)", recipientId, rents(i))
+        Next
+        Return filerId
+    End Function
+
+    ''' <summary>CreateAcount's last step for a new e-mail: verify, token, register, record locally.</summary>
+    Private Function CreateAccount(password As String) As String
+        Assert.Equal("InValidUser", WebApiCall.VerifyUserAccount(BaseUrl, Site, _email, ""))
+        Dim token = WebApiCall.GetToken(New WebApiCall.AuthorizationRequest With {.ClientId = "id", .Secret = "secret", .Scope = "connect_software"}, BaseUrl, Site)
+        Dim result = WebApiCall.RegisterNewUser(BaseUrl, Site, token, _email, "", password, "Ann", "Lee", "Acme")
+        If result = "true" Then Call New UpdateEfileAccount().CreateNewEfileAccount(_email, Site, True, Site & "/forgot-password", True)
+        Return result
+    End Function
+
+    ''' <summary>LoginIn for a verified user: a token, then the login.</summary>
+    Private Function LogIn(password As String) As String
+        Assert.Equal("ValidUser", WebApiCall.VerifyUserAccount(BaseUrl, Site, _email, ""))
+        Dim token = WebApiCall.GetToken(New WebApiCall.AuthorizationRequest With {.ClientId = "id", .Secret = "secret", .Scope = "connect_software"}, BaseUrl, Site)
+        Return WebApiCall.Login(BaseUrl, Site, token, _email, password, "")
+    End Function
+
+    Private Function Page(service As String) As String
+        Dim url = WebApiCall.LandingPage(Site, WebApiCall.Token, service, WebApiCall.SessionToken)
+        Using client As New WebClient
+            Return client.DownloadString(url)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub CreatingAnAccountRecordsItHereAndAtTheService()
+        Assert.Equal("true", CreateAccount("Secret#1"))
+
+        Assert.Contains(_email, _host.RetrieveEfileAccount())
+        Assert.Equal(_email, DbUtils.ExecuteSqLiteDataset(_connection, QueryBuilder.GetPreparer).Tables(0).Rows(0)("PreparerEmail"))
+        Assert.Equal("ValidUser", WebApiCall.VerifyUserAccount(BaseUrl, Site, _email, ""))
+        Assert.Equal("false", WebApiCall.RegisterNewUser(BaseUrl, Site, WebApiCall.Token, _email, "", "Other#2", "Ann", "Lee", ""))
+    End Sub
+
+    <Fact>
+    Public Sub AWrongPasswordGivesTheServicesError()
+        CreateAccount("Secret#1")
+
+        Dim reply = LogIn("wrong")
+
+        Assert.StartsWith("Error:", reply)
+    End Sub
+
+    <Fact>
+    Public Sub UploadingTwo1099MiscMarksThemFiledAndTheServiceCountsThem()
+        CreateAccount("Secret#1")
+        Assert.Equal("VALID!!", LogIn("Secret#1"))
+        Dim filerId = AddPayer("Acme Supply", {"Jane", "John"}, {1200.5D, 75D}).ToString()
+        Dim vm As New EfileFormsVm With {.BaseUrl = BaseUrl, .PartnerSite = Site}
+        Dim toEfile = vm.GetEmployeeByFormType("1099-MISC", 0, filerId, "TIN")
+        Assert.Equal({"123-45-6710-Jane Roe", "123-45-6711-John Roe"}, toEfile.Rows.Cast(Of DataRow).Select(Function(r) r("TaxIdAndEntityName").ToString()))
+
+        vm.ResetDataTable("1099-MISC")
+        For Each row As DataRow In toEfile.Rows
+            vm.GetTaxDataByRecipient("1099-MISC", row("fid").ToString())
+        Next
+        vm.PrepareTaxData("1099-MISC")
+        vm.SelectedItem = "1099-MISC"
+        Dim reply = vm.Upload()
+
+        Assert.Equal("Accepted: 2", reply)
+        Assert.Equal(0, vm.GetEmployeeByFormType("1099-MISC", 0, filerId, "TIN").Rows.Count)
+        Assert.Equal(2, vm.GetEmployeeByFormType("1099-MISC", 1, filerId, "TIN").Rows.Count)
+        Dim filed = Page("filings/filed")
+        Assert.Contains("Filed forms: 2", filed)
+        Assert.Contains("Jane Roe", filed)
+    End Sub
+
+    <Fact>
+    Public Sub ExportingTwoPayersReachesTheServiceAndMarksThemExported()
+        CreateAccount("Secret#1")
+        Assert.Equal("VALID!!", LogIn("Secret#1"))
+        Dim payers = {AddPayer("North Co", {"Ada"}), AddPayer("South Co", {"Bob"})}
+        Dim vm As New EfileFormsVm With {.BaseUrl = BaseUrl, .PartnerSite = Site}
+
+        vm.ResetDataTable("Payers_Recipients")
+        For Each payer In payers
+            vm.CollectRecipientsOfPayerToExport(payer.ToString())
+        Next
+        vm.SelectedItem = "Payers_Recipients"
+        Dim reply = vm.Upload()
+
+        Assert.Equal("Accepted: 2", reply)
+        Assert.Equal("True", vm.EfileStatus)
+        Dim exported = vm.GetPayersToExport(1).Rows.Cast(Of DataRow).Select(Function(r) CLng(r("Id"))).ToList()
+        Assert.True(payers.All(Function(p) exported.Contains(p)))
+        Dim report As New EfileReportVm
+        Dim north = report.GetExportedPayerList().Rows.Cast(Of DataRow).Single(Function(r) r("PName").ToString().Trim() = "North Co")
+        Assert.Equal({"Ada"}, report.GetExportedRecipientList(north("PId").ToString()).Rows.Cast(Of DataRow).Select(Function(r) r("Full Name").ToString()))
+        Assert.Contains("Exported recipients: 2", Page("dashboard"))
+    End Sub
+End Class
