@@ -17,7 +17,7 @@ Public Class IrsForm1095Cuc
 
     Private Shared Function Fields() As String
         Dim list As New List(Of String) From {"StartMonth=Plan start month (01-12)"}
-        list.AddRange(Months.Select(Function(m) "Contribution" & m & "=15 Employee required contribution, " & MonthCaption(m)))
+        list.AddRange(Months.Select(Function(m) "Contribution" & m & "=15 Employee share, " & MonthCaption(m)))
         For line = 17 To 34
             list.Add("L" & line & "_Dob=Line " & line & " date of birth (MM/DD/YYYY)")
             For Each m In Months

@@ -10,7 +10,7 @@ Public Class IrsForm1098Euc
     Public Sub New()
         MyBase.New(New IrsForm1098EVm(), "1098-E", "i1098e and 1098t.pdf",
                    "AccountNumber=Account number;" &
-                   "AmtLoanInterest=1 Student loan interest received by lender;" &
+                   "AmtLoanInterest=1 Student loan interest received;" &
                    "IsFeeIncluded=2 Box 1 includes loan origination fees and/or capitalized interest")
     End Sub
 

@@ -13,16 +13,16 @@ Public Class IrsForm1098Tuc
                    "ServiceProvider=Service provider number;" &
                    "IsValidSsn=Student's SSN is valid;" &
                    "IsSolicitedTIN=Student's TIN was solicited (W-9S);" &
-                   "AmtTuition=1 Payments received for qualified tuition and related expenses;" &
-                   "AmtRelatedExpenses=2 Amounts billed for qualified tuition and related expenses;" &
+                   "AmtTuition=1 Payments received for tuition;" &
+                   "AmtRelatedExpenses=2 Amounts billed for tuition;" &
                    "IsReportMethod=3 Institution changed its reporting method;" &
                    "AmtAdjustments=4 Adjustments made for a prior year;" &
                    "AmtGrants=5 Scholarships or grants;" &
-                   "AmtAdjustPriorYear=6 Adjustments to scholarships or grants for a prior year;" &
-                   "IsAcademicPeriod=7 Box 1 includes amounts for an academic period beginning January - March of next year;" &
+                   "AmtAdjustPriorYear=6 Adjustments to grants, prior year;" &
+                   "IsAcademicPeriod=7 Box 1 includes amounts for January - March of next year;" &
                    "IsHalfTime=8 At least half-time student;" &
                    "IsGraduate=9 Graduate student;" &
-                   "AmtRefund=10 Insurance contract reimbursement/refund;" &
+                   "AmtRefund=10 Insurance reimbursement/refund;" &
                    "YEAR=Year")
     End Sub
 

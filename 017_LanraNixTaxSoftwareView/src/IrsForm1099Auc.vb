@@ -10,7 +10,7 @@ Public Class IrsForm1099Auc
     Public Sub New()
         MyBase.New(New IrsForm1099AVm(), "1099-A", "i1099a and 1099c.pdf",
                    "AccountNumber=Account number;" &
-                   "AcquisitionDate=1 Date of lender's acquisition or knowledge of abandonment (MM/DD/YYYY);" &
+                   "AcquisitionDate=1 Date of acquisition (MM/DD/YYYY);" &
                    "AmtBalance=2 Balance of principal outstanding;" &
                    "AmtFairMarket=4 Fair market value of property;" &
                    "IsLiabilities=5 Borrower was personally liable for repayment of the debt;" &

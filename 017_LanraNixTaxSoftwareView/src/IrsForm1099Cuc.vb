@@ -10,7 +10,7 @@ Public Class IrsForm1099Cuc
     Public Sub New()
         MyBase.New(New IrsForm1099CVm(), "1099-C", "i1099a and 1099c.pdf",
                    "AccountNumber=Account number;" &
-                   "EventDate=1 Date of identifiable event (MM/DD/YYYY);" &
+                   "EventDate=1 Date of event (MM/DD/YYYY);" &
                    "AmtDebt=2 Amount of debt discharged;" &
                    "AmtInterest=3 Interest, if included in box 2;" &
                    "Description1=4 Debt description;" &

@@ -15,7 +15,7 @@ Public Class IrsForm1099Suc
                    "Description1=3 Address or legal description;" &
                    "Description2=3 Address or legal description (line 2);" &
                    "Description3=3 Address or legal description (line 3);" &
-                   "IsServices=4 Transferor received or will receive property or services as part of the consideration;" &
+                   "IsServices=4 Transferor received property or services as consideration;" &
                    "IsForeigner=5 Transferor is a foreign person;" &
                    "AmtRealEstateTax=6 Buyer's part of real estate tax")
     End Sub

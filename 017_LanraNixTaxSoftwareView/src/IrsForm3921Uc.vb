@@ -13,9 +13,9 @@ Public Class IrsForm3921Uc
                    "Dategranted=1 Date option granted (MM/DD/YYYY);" &
                    "DateExercised=2 Date option exercised (MM/DD/YYYY);" &
                    "AmtExercisePrice=3 Exercise price per share;" &
-                   "AmtFairMarket=4 Fair market value per share on exercise date;" &
+                   "AmtFairMarket=4 FMV per share on exercise date;" &
                    "NumberOfShares=5 No. of shares transferred;" &
-                   "PropertyDesc1=6 Corporation whose stock is transferred, if not the transferor;" &
+                   "PropertyDesc1=6 Corporation, if not the transferor;" &
                    "PropertyDesc2=6 Corporation (line 2);" &
                    "PropertyDesc3=6 Corporation (line 3);" &
                    "PropertyDesc4=6 Corporation (line 4)")

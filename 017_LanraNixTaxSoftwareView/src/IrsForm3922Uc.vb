@@ -12,12 +12,12 @@ Public Class IrsForm3922Uc
                    "AccountNumber=Account number;" &
                    "Dategranted=1 Date option granted (MM/DD/YYYY);" &
                    "DateExercised=2 Date option exercised (MM/DD/YYYY);" &
-                   "AmtFMVGrant=3 Fair market value per share on grant date;" &
-                   "AmtFMVExercise=4 Fair market value per share on exercise date;" &
+                   "AmtFMVGrant=3 FMV per share on grant date;" &
+                   "AmtFMVExercise=4 FMV per share on exercise date;" &
                    "AmtExercisePrice=5 Exercise price paid per share;" &
                    "NumberOfShares=6 No. of shares transferred;" &
-                   "DateTransferred=7 Date legal title transferred (MM/DD/YYYY);" &
-                   "AmtDeterminedOption=8 Exercise price per share determined as if the option was exercised on the grant date")
+                   "DateTransferred=7 Date title transferred (MM/DD/YYYY);" &
+                   "AmtDeterminedOption=8 Exercise price per share on grant date")
     End Sub
 
 End Class

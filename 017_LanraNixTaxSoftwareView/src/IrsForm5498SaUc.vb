@@ -10,11 +10,11 @@ Public Class IrsForm5498SaUc
     Public Sub New()
         MyBase.New(New IrsForm5498SaVm(), "5498-SA", "i1099sa.pdf",
                    "AccountNumber=Account number;" &
-                   "AmtTotalContributions=1 Archer MSA contributions made for the year by the employee or self-employed person;" &
+                   "AmtTotalContributions=1 Employee's Archer MSA contributions;" &
                    "AmtContributionCurrentYear=2 Total contributions made in the year;" &
-                   "AmtContributionNextYear=3 Total HSA or Archer MSA contributions made next year for the year;" &
+                   "AmtContributionNextYear=3 Contributions made next year;" &
                    "AmtRollover=4 Rollover contributions;" &
-                   "AmtFairMarket=5 Fair market value of HSA, Archer MSA or MA MSA;" &
+                   "AmtFairMarket=5 Fair market value of the account;" &
                    "IsHSA=6 HSA;" &
                    "IsArcherMSA=6 Archer MSA;" &
                    "IsMaMSA=6 MA MSA")
