@@ -33,7 +33,7 @@ Public Class DbUpdate
         Dim f As New MethodInvoker(Sub() ProgressBar1.Value = e.Value)
 
         If InvokeRequired Then
-            ProgressBar1.Invoke(f, e)
+            ProgressBar1.Invoke(f)
         Else
             f.Invoke()
         End If
