@@ -545,7 +545,7 @@ Friend Class Filer
             'Validate the data presented in the form (controls on form)
             ErrorMsg = blFilerValid.PayerValid(_vm, "Filer")
 
-            ErrorMsg = blFilerValid.EmailValid(_vm.ContactEmail)
+            For Each m In blFilerValid.EmailValid(_vm.ContactEmail) : ErrorMsg(m.Key) = m.Value : Next
         End If
         If _entityType = EntityTypeEnum.Recipient Then
             Dim parameters(3) As SQLiteParameter

@@ -5,7 +5,7 @@ Public Class AddressInfo
     Public Property City As String = String.Empty
     Public Property StateOrProvince As String = String.Empty
     Public Property PostalCode As String = String.Empty
-    Public Property CountryCode As String = String.Empty
+    Public Property CountryCode As String = "US"
 
     ''' <summary>"line 1, line 2"; the caller trims what an empty part leaves.</summary>
     Public ReadOnly Property AddressLines1And2 As String
