@@ -408,6 +408,7 @@ Partial Class TutorialOnScreen
         Me.Name = "TutorialOnScreen"
         Me.ClientSize = New System.Drawing.Size(340, 570)
         Me.Controls.AddRange({Me.tabTutorial, Me.TabACAguide, Me.chkDoNotShow, Me.cmdNext, Me.cmdClose})
+        Me.MdiParent = MdiHost
         Me.ResumeLayout(False)
     End Sub
 

@@ -18,8 +18,8 @@ Public Class DeadLinesVm
     End Property
 
     Public Sub DisplayDeadLines(softwareVersion As String, grid As DataGridView)
-        grid.DataSource = Query("SELECT FormType AS [Form], RecipientCopy AS [Recipient Copy], PaperFiling AS [Paper Filing],
-                                        ElectronicFiling AS [Electronic Filing]
+        grid.DataSource = Query("SELECT Id, FormType, RecipientCopy, PaperFiling,
+                                        ElectronicFiling
                                    FROM FilingDeadlines
                                   WHERE SoftwareVersion = @version OR (@version = '1' AND SoftwareVersion = '12')
                                   ORDER BY Id", New SQLiteParameter("@version", softwareVersion))
