@@ -20,7 +20,7 @@ Public Class DeadLines
     End Sub
 
     Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub DeadLines_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -197,8 +197,8 @@ Public Class UpgradeVersion
         End If
     End Sub
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' The menus are reset and registration is shown after this dialog is disposed.
-        Me.Dispose()
+        ' The menus are reset and registration is shown after this dialog is closed.
+        Me.Close()
         ResetEfileMenu()
         Dim f As New FrmRegistration
         f.ShowDialog()
