@@ -80,7 +80,7 @@ Public Class EfileReport
     End Sub
 
     Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click
-        Dispose()
+        Close()
     End Sub
 
     Private Sub EfileReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load

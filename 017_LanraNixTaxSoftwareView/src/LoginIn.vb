@@ -187,6 +187,7 @@ Public Class LoginIn
                             ' Runs before the dialog is hidden and before any destination opens.
                             _currMdiHostVm.CheckEfileInfoExist()
                             Me.Hide()
+                            DialogResult = DialogResult.OK ' Mono keeps a hidden modal dialog's loop running
                             ' MenuTitle comes from the constructor. The landing-page services are
                             ' EfileProgress: filings/inprogress, EfiledStatus: filings/filed,
                             ' EfileSite: dashboard and EfileSettings: account/user.
