@@ -55,4 +55,12 @@ Partial Friend Class DataList
         If irsForm IsNot Nothing Then irsForm.SetViewModel(_selectedRecipientId, CurrentFilerId, trans)
     End Sub
 
+    ''' <summary>
+    ''' Mono raises CellClick before it selects the clicked row, and the click handlers read the
+    ''' selected row: selecting it on mouse-down hands them the row the user clicked.
+    ''' </summary>
+    Private Sub RecipientGrid_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgvRecipFormsNotReadyForFiling.CellMouseDown, dgvRecipFormsReadyForFiling.CellMouseDown
+        If e.RowIndex >= 0 AndAlso e.Button = MouseButtons.Left Then CType(sender, DataGridView).Rows(e.RowIndex).Selected = True
+    End Sub
+
 End Class

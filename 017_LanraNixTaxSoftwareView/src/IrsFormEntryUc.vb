@@ -300,8 +300,7 @@ Public Class IrsFormEntryUc(Of TVm As BaseIrsFormVm)
             If TypeOf box.Value Is CheckBox Then
                 value = DirectCast(box.Value, CheckBox).Checked
             ElseIf IsAmount(box.Key) Then
-                Dim amount = ValidationList.CheckAmtField(box.Value.Text)
-                value = If(amount.HasValue, amount.Value.ToString(CultureInfo.InvariantCulture), String.Empty)
+                value = ValidationList.CheckAmtField(box.Value.Text)
             ElseIf String.Equals(box.Key, "AccountNumber", StringComparison.OrdinalIgnoreCase) Then
                 value = box.Value.Text.ToUpper()
             Else

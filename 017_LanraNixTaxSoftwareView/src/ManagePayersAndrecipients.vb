@@ -56,6 +56,8 @@ Friend Class ManagePayersAndRecipients
 
         End If
 
+        ' The payer list is read again, so a payer just added or changed shows.
+        Rebind()
 
     End Sub
 

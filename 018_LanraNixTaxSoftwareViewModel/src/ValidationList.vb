@@ -3,8 +3,16 @@ Imports System.Globalization
 ''' <summary>The amount boxes' parsing and formatting (a module: some screens call its members unqualified).</summary>
 Public Module ValidationList
 
-    ''' <summary>The amount typed ("$1,234.50", "(12.5)" for a negative); Nothing when blank or no number.</summary>
-    Public Function CheckAmtField(text As String) As Decimal?
+    ''' <summary>
+    ''' The amount typed ("$1,234.50", "(12.5)" for a negative) as plain text ("-12.5"), for the
+    ''' screens' text amount properties; "" when blank or no number.
+    ''' </summary>
+    Public Function CheckAmtField(text As String) As String
+        Dim value = ParseAmount(text)
+        Return If(value.HasValue, value.Value.ToString(CultureInfo.InvariantCulture), String.Empty)
+    End Function
+
+    Private Function ParseAmount(text As String) As Decimal?
         Dim value As Decimal
         Dim clean = If(text, String.Empty).Replace("$", "").Replace(",", "").Trim()
         Dim negative = clean.StartsWith("(") AndAlso clean.EndsWith(")")
@@ -18,7 +26,7 @@ Public Module ValidationList
     ''' allowNegative; text that is no amount gives "".
     ''' </summary>
     Public Function FormatNumber(text As String, Optional allowNegative As Boolean = False) As String
-        Dim value = CheckAmtField(text)
+        Dim value = ParseAmount(text)
         If Not value.HasValue Then Return String.Empty
         If Not allowNegative Then value = Math.Abs(value.Value)
         Return value.Value.ToString("#,##0.00", CultureInfo.InvariantCulture)
@@ -26,7 +34,7 @@ Public Module ValidationList
 
     ''' <summary>True when the text is an amount that fits a 1099-B box (12 digits before the point).</summary>
     Public Function IsValid1099BAmount(text As String) As Boolean
-        Dim value = CheckAmtField(text)
+        Dim value = ParseAmount(text)
         Return value.HasValue AndAlso Math.Abs(value.Value) < 1000000000000D
     End Function
 End Module

@@ -144,8 +144,8 @@ Public Class ViewModelTests
 
     <Fact>
     Public Sub AmountsAreParsedAndFormatted()
-        Assert.Equal(-1234.5D, ValidationList.CheckAmtField("($1,234.50)").Value)
-        Assert.Null(ValidationList.CheckAmtField("abc"))
+        Assert.Equal("-1234.50", ValidationList.CheckAmtField("($1,234.50)"))
+        Assert.Equal("", ValidationList.CheckAmtField("abc"))
         Assert.Equal("1,234.50", ValidationList.FormatNumber("-1234.5", False))
         Assert.Equal("-1,234.50", ValidationList.FormatNumber("(1234.5)", True))
         Assert.False(ValidationList.IsValid1099BAmount("1000000000000"))
