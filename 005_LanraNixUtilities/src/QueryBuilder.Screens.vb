@@ -5,8 +5,8 @@
 Partial Public Class QueryBuilder
 
     Public Const StrDataEditedNew As String = "This recipient already has a {0} form ready for filing." & vbCrLf &
-        "Do you want to open it (Yes), start a new form for this recipient (No), or cancel?"
-    Public Const StrDataEditedUpdate As String = "The form has unsaved changes. Do you want to leave without saving them?"
+        "Do you want to start a new form for this recipient (Yes), start a blank form (No), or cancel?"
+    Public Const StrDataEditedUpdate As String = "The form has unsaved changes. Do you want to stay on it to save them?"
 
     ''' <summary>The preparer row, with the e-file site of its product key.</summary>
     Public Shared Function GetPreparer() As String

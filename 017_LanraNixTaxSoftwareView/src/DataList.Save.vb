@@ -23,10 +23,15 @@ Partial Friend Class DataList
         If messages.Count > 0 Then
             MsgBox(String.Join(vbCrLf, messages.Values), MsgBoxStyle.Information, Text)
         End If
-        If Not irsForm.Changes() AndAlso Not _listOfSpecialIrsForms.Contains(SelectedIrsForm) Then
+        If Not irsForm.Changes() AndAlso Not IsSummaryForm() Then
             CollectingRecipients()
         End If
     End Sub
+
+    ''' <summary>The transmittal forms: the special forms but 1095-C, which is a recipient's form.</summary>
+    Private Function IsSummaryForm() As Boolean
+        Return _listOfSpecialIrsForms.Contains(SelectedIrsForm) AndAlso SelectedIrsForm <> LanraNix.TaxSoftware.Enums.IrsFormType.Form1095C
+    End Function
 
     ''' <summary>
     ''' Opens the saved form of the clicked row: column 0 holds the recipient id and column 5 the
@@ -34,7 +39,7 @@ Partial Friend Class DataList
     ''' </summary>
     Private Sub dgvRecipFormsReadyForFiling_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvRecipFormsReadyForFiling.CellClick
         If SelectedFiler Is Nothing OrElse SelectedFiler.Id = 0 OrElse e.RowIndex < 0 Then Exit Sub
-        If _listOfSpecialIrsForms.Contains(SelectedIrsForm) Then Exit Sub
+        If IsSummaryForm() Then Exit Sub
         ' As in the other grid, a prompt answered 6 keeps the form that is open.
         If UnsavedPopup() = 6 Then Exit Sub
 

@@ -35,7 +35,23 @@ Public Class IrsForm1095CVm
             "Is32Nov;Is32Dec;L33_Dob;Is33AllMonths;Is33Jan;Is33Feb;Is33Mar;Is33April;Is33May;Is33June;" &
             "Is33July;Is33Aug;Is33Sep;Is33Oct;Is33Nov;Is33Dec;L34_Dob;Is34AllMonths;Is34Jan;Is34Feb;" &
             "Is34Mar;Is34April;Is34May;Is34June;Is34July;Is34Aug;Is34Sep;Is34Oct;Is34Nov;Is34Dec;" &
-            "IsCOVERAGE;")
+            "IsCOVERAGE;" &
+            "CoverageAllMonths;CoverageJan;CoverageFeb;CoverageMar;CoverageApril;CoverageMay;" &
+            "CoverageJune;CoverageJuly;CoverageAug;CoverageSep;CoverageOct;CoverageNov;CoverageDec;" &
+            "Section4980hAllMonths;Section4980hJan;Section4980hFeb;Section4980hMar;Section4980hApril;" &
+            "Section4980hMay;Section4980hJune;Section4980hJuly;Section4980hAug;Section4980hSep;" &
+            "Section4980hOct;Section4980hNov;Section4980hDec;L17_FirstName;L17_MI;L17_LastName;" &
+            "L17_Suffix;L17_TIN;L18_FirstName;L18_MI;L18_LastName;L18_Suffix;L18_TIN;L19_FirstName;" &
+            "L19_MI;L19_LastName;L19_Suffix;L19_TIN;L20_FirstName;L20_MI;L20_LastName;L20_Suffix;" &
+            "L20_TIN;L21_FirstName;L21_MI;L21_LastName;L21_Suffix;L21_TIN;L22_FirstName;L22_MI;" &
+            "L22_LastName;L22_Suffix;L22_TIN;L23_FirstName;L23_MI;L23_LastName;L23_Suffix;L23_TIN;" &
+            "L24_FirstName;L24_MI;L24_LastName;L24_Suffix;L24_TIN;L25_FirstName;L25_MI;L25_LastName;" &
+            "L25_Suffix;L25_TIN;L26_FirstName;L26_MI;L26_LastName;L26_Suffix;L26_TIN;L27_FirstName;" &
+            "L27_MI;L27_LastName;L27_Suffix;L27_TIN;L28_FirstName;L28_MI;L28_LastName;L28_Suffix;" &
+            "L28_TIN;L29_FirstName;L29_MI;L29_LastName;L29_Suffix;L29_TIN;L30_FirstName;L30_MI;" &
+            "L30_LastName;L30_Suffix;L30_TIN;L31_FirstName;L31_MI;L31_LastName;L31_Suffix;L31_TIN;" &
+            "L32_FirstName;L32_MI;L32_LastName;L32_Suffix;L32_TIN;L33_FirstName;L33_MI;L33_LastName;" &
+            "L33_Suffix;L33_TIN;L34_FirstName;L34_MI;L34_LastName;L34_Suffix;L34_TIN;")
     End Sub
 
     Public Property StartMonth As String
@@ -305,5 +321,121 @@ Public Class IrsForm1095CVm
     Public Property Is34Nov As Boolean
     Public Property Is34Dec As Boolean
     Public Property IsCOVERAGE As Boolean
+    Public Property CoverageAllMonths As String
+    Public Property CoverageJan As String
+    Public Property CoverageFeb As String
+    Public Property CoverageMar As String
+    Public Property CoverageApril As String
+    Public Property CoverageMay As String
+    Public Property CoverageJune As String
+    Public Property CoverageJuly As String
+    Public Property CoverageAug As String
+    Public Property CoverageSep As String
+    Public Property CoverageOct As String
+    Public Property CoverageNov As String
+    Public Property CoverageDec As String
+    Public Property Section4980hAllMonths As String
+    Public Property Section4980hJan As String
+    Public Property Section4980hFeb As String
+    Public Property Section4980hMar As String
+    Public Property Section4980hApril As String
+    Public Property Section4980hMay As String
+    Public Property Section4980hJune As String
+    Public Property Section4980hJuly As String
+    Public Property Section4980hAug As String
+    Public Property Section4980hSep As String
+    Public Property Section4980hOct As String
+    Public Property Section4980hNov As String
+    Public Property Section4980hDec As String
+    Public Property L17_FirstName As String
+    Public Property L17_MI As String
+    Public Property L17_LastName As String
+    Public Property L17_Suffix As String
+    Public Property L17_TIN As String
+    Public Property L18_FirstName As String
+    Public Property L18_MI As String
+    Public Property L18_LastName As String
+    Public Property L18_Suffix As String
+    Public Property L18_TIN As String
+    Public Property L19_FirstName As String
+    Public Property L19_MI As String
+    Public Property L19_LastName As String
+    Public Property L19_Suffix As String
+    Public Property L19_TIN As String
+    Public Property L20_FirstName As String
+    Public Property L20_MI As String
+    Public Property L20_LastName As String
+    Public Property L20_Suffix As String
+    Public Property L20_TIN As String
+    Public Property L21_FirstName As String
+    Public Property L21_MI As String
+    Public Property L21_LastName As String
+    Public Property L21_Suffix As String
+    Public Property L21_TIN As String
+    Public Property L22_FirstName As String
+    Public Property L22_MI As String
+    Public Property L22_LastName As String
+    Public Property L22_Suffix As String
+    Public Property L22_TIN As String
+    Public Property L23_FirstName As String
+    Public Property L23_MI As String
+    Public Property L23_LastName As String
+    Public Property L23_Suffix As String
+    Public Property L23_TIN As String
+    Public Property L24_FirstName As String
+    Public Property L24_MI As String
+    Public Property L24_LastName As String
+    Public Property L24_Suffix As String
+    Public Property L24_TIN As String
+    Public Property L25_FirstName As String
+    Public Property L25_MI As String
+    Public Property L25_LastName As String
+    Public Property L25_Suffix As String
+    Public Property L25_TIN As String
+    Public Property L26_FirstName As String
+    Public Property L26_MI As String
+    Public Property L26_LastName As String
+    Public Property L26_Suffix As String
+    Public Property L26_TIN As String
+    Public Property L27_FirstName As String
+    Public Property L27_MI As String
+    Public Property L27_LastName As String
+    Public Property L27_Suffix As String
+    Public Property L27_TIN As String
+    Public Property L28_FirstName As String
+    Public Property L28_MI As String
+    Public Property L28_LastName As String
+    Public Property L28_Suffix As String
+    Public Property L28_TIN As String
+    Public Property L29_FirstName As String
+    Public Property L29_MI As String
+    Public Property L29_LastName As String
+    Public Property L29_Suffix As String
+    Public Property L29_TIN As String
+    Public Property L30_FirstName As String
+    Public Property L30_MI As String
+    Public Property L30_LastName As String
+    Public Property L30_Suffix As String
+    Public Property L30_TIN As String
+    Public Property L31_FirstName As String
+    Public Property L31_MI As String
+    Public Property L31_LastName As String
+    Public Property L31_Suffix As String
+    Public Property L31_TIN As String
+    Public Property L32_FirstName As String
+    Public Property L32_MI As String
+    Public Property L32_LastName As String
+    Public Property L32_Suffix As String
+    Public Property L32_TIN As String
+    Public Property L33_FirstName As String
+    Public Property L33_MI As String
+    Public Property L33_LastName As String
+    Public Property L33_Suffix As String
+    Public Property L33_TIN As String
+    Public Property L34_FirstName As String
+    Public Property L34_MI As String
+    Public Property L34_LastName As String
+    Public Property L34_Suffix As String
+    Public Property L34_TIN As String
 
 End Class
