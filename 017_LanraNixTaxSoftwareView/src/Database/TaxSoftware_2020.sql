@@ -1187,6 +1187,7 @@ CREATE TABLE IrsFormData1098t (
     IsSolicitedTIN BIT,
     RecipientIrsFormDataId INTEGER);
 CREATE TABLE IrsFormData1099Div (
+    Id INTEGER PRIMARY KEY AUTOINCREMENT NOT NULL,
     RecipientId INTEGER,
     IrsForm1096Id INTEGER,
     RecipientIrsFormDataId INTEGER,
@@ -1223,6 +1224,7 @@ CREATE TABLE IrsFormData1099Div (
     IsEFile BIT NOT NULL DEFAULT 0,
     IsFinished BIT NOT NULL DEFAULT 0);
 CREATE TABLE IrsFormData1099G (
+    Id INTEGER PRIMARY KEY AUTOINCREMENT NOT NULL,
     RecipientId INTEGER,
     RecipientIrsFormDataId INT,
     IrsForm1096Id INT,

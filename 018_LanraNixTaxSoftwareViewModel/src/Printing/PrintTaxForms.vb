@@ -17,7 +17,7 @@ Public Class PrintTaxForms
     Public ReadOnly Property SelectAllPayeesToPrint As String = " recipient(s) selected to print"
     Public ReadOnly Property SelectAllPrintedRecipients As String = " printed recipient(s) selected"
     Public ReadOnly Property SelectPayeesToPrint As String = " recipient(s) selected"
-    Public ReadOnly Property SearchRecipient As String = "Search Recipient"
+    Public ReadOnly Property SearchRecipient As String = "Search for Recipient"
     Public ReadOnly Property HasToSelectRecipientsToView As String = "Please select the recipient(s) to view."
     Public ReadOnly Property HasToSelectAcaEmployeesToView As String = "Please select the employee(s) to view."
     Public ReadOnly Property HasToSelectRecipientsToPrint As String = "Please select the recipient(s) to print."
