@@ -418,13 +418,13 @@ Public Class EfileForms
             Exit Sub
         End If
 
-        If cboForm.SelectedItem Is Nothing Then
+        If cboForm.SelectedItem Is Nothing AndAlso Not Me.Text.Contains("Export") Then
             MsgBox("Please select a tax form type.", MsgBoxStyle.Exclamation, "Efile My Forms")
             Exit Sub
         End If
         ' Clears the view model's tables for this form type before the selected rows are gathered
         ' again.
-        Vm.ResetDataTable(cboForm.SelectedItem.ToString)
+        Vm.ResetDataTable(CStr(cboForm.SelectedItem))
         Vm.BaseUrl = BaseUrl
         Vm.PartnerSite = PartnerSite
         Dim form As New EfileProgress(Vm, Me)

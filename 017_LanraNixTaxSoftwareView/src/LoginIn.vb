@@ -331,6 +331,8 @@ Public Class LoginIn
                                         objEfile.RecipientsEfiled.Location = New Point(268, 178)
                                         objEfile.RecipientsEfiled.Size = New Size(243, 214)
                                         objEfile.btnEfile.Text = "Export"
+                                        EfileForms.PartnerSite = apiSite
+                                        EfileForms.BaseUrl = clientSite
 
 
                                         ' This runs after the export captions, so for
@@ -382,8 +384,8 @@ Public Class LoginIn
                                             objEfile.labRecipentOrPayers.Text = "Employees"
                                             objEfile.labRecipentsOrPayers.Text = "Employees"
                                         End If
-                                        ' Only this branch hands apiSite and clientSite to
-                                        ' EfileForms.
+                                        ' This branch and the export hand apiSite and
+                                        ' clientSite to EfileForms.
                                         EfileForms.PartnerSite = apiSite
                                         EfileForms.BaseUrl = clientSite
                                         objEfile.MdiParent = _host

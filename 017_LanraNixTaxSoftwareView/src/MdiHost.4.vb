@@ -174,6 +174,10 @@ Partial Class MdiHost
 
             CheckEfileAvailable()
             CurrMdiHostVm.DefaultPrinter = GetDefaultPrinterName()
+            ' The offer to export payers and recipients stands until it is taken or refused.
+            If CurrMdiHostVm.IsEfileAvailable AndAlso New ViewModel.OptionToEfileVm().IsOffered() Then
+                Call New OptionToEfile With {.CurrMdiHostVm = CurrMdiHostVm}.ShowDialog()
+            End If
 
             CurrMdiHostVm.BInitial = False
         Catch ex As Exception

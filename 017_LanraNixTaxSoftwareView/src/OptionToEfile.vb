@@ -27,6 +27,7 @@ Public Class OptionToEfile
         End If
 
         Me.Hide()
+        DialogResult = DialogResult.OK ' Mono keeps a hidden modal dialog's loop running
 
         ' Every open MDI child is closed before the export starts.
         For Each thisForm In My.Forms.MdiHost.MdiChildren

@@ -5,7 +5,7 @@ Imports LanraNix.Utilities
 ''' <summary>
 ''' The data of the report window (ReportContainer): LoadReport reads the rows of the chosen report
 ''' into the shared Dt ("Table1") and, for the master list and the 1095-B, Dt2 ("Table2"). The TINs
-''' stay encrypted as stored; the window decrypts them.
+''' stay encrypted as stored and the window decrypts them, but for the e-file list, which the window leaves as it is.
 ''' </summary>
 Public Class ReportContainerVm
     Inherits BaseVm
@@ -48,7 +48,7 @@ Public Class ReportContainerVm
                 Dt = Query("SELECT * FROM vwExcelErrors WHERE Id IN (SELECT Id FROM ErrorExcel WHERE FilerId = @FilerId) AND FileType = @FileType ORDER BY Id",
                            filer, New SQLiteParameter("@FileType", StrTaxForm))
             Case "Efile"
-                Dt = Query(QueryBuilder.GetEmployeeEfileByFilter(StrTaxForm, CInt(Val(StrWhere))))
+                Dt = New EfileReportVm().GetEmployeeEfileByFilter(StrTaxForm, CInt(Val(StrWhere)).ToString())
             Case "Export"
                 Dt = Query(QueryBuilder.GetExportedRecipientList(CInt(Val(StrWhere))))
         End Select
