@@ -664,10 +664,10 @@ Friend Class ExcelImport
     End Sub
 
     ''' <summary>
-    ''' After this form is disposed, the host reloads its data so imported records show elsewhere.
+    ''' After this form is closed, the host reloads its data so imported records show elsewhere.
     ''' </summary>
     Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click
-        MyBase.Dispose()
+        MyBase.Close()
         _currMdiHostVm.GetData()
     End Sub
 

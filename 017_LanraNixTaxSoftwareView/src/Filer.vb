@@ -521,7 +521,7 @@ Friend Class Filer
     Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
         _vm.Reload = 0
 
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Function SaveData() As Dictionary(Of String, String)
@@ -834,8 +834,11 @@ Friend Class Filer
             Cursor = Cursors.Default
         End If
 
-        ' This runs whatever the answer, so choosing No also closes the window.
-        Me.Dispose()
+        ' This runs whatever the answer, so choosing No also closes the window. Closing resets
+        ' Reload on a clean record, so the value set above is put back.
+        Dim reload As Integer = _vm.Reload
+        Me.Close()
+        _vm.Reload = reload
     End Sub
 
     Private Sub txtTaxId_Leave(sender As System.Object, e As System.EventArgs) Handles txtTaxId.Leave

@@ -358,6 +358,7 @@ Partial Class ManagePayersAndRecipients
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "Manage Payers and Recipients"
+        Me.MdiParent = MdiHost
         CType(Me.dgvFiler, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.FileSystemWatcher1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)

@@ -38,7 +38,7 @@ Partial Friend Class PayeesErr
 
     Private Sub cmdClose_Click(eventSender As System.Object, eventArgs As System.EventArgs) Handles cmdClose.Click
 
-        Dispose()
+        Close()
 
     End Sub
 

@@ -57,7 +57,7 @@ Public Class StateId
     End Sub
 
     Private Sub btClose_Click(sender As Object, e As EventArgs) Handles btClose.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub BtSave_Click(sender As Object, e As EventArgs) Handles BtSave.Click
