@@ -49,7 +49,7 @@ Friend Class AboutSoftware
     End Sub
 
     Private Sub cmdClose_Click(sender As System.Object, e As System.EventArgs) Handles cmdClose.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub PicLogo_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PicLogo.MouseUp
@@ -60,7 +60,7 @@ Friend Class AboutSoftware
                 frmUpgrade.ShowDialog()
                 ' The About form closes once the upgrade dialog returns, whatever the user did
                 ' there.
-                Me.Dispose()
+                Me.Close()
             End If
         End If
     End Sub

@@ -62,8 +62,8 @@ Friend Class BackupRestore
             If sErrStr <> String.Empty Then
                 MsgBox(sErrStr, MsgBoxStyle.Information, "Backup Database")
                 'If the Vm.BExit property is set when calling this form, then backup must be done before exit
-                Me.Dispose()
-                ' The form is disposed first; when BExit is set, the whole application then ends.
+                Me.Close()
+                ' The form is closed first; when BExit is set, the whole application then ends.
                 If Vm.BExit Then Windows.Forms.Application.Exit()
             End If
         Catch ex As Exception
@@ -116,6 +116,7 @@ Friend Class BackupRestore
                     If retStr <> String.Empty Then
                         MsgBox("Database of " & Vm.SoftwareName & " has been restored." & Chr(13) & Chr(10) & "The software will now close.", MsgBoxStyle.Information, "Restore Database")
                         MdiHost.Dispose()
+                        End ' Mono keeps its message loops running once the main window is disposed
                     End If
                 End If
 

@@ -12,7 +12,7 @@ Friend Class Instructions
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
 
-        Dispose()
+        Close()
     End Sub
 
     ''' <summary>

@@ -107,9 +107,12 @@ Partial Friend Class MdiHost
         Try
             ' Each uninstall starts msiexec and does not wait for it, so these can still be
             ' running while the rest of this routine continues.
-            UninstallOldUpdater()
-            UninstallOldTFPUpdater()
-            UninstallOldACAUpdater()
+            Try
+                UninstallOldUpdater()
+                UninstallOldTFPUpdater()
+                UninstallOldACAUpdater()
+            Catch ex As System.ComponentModel.Win32Exception ' msiexec is Windows-only; the check goes on without it
+            End Try
             Timer.Enabled = True
             Timer.Interval = CInt(_interval)
             Dim updateFile = CheckUpdaterOnStart()

@@ -12,7 +12,7 @@ Public Class OptionToEfile
 
     Private Sub btnLater_Click(sender As Object, e As EventArgs) Handles btnLater.Click
         ' Records nothing, unlike btnNo_Click, which stores the refusal.
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
@@ -76,7 +76,7 @@ Public Class OptionToEfile
     Private Sub btnNo_Click(sender As Object, e As EventArgs) Handles btnNo.Click
         ' The choice is stored before the form is disposed.
         Vm.UpdateOptionToEfile("Denied")
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub OptionToEfile_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -64,7 +64,7 @@ L0:
         Dim BLL = New RolloverDataVm()
         ' Close passes "No" and OK passes an empty string for the same prior-year path.
         BLL.UpdatePriorYearImportWhenExit(Me.txtPath.Text, "No")
-        Dispose()
+        Close()
 
     End Sub
 
@@ -79,7 +79,7 @@ L0:
             Dim RegistrationForm As New FrmRegistration()
             RegistrationForm.ShowDialog()
         End If
-        Dispose()
+        Close()
     End Sub
 
     Private Sub cmdOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOpen.Click

@@ -9,7 +9,8 @@ Public Class BaseVm
     Public Shared Property SoftwareTaxYear As String = "2020"
     Public Shared Property BRollover As Boolean
     Public Shared Property UpdateFolderPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "TaxSoftware_2020", "Update")
-    Public Shared Property TempFolderPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "TaxSoftware_2020", "Temp")
+    ''' <summary>Made at first use; ends with a separator, as its callers append file names to it.</summary>
+    Public Shared Property TempFolderPath As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "TaxSoftware_2020", "Temp")).FullName & IO.Path.DirectorySeparatorChar
     ''' <summary>The edition, read from the Setting row by MdiHostVm.GetApplicationSettings.</summary>
     Public Shared Property SoftwareVersion As ApplicationPermissionEnum = ApplicationPermissionEnum.NotSet
 
