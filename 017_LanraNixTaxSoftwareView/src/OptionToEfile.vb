@@ -74,7 +74,7 @@ Public Class OptionToEfile
     End Sub
 
     Private Sub btnNo_Click(sender As Object, e As EventArgs) Handles btnNo.Click
-        ' The choice is stored before the form is disposed.
+        ' The choice is stored before the form is closed.
         Vm.UpdateOptionToEfile("Denied")
         Me.Close()
     End Sub
