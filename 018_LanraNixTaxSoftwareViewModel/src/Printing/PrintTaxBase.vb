@@ -160,7 +160,7 @@ Public MustInherit Class PrintTaxBase(Of TSelf)
     End Sub
 
     Public Function RecipientList(table As String, filerId As Integer, isCorrected As Boolean?, method As Integer, Optional filterColumn As String = Nothing, Optional filterValue As Object = Nothing) As DataTable
-        Dim sql = "SELECT f.RecipientId, f.IsPrinted, e.TaxId, e.EntityName1, e.PersNameFirst AS FirstName, e.PersNameLast AS LastName, e.PersNameMiddle, e.PersNameSuffix, " &
+        Dim sql = "SELECT f.RecipientId, f.IsPrinted, e.TaxId, e.EntityName1, e.PersNameFirst AS FirstName, e.PersNameLast AS LastName, e.PersNameFirst, e.PersNameLast, e.PersNameMiddle, e.PersNameSuffix, " &
                   "(SELECT COUNT(*) FROM " & table & " g WHERE g.RecipientId = f.RecipientId AND g.Id <= f.Id) AS Seq " &
                   "FROM " & table & " f JOIN Recipient r ON r.Id = f.RecipientId JOIN BusinessEntity e ON e.Id = r.RecipientEntityId WHERE r.FilerId = @FilerId"
         Dim parameters As New List(Of SQLiteParameter) From {New SQLiteParameter("@FilerId", filerId)}
