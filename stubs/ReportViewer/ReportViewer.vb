@@ -102,7 +102,11 @@ Public Class ReportViewer
                         End If
                         For i = 0 To columns.Count - 1
                             Dim text = If(rowIndex < 0, columns(i).HeaderText, Convert.ToString(grid.Rows(rowIndex).Cells(columns(i).Index).FormattedValue))
-                            e.Graphics.DrawString(text, Font, Brushes.Black, New RectangleF(e.MarginBounds.Left + i * width, y, width, lineHeight))
+                            ' Cut to the column: Mono's printing drops clipped text, so it is drawn unclipped.
+                            While text.Length > 1 AndAlso e.Graphics.MeasureString(text, Font).Width > width
+                                text = text.Substring(0, text.Length - 1)
+                            End While
+                            e.Graphics.DrawString(text, Font, Brushes.Black, New RectangleF(e.MarginBounds.Left + i * width, y, width, lineHeight), New StringFormat(StringFormatFlags.NoClip Or StringFormatFlags.NoWrap))
                         Next
                         y += lineHeight
                         rowIndex += 1

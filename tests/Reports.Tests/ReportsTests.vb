@@ -96,7 +96,7 @@ Public Class ReportsTests
         Assert.Equal({"All Payers", "Alpha Payer", "Beta Payer", "Gamma Payer"}, Texts(box))
         vm.RecipientList("1", box, "1099-MISC")
         Assert.Equal({"All Recipients", "Ann Lee", "Bob Ray"}, Texts(box))
-        Assert.Equal(0L, box.SelectedValue)
+        Assert.Equal(0, box.SelectedValue)
         vm.RecipientList("2", box, "1099-MISC")
         Assert.Equal({"All Recipients", "Cy Dot Co"}, Texts(box))
         vm.RecipientList("3", box, "1099-MISC")

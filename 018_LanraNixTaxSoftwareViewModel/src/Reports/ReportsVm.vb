@@ -72,19 +72,21 @@ Public Class ReportsVm
         Return ReportContainerVm.Query(sql & " ORDER BY Name, Filer.Id")
     End Function
 
-    ''' <summary>Binds the box to the list, the entry first, showing Name and giving Id.</summary>
+    ''' <summary>
+    ''' Binds the box to the list, the entry first, showing Name and giving Id as an Integer, the
+    ''' type the Reports window sets SelectedValue with when nothing is chosen.
+    ''' </summary>
     Private Shared Sub Bind(box As ComboBox, list As DataTable, entry As String)
-        If list.Columns.Count = 0 Then
-            list.Columns.Add("Id", GetType(Long))
-            list.Columns.Add("Name", GetType(String))
-        End If
-        Dim first = list.NewRow()
-        first("Id") = 0
-        first("Name") = entry
-        list.Rows.InsertAt(first, 0)
+        Dim items As New DataTable
+        items.Columns.Add("Id", GetType(Integer))
+        items.Columns.Add("Name", GetType(String))
+        items.Rows.Add(0, entry)
+        For Each row As DataRow In list.Rows
+            items.Rows.Add(CInt(row("Id")), row("Name"))
+        Next
         box.DataSource = Nothing
         box.DisplayMember = "Name"
         box.ValueMember = "Id"
-        box.DataSource = list
+        box.DataSource = items
     End Sub
 End Class
