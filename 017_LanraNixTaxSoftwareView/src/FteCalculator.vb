@@ -120,7 +120,7 @@ Friend Class FteCalculator
   End Sub
 
   Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClose.Click
-    Me.Dispose()
+    Me.Close()
   End Sub
 
 End Class

@@ -49,7 +49,7 @@ Public Class IrsForm1096Vm
 
     ''' <summary>
     ''' Recomputes the totals of taxForm from the saved forms and stores them, with the contact,
-    ''' as the payer's pending (FILING 'P') 1096 of that type.
+    ''' as the payer's pending (FILING 'P') 1096 of that type; the contact also becomes the payer's, which the form shows.
     ''' </summary>
     Public Overloads Function UpdateTaxData(taxForm As String) As Dictionary(Of String, String)
         Dim result As New Dictionary(Of String, String)
@@ -72,6 +72,7 @@ Public Class IrsForm1096Vm
                     New SQLiteParameter("@Contact", values("yP_CONTACT")), New SQLiteParameter("@Phone", values("yP_PHONE")),
                     New SQLiteParameter("@Fax", values("yP_FAX")), New SQLiteParameter("@Email", values("yP_EMAIL")),
                     New SQLiteParameter("@FilerId", CurrFilerId))
+            SaveFilerContact(CurrFilerId, ContactName, ContactNum, ContactFaxNum, ContactEmail)
         Catch ex As Exception
             result.Add("Database", ex.Message)
         End Try

@@ -124,6 +124,9 @@ Public Class IrsFormW3CVm
         Dim stateFilter = If(String.IsNullOrEmpty(stateCorrect) OrElse stateCorrect = "X", "",
             " AND ((c.StateCode1Correct = @State AND IfNull(c.StateCode1Reported, '') = @Reported) OR (c.StateCode2Correct = @State AND IfNull(c.StateCode2Reported, '') = @Reported))")
         Dim sums = String.Join(", ", Pairs.Split(","c).SelectMany(Function(p) {"SUM(c." & p & "Reported) AS " & p & "Reported", "SUM(c." & p & "Correct) AS " & p & "Correct"}))
+        ' Deferred compensation (W-3C box 12a): the box 12 amounts whose codes count as deferred.
+        Dim deferred = Function(side As String) String.Join(" + ", "ABCD".Select(Function(l) "SUM(CASE WHEN c." & side & "Code" & l & " IN " & IrsFormW3Vm.Deferred & " THEN IfNull(c." & side & "Amt" & l & ", 0) ELSE 0 END)"))
+        sums &= ", " & deferred("Reported") & " AS DeferredCompReported, " & deferred("Correct") & " AS DeferredCompCorrect"
         DtTax = Query("SELECT @FilerId AS FilerId, COUNT(1) AS TotalFormCount, " & sums & W2cWhere(filing) & stateFilter,
                       New SQLiteParameter("@FilerId", filerId), New SQLiteParameter("@Year", year),
                       New SQLiteParameter("@State", If(stateCorrect, "")), New SQLiteParameter("@Reported", If(stateReported, "")))

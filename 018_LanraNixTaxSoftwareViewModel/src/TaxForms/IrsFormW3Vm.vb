@@ -13,7 +13,7 @@ Public Class IrsFormW3Vm
             "SumAllocatedTips=AllocatedTips;ControlNo;SumDeferred=DeferredCompensation;" &
             "SumDependentCareBenefits=DependentCareBenefits;Establishment;EmployerFaxNum=FaxNum;" &
             "SumFedIncomeTWH=FedTax;AmtThirdPartyIncomeTax=IncomeBySickPay;" &
-            "ThirdPartySickPay=IsThirdPartySickPay;SumLocalTax=LocalIncome;SumLocalWages=LocalWages;" &
+            "IsSickPay=IsThirdPartySickPay;SumLocalTax=LocalIncome;SumLocalWages=LocalWages;" &
             "SumMedicareTWH=MedicareTax;SumMedicareWagesTips=MedicareWagesTips;" &
             "SumNonqualifiedPlans=NonqualifiedPlans;OfficeOnly;OtherEIN;SumSSTWH=SsTax;SumSSTips=SsTips;" &
             "SumSSWages=SsWages;StateCode;SumStateTax=StateIncome;SumStateWages=StateWages;" &
@@ -72,7 +72,7 @@ Public Class IrsFormW3Vm
     End Sub
 
     ''' <summary>Boxes 12 codes that count as deferred compensation (W-3 box 12a).</summary>
-    Private Const Deferred As String = "('D','E','F','G','H','S','Y','AA','BB','EE')"
+    Friend Const Deferred As String = "('D','E','F','G','H','S','Y','AA','BB','EE')"
 
     Private Shared Function W2Where(filing As Integer) As String
         Return " FROM Recipient r INNER JOIN IrsFormDataW2 w ON w.RecipientId = r.Id WHERE r.FilerId = @FilerId AND w.IsFinished = 1" & FilingFilter(filing, "w")
@@ -86,7 +86,7 @@ Public Class IrsFormW3Vm
         CurrFilerId = filerId
         Dim stateFilter = If(String.IsNullOrEmpty(stateCode), "", " AND (w.StateCode1 = @State OR w.StateCode2 = @State)")
         Dim amt = Function(col As String) "SUM(CASE WHEN w.Code" & col & " IN " & Deferred & " THEN IfNull(w.Amt" & col & ", 0) ELSE 0 END)"
-        DtTax = Query("SELECT t.*, w3.ControlNo, w3.Establishment, w3.OtherEIN, w3.OfficeOnly, w3.EmployerFaxNum, w3.ThirdPartySickPay, w3.IsSickPay, " &
+        DtTax = Query("SELECT t.*, w3.ControlNo, w3.Establishment, w3.OtherEIN, w3.OfficeOnly, w3.EmployerFaxNum, w3.ThirdPartySickPay, IfNull(w3.IsSickPay, 0) AS IsSickPay, " &
                       "w3.AmtThirdPartyIncomeTax, w3.is941, w3.isMilitary, w3.is943, w3.is944, w3.isCT1, w3.isHousehold, w3.isMedicare, " &
                       "w3.isNoneApply, w3.is501c, w3.isNon501c, w3.isStateLocal, w3.isFederal FROM (SELECT @FilerId AS FilerId, COUNT(1) AS W2Num, " &
                       "SUM(w.AmtWages) AS SumWages, SUM(w.AmtFedIncomeTWH) AS SumFedIncomeTWH, SUM(w.AmtSSWages) AS SumSSWages, " &
