@@ -8,6 +8,8 @@ Partial Class IrsForm1099OidUc
         SuspendLayout()
         Dim layout As New IrsFormLayout(Me)
         lblInstruction = layout.AddText(New Label, NameOf(lblInstruction), "Official 1099-OID IRS Instructions")
+        chkIsCorrected = layout.Add(New CheckBox, NameOf(chkIsCorrected), "Corrected")
+        chkIsVoid = layout.Add(New CheckBox, NameOf(chkIsVoid), "Void")
         txtFilerAddressCityStateZip = layout.Add(New TextBox, NameOf(txtFilerAddressCityStateZip), "Filer Address City State Zip")
         txtFilerAddressLine1 = layout.Add(New TextBox, NameOf(txtFilerAddressLine1), "Filer Address Line 1")
         txtFilerAddressLine2 = layout.Add(New TextBox, NameOf(txtFilerAddressLine2), "Filer Address Line 2")

@@ -269,6 +269,9 @@ Partial Class TaxPrint
         Else
             LabelPrintTfp()
         End If
+        ' The labels' prompts stand only in the edit texts: the chosen payer is shown again, so the
+        ' screen keeps it when it is activated again (under Mono after every dialog).
+        If cboPayer.SelectedIndex > 0 Then cboPayer.Text = cboPayer.GetItemText(cboPayer.SelectedItem) : txtCompList.Text = cboPayer.Text
 
         ' Show Copy IRS, employee and State n Local instead of Copy A, Copy B etc. wherever applicable
         If Me.Text.Contains("ACA") OrElse

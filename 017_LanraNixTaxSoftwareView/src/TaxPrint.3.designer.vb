@@ -2715,6 +2715,7 @@ Partial Friend Class TaxPrint
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "Tax Form Printing"
+        Me.MdiParent = MdiHost
         Me.fraCopy.ResumeLayout(False)
         Me.fraCopy.PerformLayout()
         Me.fraPage1094C.ResumeLayout(False)

@@ -317,8 +317,6 @@ Partial Friend Class TaxPrint
             CalculateTwip()
             SetupTaxPrintUi()
         End If
-        ' The list shows the chosen payer again after this handler, as Windows' edit box does.
-        If cboPayer.SelectedIndex > 0 Then cboPayer.Text = cboPayer.GetItemText(cboPayer.SelectedItem)
 
     End Sub
 

@@ -374,7 +374,7 @@ Public MustInherit Class BaseExcelImport
             If Not _recipientIds.TryGetValue(EncryptedTaxId(RecipientValues(row)), recipientId) Then Continue For
             Dim values = RowValues(row, table, types)
             values("RecipientId") = recipientId
-            values("ClientId") = Guid.NewGuid().ToString("N")
+            values("ClientId") = BaseIrsFormVm.NextClientId(table, recipientId)
             values("IsFinished") = True
             If types.ContainsKey("TaxYear") Then values("TaxYear") = CInt(Val(SoftwareTaxYear))
             SetFormValues(values)

@@ -230,7 +230,10 @@ Public MustInherit Class BaseIrsFormVm
             If ColumnType("TaxYear") IsNot Nothing Then values("TaxYear") = CInt(Val(SoftwareTaxYear))
             Dim isNew = String.IsNullOrEmpty(TransId)
             If isNew Then
-                TransId = Guid.NewGuid().ToString("N")
+                TransId = NextClientId(TableName, RecipientId)
+                ' A new form is neither printed nor e-filed; some tables give these flags no default.
+                If Not values.ContainsKey("IsPrinted") Then values("IsPrinted") = False
+                If Not values.ContainsKey("IsEFile") Then values("IsEFile") = False
             End If
             values("ClientId") = TransId
             KeepTableColumns(values)
@@ -249,6 +252,16 @@ Public MustInherit Class BaseIrsFormVm
             result.Add("Database", ex.Message)
         End Try
         Return result
+    End Function
+
+    ''' <summary>
+    ''' The next ClientId among the recipient's forms in the table: two digits ("01", "02" ...), the
+    ''' NCHAR(2) the update scripts give the column and the number the form lists hand back.
+    ''' </summary>
+    Friend Shared Function NextClientId(table As String, recipientId As Long) As String
+        Dim last = Query("SELECT IfNull(MAX(CAST(ClientId AS INTEGER)), 0) FROM " & table & " WHERE RecipientId = @RecipientId",
+                         New SQLiteParameter("@RecipientId", recipientId)).Rows(0)(0)
+        Return (CInt(last) + 1).ToString("00")
     End Function
 
     ''' <summary>Deletes the saved form (its ClientId for this recipient).</summary>
