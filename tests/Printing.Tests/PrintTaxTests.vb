@@ -1,3 +1,4 @@
+Imports System.Configuration
 Imports System.Data.SQLite
 Imports System.Diagnostics
 Imports System.IO
@@ -29,7 +30,7 @@ Public Class PrintTaxTests
     End Sub
 
     Private Shared Sub Run(sql As String, ParamArray parameters As SQLiteParameter())
-        DbUtils.ExecuteSqLiteNonQuery(PrintTax1099Misc.ConnectionString, sql, parameters)
+        DbUtils.ExecuteSqLiteNonQuery(ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ToString(), sql, parameters)
     End Sub
 
     Private Shared Function Keys(list As ListBox) As List(Of String())

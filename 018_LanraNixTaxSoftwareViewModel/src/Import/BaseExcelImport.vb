@@ -69,20 +69,6 @@ Public MustInherit Class BaseExcelImport
         Return {"AS", "GU", "MP", "PR", "VI"}.Contains(Trim(If(state, "")).ToUpperInvariant())
     End Function
 
-    Private Shared ReadOnly Property ConnectionString As String
-        Get
-            Return ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ConnectionString
-        End Get
-    End Property
-
-    Private Shared Function Query(sql As String, ParamArray parameters As SQLiteParameter()) As DataTable
-        Return DbUtils.ExecuteSqLiteDataset(ConnectionString, sql, parameters).Tables(0)
-    End Function
-
-    Private Shared Sub Execute(sql As String, ParamArray parameters As SQLiteParameter())
-        DbUtils.ExecuteSqLiteNonQuery(ConnectionString, sql, parameters)
-    End Sub
-
     ''' <summary>Where the Excel files are copied to be read, so a file left open in Excel can be read.</summary>
     Private Shared ReadOnly Property ImportFolder As String
         Get

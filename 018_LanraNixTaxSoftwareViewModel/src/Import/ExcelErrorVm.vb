@@ -15,10 +15,6 @@ Public Class ExcelErrorVm
         _mdiHostVm = mdiHostVm
     End Sub
 
-    Private Shared Function Query(sql As String, ParamArray parameters As SQLiteParameter()) As DataTable
-        Return DbUtils.ExecuteSqLiteDataset(ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ConnectionString, sql, parameters).Tables(0)
-    End Function
-
     ''' <summary>The payers that have rejected rows: Id, and FilerAndErrCount as "name (count)".</summary>
     Public Function GetFilerAndErrCount() As DataTable
         Return Query("SELECT f.Id, be.EntityName1 || ' (' || COUNT(e.Id) || ')' AS FilerAndErrCount FROM ErrorExcel e " &
@@ -43,9 +39,8 @@ Public Class ExcelErrorVm
     End Function
 
     Public Sub DeleteErrors(payerId As Object, fileType As Object)
-        DbUtils.ExecuteSqLiteNonQuery(ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ConnectionString,
-                                      "DELETE FROM ErrorExcel WHERE FilerId = @FilerId AND FileType = @FileType",
-                                      {New SQLiteParameter("@FilerId", Id(payerId)), New SQLiteParameter("@FileType", If(fileType, "").ToString())})
+        Execute("DELETE FROM ErrorExcel WHERE FilerId = @FilerId AND FileType = @FileType",
+                New SQLiteParameter("@FilerId", Id(payerId)), New SQLiteParameter("@FileType", If(fileType, "").ToString()))
     End Sub
 
     ''' <summary>A combo box's SelectedValue as a payer Id; 0 when nothing is selected.</summary>

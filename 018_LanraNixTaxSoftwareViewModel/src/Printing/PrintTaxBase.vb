@@ -56,20 +56,6 @@ Public MustInherit Class PrintTaxBase(Of TSelf)
 
 #Region "Data"
 
-    Public Shared ReadOnly Property ConnectionString As String
-        Get
-            Return ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ConnectionString
-        End Get
-    End Property
-
-    Protected Shared Function Query(sql As String, ParamArray parameters() As SQLiteParameter) As DataTable
-        Return DbUtils.ExecuteSqLiteDataset(ConnectionString, sql, parameters).Tables(0)
-    End Function
-
-    Protected Shared Function Execute(sql As String, ParamArray parameters() As SQLiteParameter) As Integer
-        Return DbUtils.ExecuteSqLiteNonQuery(ConnectionString, sql, parameters)
-    End Function
-
     Private Shared ReadOnly ColumnCache As New Dictionary(Of String, HashSet(Of String))(StringComparer.OrdinalIgnoreCase)
 
     Protected Shared Function HasColumn(table As String, column As String) As Boolean

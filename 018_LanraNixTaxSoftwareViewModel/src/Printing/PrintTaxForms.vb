@@ -54,12 +54,6 @@ Public Class PrintTaxForms
         End Get
     End Property
 
-    Private Shared ReadOnly Property ConnectionString As String
-        Get
-            Return PrintTaxBase(Of PrintTaxForms).ConnectionString
-        End Get
-    End Property
-
     Public Function FormAlignmentList() As DataTable
         FormAlignments = DbUtils.ExecuteSqLiteDataset(ConnectionString, "SELECT Id, AlignmentMeasure FROM FormAlignment ORDER BY Id").Tables(0)
         Return FormAlignments

@@ -84,7 +84,4 @@ Public Class ReportContainerVm
         Return Query("SELECT name FROM sqlite_master WHERE name = @Name COLLATE NOCASE", New SQLiteParameter("@Name", name)).Rows.Count > 0
     End Function
 
-    Friend Shared Function Query(sql As String, ParamArray parameters As SQLiteParameter()) As DataTable
-        Return DbUtils.ExecuteSqLiteDataset(ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ConnectionString, sql, parameters).Tables(0)
-    End Function
 End Class

@@ -53,7 +53,7 @@ Public Class ReportsVm
         Dim table = ReportContainerVm.FormTable(taxForm)
         Dim list As New DataTable
         If ReportContainerVm.Exists(table) Then
-            list = ReportContainerVm.Query(
+            list = Query(
                 "SELECT Recipient.Id, COALESCE(NULLIF(TRIM(IFNULL(e.PersNameFirst, '') || ' ' || IFNULL(e.PersNameLast, '')), ''), e.EntityName2) AS Name " &
                 "FROM Recipient INNER JOIN BusinessEntity AS e ON e.Id = Recipient.RecipientEntityId " &
                 "WHERE Recipient.FilerId = @FilerId AND Recipient.Id IN (SELECT RecipientId FROM " & table & " WHERE IsFinished = 1) ORDER BY Name",
@@ -69,7 +69,7 @@ Public Class ReportsVm
             If Not ReportContainerVm.Exists(table) Then Return New DataTable
             sql &= " WHERE Filer.Id IN (SELECT Recipient.FilerId FROM Recipient INNER JOIN " & table & " AS frm ON frm.RecipientId = Recipient.Id WHERE frm.IsFinished = 1)"
         End If
-        Return ReportContainerVm.Query(sql & " ORDER BY Name, Filer.Id")
+        Return Query(sql & " ORDER BY Name, Filer.Id")
     End Function
 
     ''' <summary>

@@ -3,8 +3,8 @@ Imports System.Data.SQLite
 Imports LanraNix.Utilities
 
 ''' <summary>
-''' The database calls the start and utility view models share: the TaxSoftwareConnection string,
-''' reading one Preparer flag and setting it from the "1" / "0" text the screens pass.
+''' The database calls the view models share: the TaxSoftwareConnection string, a query, a
+''' statement, reading one Preparer flag and setting it from the "1" / "0" text the screens pass.
 ''' </summary>
 Friend Module StartData
 

@@ -73,20 +73,6 @@ Public MustInherit Class BaseIrsFormVm
         End Get
     End Property
 
-    Protected Shared ReadOnly Property ConnectionString As String
-        Get
-            Return ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ConnectionString
-        End Get
-    End Property
-
-    Protected Shared Function Query(sql As String, ParamArray parameters As SQLiteParameter()) As DataTable
-        Return DbUtils.ExecuteSqLiteDataset(ConnectionString, sql, parameters).Tables(0)
-    End Function
-
-    Protected Shared Function Execute(sql As String, ParamArray parameters As SQLiteParameter()) As Integer
-        Return DbUtils.ExecuteSqLiteNonQuery(ConnectionString, sql, parameters)
-    End Function
-
     ''' <summary>
     ''' The columns the form's table has now. The start's database update adds some of the
     ''' entity's columns to older tables, so only the columns that stand are read and written.
