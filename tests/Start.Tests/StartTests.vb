@@ -42,6 +42,17 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub FilingDeadlinesListTheEditionsForms()
+        Call New DbUpdateVm().Update()
+        Dim grid As New Windows.Forms.DataGridView
+        Call New DeadLinesVm(New MdiHostVm).DisplayDeadLines("1", grid)
+
+        Dim forms = CType(grid.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) r("FormType").ToString()).ToList()
+        Assert.Contains("1096", forms)
+        Assert.Contains("1099-MISC", forms)
+    End Sub
+
+    <Fact>
     Public Sub RestoreBringsBackTheBackedUpRow()
         Dim vm As New BackupRestoreVm
         Dim backup = Path.Combine(Path.GetTempPath(), "start-tests-" & Guid.NewGuid().ToString("N") & ".bak")
