@@ -1,7 +1,7 @@
 ' Stand-in for Microsoft.Reporting.WinForms, the ReportViewer control, a report renderer that no
 ' registry serves. It renders no .rdlc layout: RefreshReport shows each data source of the local
 ' report as a table (a DataGridView on a tab named after the source), and the Print button prints
-' those tables, a line a row.
+' those tables, a line a row, their columns sized to their text and continued in further bands.
 Imports System.Collections.ObjectModel
 Imports System.Drawing.Printing
 Imports System.IO
@@ -80,42 +80,81 @@ Public Class ReportViewer
         End Using
     End Sub
 
-    ''' <summary>Prints every table shown: its column headers, then a line a row, the columns side by side.</summary>
+    ''' <summary>
+    ''' Prints every table shown in a small font: its name, column headers, then a row a line. Each column is
+    ''' as wide as its longest text, up to a third of the page (longer text wraps); columns that don't
+    ''' fit beside each other go on to a further band of the same rows, under the same name.
+    ''' </summary>
     Private Function TablesDocument() As PrintDocument
         Dim grids = _tabs.TabPages.Cast(Of TabPage).Select(Function(p) CType(p.Controls(0), DataGridView)).ToList()
-        Dim gridIndex = 0
-        Dim rowIndex = -1 ' -1: the header line comes next
+        Dim printFont As New Font(Font.FontFamily, 7)
+        Dim bands As List(Of Band) = Nothing
+        Dim bandIndex = 0
+        Dim rowIndex = -2 ' -2: the table's name comes next, -1: the header line
         Dim document As New PrintDocument With {.DocumentName = Path.GetFileNameWithoutExtension(If(LocalReport.ReportPath, "Report"))}
         document.DefaultPageSettings.Landscape = True
         AddHandler document.PrintPage,
             Sub(s, e)
-                Dim lineHeight = Font.GetHeight(e.Graphics)
-                Dim y As Single = e.MarginBounds.Top
-                While gridIndex < grids.Count
-                    Dim grid = grids(gridIndex)
-                    Dim columns = grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).ToList()
-                    Dim width = CSng(e.MarginBounds.Width / Math.Max(1, columns.Count))
-                    While rowIndex < grid.Rows.Count
-                        If y + lineHeight > e.MarginBounds.Bottom Then
+                ' Drawn in points (the margins are in hundredths of an inch): Mono's printing places text in points whatever the unit.
+                e.Graphics.PageUnit = GraphicsUnit.Point
+                Dim area As New RectangleF(e.MarginBounds.X * 0.72F, e.MarginBounds.Y * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F)
+                If bands Is Nothing Then bands = Split(grids, e.Graphics, printFont, area.Width)
+                Dim y As Single = area.Top
+                While bandIndex < bands.Count
+                    Dim band = bands(bandIndex)
+                    While rowIndex < band.Grid.Rows.Count
+                        Dim texts = band.Columns.Select(Function(c) If(rowIndex < 0, c.HeaderText, Convert.ToString(band.Grid.Rows(rowIndex).Cells(c.Index).FormattedValue))).ToList()
+                        Dim widths = band.Widths
+                        If rowIndex = -2 Then
+                            texts = New List(Of String) From {band.Name}
+                            widths = New List(Of Single) From {area.Width}
+                        End If
+                        Dim height = texts.Select(Function(t, i) e.Graphics.MeasureString(t, printFont, CInt(widths(i))).Height).Max()
+                        If y + height > area.Bottom AndAlso y > area.Top Then
                             e.HasMorePages = True
                             Return
                         End If
-                        For i = 0 To columns.Count - 1
-                            Dim text = If(rowIndex < 0, columns(i).HeaderText, Convert.ToString(grid.Rows(rowIndex).Cells(columns(i).Index).FormattedValue))
-                            ' Cut to the column: Mono's printing drops clipped text, so it is drawn unclipped.
-                            While text.Length > 1 AndAlso e.Graphics.MeasureString(text, Font).Width > width
-                                text = text.Substring(0, text.Length - 1)
-                            End While
-                            e.Graphics.DrawString(text, Font, Brushes.Black, New RectangleF(e.MarginBounds.Left + i * width, y, width, lineHeight), New StringFormat(StringFormatFlags.NoClip Or StringFormatFlags.NoWrap))
+                        Dim x As Single = area.Left
+                        For i = 0 To texts.Count - 1
+                            ' Mono's printing drops clipped text, so it is drawn unclipped.
+                            e.Graphics.DrawString(texts(i), printFont, Brushes.Black, New RectangleF(x, y, widths(i), height), New StringFormat(StringFormatFlags.NoClip))
+                            x += widths(i)
                         Next
-                        y += lineHeight
+                        y += height
                         rowIndex += 1
                     End While
-                    gridIndex += 1
-                    rowIndex = -1
-                    y += lineHeight
+                    bandIndex += 1
+                    rowIndex = -2
+                    y += printFont.GetHeight(e.Graphics)
                 End While
             End Sub
         Return document
+    End Function
+
+    ''' <summary>Some columns of a table, side by side on the page, with their widths.</summary>
+    Private Class Band
+        Public Grid As DataGridView
+        Public Name As String
+        Public ReadOnly Columns As New List(Of DataGridViewColumn)
+        Public ReadOnly Widths As New List(Of Single)
+    End Class
+
+    ''' <summary>Sizes each visible column to its longest text, and splits each table's columns into bands that fit the page width.</summary>
+    Private Shared Function Split(grids As List(Of DataGridView), graphics As Graphics, printFont As Font, pageWidth As Single) As List(Of Band)
+        Dim bands As New List(Of Band)
+        For Each grid In grids
+            Dim band As Band = Nothing
+            For Each column In grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible)
+                Dim texts = grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToString(r.Cells(column.Index).FormattedValue)).Concat({column.HeaderText})
+                Dim width = Math.Min(pageWidth / 3, texts.Max(Function(t) graphics.MeasureString(t, printFont).Width) + 6)
+                If band Is Nothing OrElse band.Widths.Sum() + width > pageWidth Then
+                    band = New Band With {.Grid = grid, .Name = CType(grid.Parent, TabPage).Text & If(band Is Nothing, "", " (continued)")}
+                    bands.Add(band)
+                End If
+                band.Columns.Add(column)
+                band.Widths.Add(width)
+            Next
+        Next
+        Return bands
     End Function
 End Class

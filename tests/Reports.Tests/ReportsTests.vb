@@ -30,7 +30,7 @@ Public Class ReportsTests
              INSERT INTO Filer (Id, FilerEntityId) VALUES (1, 1), (2, 2), (3, 3);
              INSERT INTO Recipient (Id, RecipientEntityId, FilerId) VALUES (1, 4, 1), (2, 5, 1), (3, 6, 2), (4, 7, 3);
              INSERT INTO IrsFormData1099Misc (RecipientId, AmtRent, IsFinished) VALUES (1, 100, 1), (2, 50, 1), (2, 999, 0), (3, 70, 1);
-             INSERT INTO ErrorExcel (FilerId, TaxId, FileType) VALUES (1, '1', '1099-MISC'), (1, '2', '1099-MISC'), (1, '3', 'W-2'), (2, '4', '1099-MISC');",
+             INSERT INTO ErrorExcel (FilerId, TaxId, FileType) VALUES (1, @T3, '1099-MISC'), (1, @T4, '1099-MISC'), (1, @T5, 'W-2'), (2, @T6, '1099-MISC');",
             tins.Select(Function(t, i) New SQLiteParameter("@T" & i, DataEncryption.Encrypt(t))).ToArray())
     End Sub
 
@@ -66,8 +66,8 @@ Public Class ReportsTests
         Assert.Equal({"111-11-1111|100", "222-22-2222|50"}, Shown(Load("Summary Report", "1099-MISC", "1"), "R_SSN", "RENTS"))
         Assert.Equal({"222-22-2222|11-1111111|50"}, Shown(Load("Summary Report", "1099-MISC", "1", "2"), "R_SSN", "FEDERALID", "RENTS"))
         Assert.Equal({"22-2222222|70.00"}, Shown(Load("Totals Report", "1099-MISC", "2"), "FEDERALID", "RENTS"))
-        ' The import error list is shown as stored.
-        Assert.Equal({"1", "2"}, Load("Error", "1099-MISC", "1").Rows.Cast(Of DataRow).Select(Function(r) r("TaxId").ToString()).ToArray())
+        ' The import error list comes decrypted, as the Import Error List shows it.
+        Assert.Equal({"111-11-1111", "222-22-2222"}, Load("Error", "1099-MISC", "1").Rows.Cast(Of DataRow).Select(Function(r) r("TaxId").ToString()).ToArray())
     End Sub
 
     <Fact>
@@ -75,6 +75,8 @@ Public Class ReportsTests
         Assert.Equal({"11-1111111|Alpha Payer", "22-2222222|Beta Payer", "33-3333333|Gamma Payer"}, Shown(Load("Master Database Report", "", ""), "TaxId", "name1"))
         Assert.Equal("Table2", ReportContainerVm.Dt2.TableName)
         Assert.Equal(4, ReportContainerVm.Dt2.Rows.Count)
+        ' The window decrypts only R_SSN of the recipients; their payer's TIN comes decrypted.
+        Assert.Equal({"11-1111111", "11-1111111", "22-2222222", "33-3333333"}, ReportContainerVm.Dt2.Rows.Cast(Of DataRow).Select(Function(r) r("FEDERALID").ToString()).OrderBy(Function(t) t).ToArray())
     End Sub
 
     <Fact>

@@ -5,7 +5,8 @@ Imports LanraNix.Utilities
 ''' <summary>
 ''' The data of the report window (ReportContainer): LoadReport reads the rows of the chosen report
 ''' into the shared Dt ("Table1") and, for the master list and the 1095-B, Dt2 ("Table2"). The TINs
-''' stay encrypted as stored and the window decrypts them, but for the e-file list, which the window leaves as it is.
+''' stay encrypted as stored and the window decrypts them, but for the error list and the payers' TINs of the master
+''' recipient list, decrypted here as the screens show them, and the e-file list, which the window leaves as it is.
 ''' </summary>
 Public Class ReportContainerVm
     Inherits BaseVm
@@ -33,6 +34,10 @@ Public Class ReportContainerVm
             Case "Master Database Report"
                 Dt = Query("SELECT * FROM vwFilers")
                 Dt2 = Query("SELECT * FROM vwRecipients")
+                ' The window decrypts only the recipients' R_SSN of this list, so their payer's TIN is decrypted here.
+                For Each row As DataRow In Dt2.Rows
+                    row("FEDERALID") = DataEncryption.Decrypt(row("FEDERALID").ToString())
+                Next
             Case "Payer/Recipient Report", "Company/Employee Report"
                 Dt = Query("SELECT * FROM vwRecipients WHERE @FilerId = 0 OR COMPFEDID = @FilerId", filer)
             Case "Summary Report"
@@ -45,8 +50,7 @@ Public Class ReportContainerVm
                 Dim totals = "IrsForm" & FormCode(StrTaxForm) & "Totals"
                 If Exists(totals) Then Dt = Query("SELECT * FROM " & totals & " WHERE @FilerId = 0 OR Id = @FilerId", filer)
             Case "Error"
-                Dt = Query("SELECT * FROM vwExcelErrors WHERE Id IN (SELECT Id FROM ErrorExcel WHERE FilerId = @FilerId) AND FileType = @FileType ORDER BY Id",
-                           filer, New SQLiteParameter("@FileType", StrTaxForm))
+                Dt = New ExcelErrorVm(Nothing).GetErrorList(StrWhere, StrTaxForm)
             Case "Efile"
                 Dt = New EfileReportVm().GetEmployeeEfileByFilter(StrTaxForm, CInt(Val(StrWhere)).ToString())
             Case "Export"
