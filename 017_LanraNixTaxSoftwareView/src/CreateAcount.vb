@@ -231,6 +231,7 @@ Public Class CreateAcount
                 ' Hidden rather than closed, so the login dialog can open modally while this form
                 ' still exists.
                 Me.Hide()
+                DialogResult = DialogResult.OK ' Mono keeps a hidden modal dialog's loop running
                 If btnNextStep.Text = "E-file My Forms" Then
                     If Not Me.IsDisposed Then
                         GetLoginin = "getLoginin"

@@ -206,9 +206,9 @@ Public Class EfileForms
             ' the two lists. On an empty table the lists are unbound and the combo text cleared,
             ' which cboSort checks.
             expayers = Vm.GetPayersToExport(b)
-            cboPayer.DataSource = expayers
             cboPayer.DisplayMember = "EntityName1"
             cboPayer.ValueMember = "Id"
+            cboPayer.DataSource = expayers
             If expayers.Rows.Count = 0 Then
                 RecipientsToEfile.DataSource = Nothing
                 RecipientsEfiled.DataSource = Nothing
@@ -316,9 +316,9 @@ Public Class EfileForms
             If cboForm.SelectedItem IsNot Nothing Then
                 If cboForm.SelectedItem <> "1095-B" Then
                     Dim FilerDatatable As DataTable = Vm.GetFilerByFormType(cboForm.SelectedItem.ToString, 2)
-                    cboPayer.DataSource = FilerDatatable
                     cboPayer.DisplayMember = "EntityName1"
                     cboPayer.ValueMember = "Id"
+                    cboPayer.DataSource = FilerDatatable
                     If FilerDatatable.Rows.Count = 0 Then
                         RecipientsToEfile.DataSource = Nothing
                         RecipientsEfiled.DataSource = Nothing
@@ -344,9 +344,9 @@ Public Class EfileForms
             Dim id As Integer
             If cboForm.SelectedItem IsNot Nothing Then
                 If cboPayer.Items.Count > 0 Then
-                    ' Setting DataSource before ValueMember can raise this event while
-                    ' SelectedValue is still the row object. Its text does not parse as an id, so
-                    ' the lists load only on the later event, once ValueMember is "Id".
+                    ' ValueMember is set before DataSource (Mono raises no event when ValueMember
+                    ' changes). A SelectedValue that is still the row object does not parse as an
+                    ' id, so nothing loads for it.
                     If Integer.TryParse(cboPayer.SelectedValue.ToString, id) Then
                         RemoveHandler RecipientsToEfile.SelectedIndexChanged, AddressOf RecipientsToEfile_SelectedIndexChanged
                         RemoveHandler RecipientsEfiled.SelectedIndexChanged, AddressOf RecipientsEfiled_SelectedIndexChanged

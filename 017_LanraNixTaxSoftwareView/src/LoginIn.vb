@@ -138,6 +138,7 @@ Public Class LoginIn
                     ' The login form is hidden while CreateAcount is shown modally and stays
                     ' hidden after it closes.
                     Me.Hide()
+                    DialogResult = DialogResult.OK ' Mono keeps a hidden modal dialog's loop running
                     Dim objCreateAcount As New CreateAcount(_currMdiHostVm)
                     objCreateAcount.CreateAccountStep11.txtEmail.Text = txtEmail.Text
                     objCreateAcount.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
