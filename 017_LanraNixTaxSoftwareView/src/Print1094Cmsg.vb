@@ -120,7 +120,7 @@ Friend Class Print1094Cmsg
     Private Sub cmdPrint_Click(sender As Object, e As EventArgs) Handles cmdPrint.Click
         ' True tells the caller to go ahead with printing.
         MsgResult = True
-        Me.Dispose()
+        Me.Close()
     End Sub
 
 End Class

@@ -108,7 +108,7 @@ Public MustInherit Class BaseIrsFormVm
 
     ''' <summary>
     ''' Converts what a box holds to the column's type: amounts lose their commas, and an empty
-    ''' amount, number or date is stored as NULL.
+    ''' amount, number or date, or the date hint MM/DD/YYYY, is stored as NULL.
     ''' </summary>
     Protected Shared Function ToColumnValue(value As Object, type As Type) As Object
         If type Is GetType(Boolean) Then
@@ -118,7 +118,7 @@ Public MustInherit Class BaseIrsFormVm
         If value Is Nothing OrElse TypeOf value Is DBNull Then Return DBNull.Value
         If type Is GetType(String) Then Return value.ToString()
         Dim text = value.ToString().Replace(",", "").Replace("$", "").Trim()
-        If text = "" Then Return DBNull.Value
+        If text = "" OrElse text = "MM/DD/YYYY" Then Return DBNull.Value
         If type Is GetType(Date) Then Return CDate(text)
         If type Is GetType(Decimal) OrElse type Is GetType(Double) Then Return CDec(text)
         Return CLng(text)

@@ -21,7 +21,7 @@ Public Class IrsFormValidator
         Dim errors As New Dictionary(Of String, String)
         For Each kv In vm.ColumnMap
             Dim text = Convert.ToString(vm.PropertyValue(kv.Value)).Replace(",", "").Trim()
-            If text = "" OrElse errors.ContainsKey(kv.Value) Then Continue For
+            If text = "" OrElse text = "MM/DD/YYYY" OrElse errors.ContainsKey(kv.Value) Then Continue For
             Dim type = vm.MappedColumnType(kv.Key)
             If (type Is GetType(Decimal) OrElse type Is GetType(Double)) AndAlso Not Decimal.TryParse(text.Replace("$", ""), New Decimal) Then
                 errors.Add(kv.Value, "Please enter a valid amount.")
