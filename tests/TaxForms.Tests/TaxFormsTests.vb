@@ -84,6 +84,18 @@ Public Class TaxFormsTests
     End Sub
 
     <Fact>
+    Public Sub Form1095B_TakesTheDateHintOfAnEmptyBirthDateAsNoDate()
+        Dim vm As New IrsForm1095BVm()
+        vm.RetrievePayerData(_filerId)
+        vm.RetrieveRecipientData(_recipientId, _filerId)
+        vm.L17FirstName = "Ann"
+        vm.L18Dob = "MM/DD/YYYY"
+        Assert.Empty(New Validator1095B().Valid(vm))
+        Assert.Empty(vm.UpdateTaxData())
+        Assert.IsType(Of DBNull)(Scalar("SELECT L24_Dob FROM IrsFormData1095B"))
+    End Sub
+
+    <Fact>
     Public Sub Form1096_TotalsTheSavedFormsOfItsType()
         SaveMisc("100.00", "10.00")
         SaveMisc("200.25", "20.00")
