@@ -55,7 +55,8 @@ Public Class TaxFormsTests
     <Fact>
     Public Sub RecipientForm_SavedReadCorrectedVoidedAndDeleted()
         Dim vm = SaveMisc("1,234.50", "")
-        Assert.False(String.IsNullOrEmpty(vm.TransId))
+        ' The form list hands the id back as a number (DataList's transaction id).
+        Assert.Equal("01", vm.TransId)
         Assert.Equal("Acme Payroll", BaseIrsFormVm.DtFiler.Rows(0)("EntityName1"))
 
         Dim read As New IrsForm1099MiscVm()
@@ -81,6 +82,8 @@ Public Class TaxFormsTests
         read.Delete()
         Assert.Equal(0L, Scalar("SELECT COUNT(1) FROM IrsFormData1099Misc"))
         Assert.Equal(0, read.RetrieveTaxData(_recipientId, _filerId, vm.TransId).Rows.Count)
+        SaveMisc("10.00", "")
+        Assert.Equal("02", SaveMisc("20.00", "").TransId)
     End Sub
 
     <Fact>
