@@ -533,6 +533,8 @@ Friend Class Reports
     Private Sub cboTaxForms_SelectedValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboTaxForms.SelectedValueChanged
 
         _vm.PayerList(cboPayer, cboTaxForms.Text)
+        ' Under Mono the prompt text below left "All Payers" selected, so choosing it changed nothing; no item is selected, as on Windows.
+        cboPayer.SelectedIndex = -1
         cboPayer.Enabled = True
         If _currMdiHostVm.SoftwareVersion = ApplicationPermissionEnum.Aca Then
             cboPayer.Text = "Select Company"
