@@ -65,12 +65,12 @@ Friend Class AboutSoftware
         End If
     End Sub
     Private Sub lblEmail_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblEmail.Click
-        System.Diagnostics.Process.Start("Mailto:" & lblEmail.Text)
+        ShellUtil.Open("Mailto:" & lblEmail.Text)
     End Sub
     Private Sub lbPartnerSite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbPartnerSite.Click
         ' The label holds the bare host, so the scheme is added here. lblWebsite already holds the
         ' full address and is opened as is.
-        System.Diagnostics.Process.Start("https://" & lbPartnerSite.Text)
+        ShellUtil.Open("https://" & lbPartnerSite.Text)
     End Sub
     Private Sub lblEmail_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblEmail.MouseHover
         Me.Cursor = Cursors.Hand
@@ -87,7 +87,7 @@ Friend Class AboutSoftware
     End Sub
 
     Private Sub lblWebsite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblWebsite.Click
-        System.Diagnostics.Process.Start(lblWebsite.Text)
+        ShellUtil.Open(lblWebsite.Text)
     End Sub
     Private Sub lblWebsite_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblWebsite.MouseHover
         Me.Cursor = Cursors.Hand

@@ -18,7 +18,7 @@ Public Class CorrectionFormNotice
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Process.Start hands the address to the shell, which opens it in the default browser.
-        System.Diagnostics.Process.Start("https://support.example/hc/en-us/articles/210239426")
+        ShellUtil.Open("https://support.example/hc/en-us/articles/210239426")
     End Sub
 
     Private Sub CorrectionFormNotice_Load(sender As Object, e As EventArgs) Handles MyBase.Load

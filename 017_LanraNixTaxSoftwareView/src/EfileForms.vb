@@ -147,9 +147,9 @@ Public Class EfileForms
 
     Private Sub cmdVideo_Click(sender As Object, e As EventArgs) Handles cmdVideo.Click
         If TryCast(_currMdiHostVm, BaseVm).SoftwareVersion = ApplicationPermissionEnum.IsACA Then
-            System.Diagnostics.Process.Start(StrUrlAca)
+            ShellUtil.Open(StrUrlAca)
         Else
-            System.Diagnostics.Process.Start(StrUrl)
+            ShellUtil.Open(StrUrl)
         End If
     End Sub
 

@@ -149,7 +149,7 @@ Friend Class Instructions
         ' Process.Start on a .pdf path opens the file in whatever viewer is associated with .pdf
         ' on this machine. The path is the application folder plus "\Instructions\" plus the file
         ' name.
-        Process.Start(My.Application.Info.DirectoryPath & "\Instructions\" & strInstructions)
+        ShellUtil.Open(My.Application.Info.DirectoryPath & "\Instructions\" & strInstructions)
         Cursor = System.Windows.Forms.Cursors.Default
     End Sub
 
@@ -278,6 +278,6 @@ Friend Class Instructions
     End Sub
 
     Private Sub lbAdobeReader_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lbAdobeReader.LinkClicked
-        Process.Start("http://get.adobe.com/reader")
+        ShellUtil.Open("http://get.adobe.com/reader")
     End Sub
 End Class

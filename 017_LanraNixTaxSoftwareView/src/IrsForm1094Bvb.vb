@@ -170,7 +170,7 @@ Public Class IrsForm1094Bvb
     End Sub
 
     Private Sub lblInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
-        Process.Start(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1095BInstruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1095BInstruction)
         Cursor = Cursors.Default
     End Sub
 

@@ -191,7 +191,7 @@ Partial Public Class IrsForm1095Buc
     Private Sub lbInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
         ' Opens the instruction file under the application folder with the program associated with
         ' its file type.
-        Process.Start(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1095BInstruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1095BInstruction)
         Me.Cursor = Cursors.Default
     End Sub
     Private Sub TextBox_TextChanged(sender As Object, e As EventArgs)

@@ -136,7 +136,7 @@ Partial Public Class IrsForm1096Uc
         chkNEC.CheckState = CheckState.Unchecked
     End Sub
     Private Sub lblInstruction_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lblInstruction.Click
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1096Instruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1096Instruction)
         Me.Cursor = Cursors.Default
     End Sub
     Private Sub TextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)

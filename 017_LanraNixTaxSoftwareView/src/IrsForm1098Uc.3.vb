@@ -207,7 +207,7 @@ Partial Public Class IrsForm1098Uc
         ' The instructions file is looked up under the application directory and opened with its
         ' associated program. Process.Start throws if the file is missing.
         Dim strIrsFolder As String = My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\"
-        Process.Start(strIrsFolder & Vm.F1098Instruction)
+        ShellUtil.Open(strIrsFolder & Vm.F1098Instruction)
         Me.Cursor = Cursors.Default
     End Sub
 

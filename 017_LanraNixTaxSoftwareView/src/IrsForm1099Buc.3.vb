@@ -352,7 +352,7 @@ Partial Public Class IrsForm1099Buc
         sFileName = My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099BInstruction
         ' The file opens in the program Windows associates with it. A missing file makes
         ' Process.Start throw.
-        Process.Start(sFileName)
+        ShellUtil.Open(sFileName)
         Me.Cursor = Cursors.Default
     End Sub
 

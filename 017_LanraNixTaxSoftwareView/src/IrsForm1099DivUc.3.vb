@@ -275,7 +275,7 @@ Partial Public Class IrsForm1099DivUc
     Private Sub lbInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
         ' The path is relative to the application folder. Process.Start opens the file with its
         ' associated program and throws if the file or the association is missing.
-        Process.Start(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099DivInstruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099DivInstruction)
         ' Resets the cursor in case the caller set a wait cursor before the document was opened.
         Me.Cursor = Cursors.Default
     End Sub

@@ -224,7 +224,7 @@ Partial Public Class IrsForm1099GUc
     Private Sub lbInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
         ' The instruction file path is the application folder, then Vm.strFolder, then the file
         ' name, joined with backslashes.
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath + "\" + Vm.strFolder + "\" + Vm.F1099GInstruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath + "\" + Vm.strFolder + "\" + Vm.F1099GInstruction)
         Cursor = Cursors.Default
     End Sub
 

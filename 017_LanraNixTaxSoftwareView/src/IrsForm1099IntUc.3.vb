@@ -266,7 +266,7 @@ Partial Public Class IrsForm1099IntUc
     Private Sub lbInstruction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblInstruction.Click
         ' Builds the path as application folder, then Vm.StrFolder, then the instruction file
         ' name, and opens it with the program associated with that file type.
-        Process.Start(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" + Vm.F1099IntInstruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" + Vm.F1099IntInstruction)
         Me.Cursor = Cursors.Default
     End Sub
 

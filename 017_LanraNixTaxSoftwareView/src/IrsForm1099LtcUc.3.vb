@@ -211,7 +211,7 @@ Partial Public Class IrsForm1099LtcUc
     Private Sub lbInstruction_Click(sender As Object, e As System.EventArgs) Handles lblInstruction.Click
         ' Opens the instruction file in the application associated with its type. The path is
         ' relative to the program folder.
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" + Vm.F1099LtcInstruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" + Vm.F1099LtcInstruction)
         Me.Cursor = Cursors.Default
     End Sub
 

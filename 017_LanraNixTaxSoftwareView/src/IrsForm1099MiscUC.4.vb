@@ -106,7 +106,7 @@ Partial Public Class IrsForm1099MiscUc
     Private Sub lblInstruction_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lblInstruction.Click
         ' The instructions file is opened through the shell with its associated program. A
         ' missing file makes Process.Start throw.
-        Process.Start(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099MiscInstruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099MiscInstruction)
         Me.Cursor = Cursors.Default
     End Sub
     Private Sub TextBox_TextChanged(sender As Object, e As EventArgs)

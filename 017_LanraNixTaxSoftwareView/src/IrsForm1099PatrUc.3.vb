@@ -240,7 +240,7 @@ Partial Public Class IrsForm1099PatrUc
         ' Process.Start opens it with the program associated with its type and throws if the file
         ' cannot be opened.
         Dim strPath As String = My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099PatrInstruction
-        System.Diagnostics.Process.Start(strPath)
+        ShellUtil.Open(strPath)
         Me.Cursor = Cursors.Default
     End Sub
     ''' <summary>

@@ -316,7 +316,7 @@ Partial Public Class IrsForm1099Ruc
         ' The instructions file sits under the application folder in Vm.StrFolder.
         ' Process.Start opens it with the program the shell associates with it, and a missing
         ' file raises an exception here.
-        Process.Start(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" + Vm.F1099RInstruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" + Vm.F1099RInstruction)
         Cursor = Cursors.Default
     End Sub
 

@@ -278,7 +278,7 @@ Partial Public Class IrsForm5498Uc
                                     e As EventArgs) Handles lblInstruction.Click
         ' The path is the application directory, then StrFolder, then the instruction file name.
         ' Process.Start opens it with its associated program and throws if it cannot be opened.
-        Process.Start(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099RInstruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099RInstruction)
         ' The cursor is restored only after Process.Start returns.
         Cursor = Cursors.Default
     End Sub

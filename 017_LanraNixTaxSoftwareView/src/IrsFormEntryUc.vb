@@ -393,7 +393,7 @@ Public Class IrsFormEntryUc(Of TVm As BaseIrsFormVm)
     End Sub
 
     Private Sub lblInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
-        Process.Start(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & _instruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & _instruction)
         Cursor = Cursors.Default
     End Sub
 

@@ -279,7 +279,7 @@ Partial Public Class IrsFormW2CUc
     End Function
 
     Private Sub lblInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" + Vm.Fw2Instruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" + Vm.Fw2Instruction)
         Me.Cursor = Cursors.Default
     End Sub
 

@@ -268,7 +268,7 @@ Partial Public Class IrsFormW2GUc
     Private Sub lbInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
         ' Opens the document with the program Windows associates with its file type. The path
         ' is built from the application folder.
-        Process.Start(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.Fw2GInstruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.Fw2GInstruction)
         ' Puts the cursor back to the default after launching the document.
         Cursor = Cursors.Default
     End Sub

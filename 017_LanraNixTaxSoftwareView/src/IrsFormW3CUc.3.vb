@@ -235,7 +235,7 @@ Partial Public Class IrsFormW3CUc
     Private Sub lblInstruction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblInstruction.Click
         ' Opens the instruction file with whatever program the shell associates with it. The path
         ' is the application folder, then StrFolder, then Fw2Instruction.
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.Fw2Instruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.Fw2Instruction)
         Me.Cursor = Cursors.Default
     End Sub
 

@@ -226,7 +226,7 @@ Partial Public Class IrsFormw2Uc
     Private Sub lbInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
         ' The file opens in its associated program. A missing file or no associated program raises
         ' an exception from Process.Start.
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" + Vm.Fw2Instruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" + Vm.Fw2Instruction)
         ' The cursor is reset after the launch call returns.
         Me.Cursor = Cursors.Default
     End Sub

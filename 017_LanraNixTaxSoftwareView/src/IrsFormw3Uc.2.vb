@@ -289,7 +289,7 @@ Partial Public Class IrsFormw3Uc
         ' The path is the application folder, then StrFolder, then the instruction file name.
         ' The file opens in whatever program is associated with it. A missing file throws
         ' here, and nothing in this handler catches it.
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.Fw2Instruction)
+        ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.Fw2Instruction)
         Me.Cursor = Cursors.Default
     End Sub
 

@@ -203,7 +203,7 @@ Public Class LoginIn
                                         WebApiCall.SessionToken = sToken
                                         ' Process.Start on a URL opens it with the system's
                                         ' default handler, normally the browser.
-                                        System.Diagnostics.Process.Start(url)
+                                        ShellUtil.Open(url)
 
                                     Catch timeEx As TimeoutException
                                         ' Only this branch and Case Else treat TimeoutException
@@ -238,7 +238,7 @@ Public Class LoginIn
                                         Dim sToken As String = WebApiCall.SessionToken
                                         Dim url As String = WebApiCall.LandingPage(apiSite, token, sService, sToken)
                                         WebApiCall.SessionToken = sToken
-                                        System.Diagnostics.Process.Start(url)
+                                        ShellUtil.Open(url)
                                     Catch ex As Exception
                                         Dim msg As String = "Unknown Efile Error." & vbNewLine & ex.Message
                                         Using w As StreamWriter = File.AppendText(_appDir + "\efile.log")
@@ -263,7 +263,7 @@ Public Class LoginIn
                                         Dim sToken As String = WebApiCall.SessionToken
                                         Dim url As String = WebApiCall.LandingPage(apiSite, token, sService, sToken)
                                         WebApiCall.SessionToken = sToken
-                                        System.Diagnostics.Process.Start(url)
+                                        ShellUtil.Open(url)
                                     Catch ex As Exception
                                         Dim msg As String = "Unknown Efile Error." & vbNewLine & ex.Message
                                         Using w As StreamWriter = File.AppendText(_appDir + "\efile.log")
@@ -288,7 +288,7 @@ Public Class LoginIn
                                         Dim sToken As String = WebApiCall.SessionToken
                                         Dim url As String = WebApiCall.LandingPage(apiSite, token, sService, sToken)
                                         WebApiCall.SessionToken = sToken
-                                        System.Diagnostics.Process.Start(url)
+                                        ShellUtil.Open(url)
                                     Catch ex As Exception
                                         Dim msg As String = "Unknown Efile Error." & vbNewLine & ex.Message
                                         Using w As StreamWriter = File.AppendText(_appDir + "\efile.log")
@@ -444,7 +444,7 @@ Public Class LoginIn
     ''' is not reflected.
     ''' </summary>
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lbForgetPass.LinkClicked
-        System.Diagnostics.Process.Start(ForgotPasswordLink)
+        ShellUtil.Open(ForgotPasswordLink)
 
 
     End Sub

@@ -215,9 +215,9 @@ Partial Friend Class MdiHost
 
     Private Sub mnuVideo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuVideo.Click
         If CurrMdiHostVm.SoftwareVersion = ApplicationPermissionEnum.ACA Then
-            System.Diagnostics.Process.Start(CurrMdiHostVm.VideoFileAca)
+            ShellUtil.Open(CurrMdiHostVm.VideoFileAca)
         Else
-            System.Diagnostics.Process.Start(CurrMdiHostVm.VideoFile)
+            ShellUtil.Open(CurrMdiHostVm.VideoFile)
         End If
     End Sub
 
@@ -230,7 +230,7 @@ Partial Friend Class MdiHost
     End Sub
 
     Private Sub mnuRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRequest.Click
-        System.Diagnostics.Process.Start(CurrMdiHostVm.ExtensionRequest)
+        ShellUtil.Open(CurrMdiHostVm.ExtensionRequest)
 
     End Sub
     Private Sub CheckForUpdate()
@@ -510,7 +510,7 @@ Partial Friend Class MdiHost
         ' QuickHelp is a path relative to the program directory; Process.Start opens it with the
         ' program associated with its file type.
         Dim filePath = My.Application.Info.DirectoryPath & "\" + CurrMdiHostVm.QuickHelp
-        Process.Start(filePath)
+        ShellUtil.Open(filePath)
         Me.Cursor = Cursors.Default
     End Sub
 

@@ -123,7 +123,7 @@ Partial Friend Class RollOverMsg
         End With
     End Sub
     Private Sub lblWebLink_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lblWeblink.Click
-        Process.Start("https://support.example/entries/82598159-How-to-File-a-Correction-Form-on-the-E-file-Site-from-the-Software")
+        ShellUtil.Open("https://support.example/entries/82598159-How-to-File-a-Correction-Form-on-the-E-file-Site-from-the-Software")
 
     End Sub
 

@@ -133,7 +133,7 @@ Partial Class TutorialOnScreen
     End Sub
     Private Sub Label21_Click(eventSender As Object, eventArgs As EventArgs) Handles Label21.Click
         ' Process.Start with a web address opens it in the system's default handler.
-        System.Diagnostics.Process.Start(Vm.RegisterSite)
+        ShellUtil.Open(Vm.RegisterSite)
         Exit Sub
     End Sub
 

@@ -218,7 +218,7 @@ Partial Friend Class TutorialOnScreen
         ' Process.Start with a URL hands it to the shell's default handler, normally the browser.
         ' Vm must be assigned before any link is clicked, or this line throws
         ' NullReferenceException.
-        Process.Start(Vm.SupportSite)
+        ShellUtil.Open(Vm.SupportSite)
 
     End Sub
 
@@ -228,10 +228,10 @@ Partial Friend Class TutorialOnScreen
         ' String.Contains is ordinal and case-sensitive, so only a title containing uppercase
         ' "ACA" gets the ACA video. Every other title gets the general one.
         If BaseVm.SoftwareTitle.Contains("ACA") Then
-            Process.Start(Vm.HowToUseAca)
+            ShellUtil.Open(Vm.HowToUseAca)
 
         Else
-            Process.Start(Vm.HowToUseSoftware)
+            ShellUtil.Open(Vm.HowToUseSoftware)
         End If
 
     End Sub
@@ -240,9 +240,9 @@ Partial Friend Class TutorialOnScreen
 
         ' Same title rule: ACA titles open the employee guide, all others the recipient guide.
         If BaseVm.SoftwareTitle.Contains("ACA") Then
-            Process.Start(Vm.CreateEmployee)
+            ShellUtil.Open(Vm.CreateEmployee)
         Else
-            Process.Start(Vm.CreateRecipient)
+            ShellUtil.Open(Vm.CreateRecipient)
 
         End If
 

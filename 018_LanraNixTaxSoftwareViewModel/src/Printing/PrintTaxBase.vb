@@ -462,7 +462,7 @@ Public MustInherit Class PrintTaxBase(Of TSelf)
     Public Shared Sub OpenPdf(path As String)
         If Not PrintTaxForms.OpenViewer Then Return
         Try
-            Process.Start(New ProcessStartInfo(path) With {.UseShellExecute = True})
+            ShellUtil.Open(path)
         Catch ex As System.ComponentModel.Win32Exception
             MessageBox.Show("The form was saved as " & path & ".", "Print Tax Form")
         End Try
