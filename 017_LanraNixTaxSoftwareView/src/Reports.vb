@@ -93,6 +93,7 @@ Friend Class Reports
                         cboRecipient.Enabled = True
 
                         _vm.RecipientList(strPayerID, cboRecipient, cboTaxForms.Text)
+                        cboRecipient.SelectedIndex = -1
 
                         If _currMdiHostVm.SoftwareVersion = ApplicationPermissionEnum.Aca Then
                             cboRecipient.Text = "Select Employee(s)"
@@ -125,6 +126,7 @@ Friend Class Reports
                     cboRecipient.Items.Clear()
                     If Not cboPayer.Text = _vm.AllPayers Then
                         _vm.RecipientList(strPayerID, cboRecipient, cboTaxForms.Text)
+                        cboRecipient.SelectedIndex = -1
 
                         cboRecipient.Text = _vm.SelectRecipient
 
@@ -437,6 +439,8 @@ Friend Class Reports
         ElseIf cboReports.Text = _vm.PayerRecipientInfo OrElse cboReports.Text.Contains("Company/Employee Report") Then
             ' Payer/Recipient reports list payers without a form filter.
             _vm.PayerList(cboPayer, String.Empty)
+            ' Chosen from the shown dialog, no payer stays selected (Mono keeps the first); the menu runs this before showing and previews all payers.
+            If Visible Then cboPayer.SelectedIndex = -1
             pnlPayer.Enabled = True
 
             cboPayer.Enabled = True
