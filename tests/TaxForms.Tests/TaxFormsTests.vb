@@ -86,6 +86,54 @@ Public Class TaxFormsTests
         Assert.Equal("02", SaveMisc("20.00", "").TransId)
     End Sub
 
+    ''' <summary>
+    ''' Every other recipient form saves an amount box (and a date box where the form has one)
+    ''' through its own view model and reads it back from its own table's column.
+    ''' </summary>
+    <Theory>
+    <InlineData("IrsForm1099NecVm", "NonEmployeeCompensation", "AmtNonECompensation")>
+    <InlineData("IrsForm1099DivVm", "TotalDividends", "AmtTotalDividends")>
+    <InlineData("IrsForm1099IntVm", "InterestIncome", "InterestIncome")>
+    <InlineData("IrsForm1099BVm", "AmtProceeds", "AmtProceeds", "DateSold", "DateSold")>
+    <InlineData("IrsForm1099CVm", "AmtDebt", "AmtDebt", "EventDate", "EventDate")>
+    <InlineData("IrsForm1099AVm", "AmtBalance", "AmtBalance", "AcquisitionDate", "AcquisitionDate")>
+    <InlineData("IrsForm1099CapVm", "AmtAggregate", "AmtAggregate", "ExchangeDate", "ExchangeDate")>
+    <InlineData("IrsForm1099GVm", "AmtUnemployment", "AmtUnemployment")>
+    <InlineData("IrsForm1099LtcVm", "AmtGrossBenefits", "AmtGrossBenefits", "DateCertified", "DateCertified")>
+    <InlineData("IrsForm1099OidVm", "AmtOriginalIssue", "AmtOriginalIssue")>
+    <InlineData("IrsForm1099PatrVm", "AmtPatronage", "AmtPatronage")>
+    <InlineData("IrsForm1099QVm", "AmtGrossDistribution", "AmtGrossDistribution")>
+    <InlineData("IrsForm1099RVm", "AmtGrossDistribution", "AmtGrossDistribution", "PaymentDate", "PaymentDate")>
+    <InlineData("IrsForm1099SVm", "AmtGrossProceeds", "AmtGrossProceeds", "ClosingDate", "ClosingDate")>
+    <InlineData("IrsForm1099SaVm", "AmtGrossDistribution", "AmtGrossDistribution")>
+    <InlineData("IrsForm1098Vm", "Mortage", "AmtMortgageInterest", "Origination", "OriginationDate")>
+    <InlineData("IrsForm1098EVm", "AmtLoanInterest", "AmtLoanInterest")>
+    <InlineData("IrsForm1098TVm", "AmtTuition", "AmtTuition")>
+    <InlineData("IrsForm3921Vm", "AmtExercisePrice", "AmtExercisePrice", "DateExercised", "DateExercised")>
+    <InlineData("IrsForm3922Vm", "AmtFMVExercise", "AmtFMVExercise", "DateTransferred", "DateTransferred")>
+    <InlineData("IrsForm5498Vm", "AmtIraContributions", "AmtIraContributions", "DateRmd", "DateRMD")>
+    <InlineData("IrsForm5498EsaVm", "AmtESA", "AmtESA")>
+    <InlineData("IrsForm5498SaVm", "AmtTotalContributions", "AmtTotalContributions")>
+    <InlineData("IrsFormW2Vm", "Wages", "AmtWages")>
+    <InlineData("IrsFormW2CVm", "WagesCorrect", "WagesCorrect")>
+    <InlineData("IrsFormW2GVm", "AmtReportWinnings", "AmtReportWinnings", "DateWon", "DateWon")>
+    <InlineData("IrsForm1095BVm", Nothing, Nothing, "L18Dob", "L24_Dob")>
+    <InlineData("IrsForm1095CVm", "ContributionAllMonths", "ContributionAllMonths", "L17_Dob", "L17_Dob")>
+    Public Sub RecipientForm_SavesAndReadsBackItsOwnBoxes(form As String, amount As String, amountColumn As String, Optional dateBox As String = Nothing, Optional dateColumn As String = Nothing)
+        Dim type = GetType(BaseIrsFormVm).Assembly.GetType("LanraNix.TaxSoftware.ViewModel." & form, True)
+        Dim vm = CType(Activator.CreateInstance(type, {Nothing}), BaseIrsFormVm)
+        vm.RetrievePayerData(_filerId)
+        vm.RetrieveRecipientData(_recipientId, _filerId)
+        If amount IsNot Nothing Then CallByName(vm, amount, CallType.Let, "1,234.50")
+        If dateBox IsNot Nothing Then CallByName(vm, dateBox, CallType.Let, "03/15/2020")
+        Assert.Empty(vm.UpdateTaxData())
+
+        Dim dt = CType(Activator.CreateInstance(type, {Nothing}), BaseIrsFormVm).RetrieveTaxData(_recipientId, _filerId, vm.TransId)
+        Assert.Equal(1, dt.Rows.Count)
+        If amount IsNot Nothing Then Assert.Equal(1234.5D, CDec(dt.Rows(0)(amountColumn)))
+        If dateBox IsNot Nothing Then Assert.Equal(#3/15/2020#, CDate(dt.Rows(0)(dateColumn)))
+    End Sub
+
     <Fact>
     Public Sub Form1095B_TakesTheDateHintOfAnEmptyBirthDateAsNoDate()
         Dim vm As New IrsForm1095BVm()
