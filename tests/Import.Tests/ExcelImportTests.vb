@@ -83,13 +83,25 @@ Public Class ExcelImportTests
         Dim forms = MiscForms()
         Assert.Equal({"Smith", "Jones"}, forms.Rows.Cast(Of DataRow)().Select(Function(r) r("PersNameLast").ToString()))
         Assert.Equal(1200.5D, CDec(forms.Rows(0)("AmtRent")))
-        Dim errors As New ExcelErrorVm(Nothing)
-        Assert.Equal(_filer.Id, CInt(errors.GetFilerAndErrCount().Rows(0)("Id")))
-        Dim list = errors.GetErrorList(_filer.Id, "1099-MISC")
-        Assert.Equal("12345", Assert.Single(list.Rows.Cast(Of DataRow)())("TaxId"))
+    End Sub
 
-        errors.DeleteErrors(_filer.Id, "1099-MISC")
-        Assert.Equal(0, errors.GetFormTypes(_filer.Id).Rows.Count)
+    <Fact>
+    Public Sub ErrorListShowsTheRejectedRowsByPayerAndFormAndDeletesOneFormsRows()
+        Import(New ExcelImport1099MiscVm(_filer), Template("1099-MISC", Payee("111-22-3333", "Smith", "abc"), Payee("12345", "Bad", "10")), add:=False)
+        Import(New ExcelImport1099NecVm(_filer), Template("1099-NEC", Payee("12345", "Nec", "")), add:=False)
+
+        ' The Import Error List screen's calls: its payer box, the form box for the chosen payer, the grid, Delete.
+        Dim errors As New ExcelErrorVm(Nothing)
+        Dim payer = Assert.Single(errors.GetFilerAndErrCount().Rows.Cast(Of DataRow)())
+        Assert.Equal("Payer Co (3)", payer("FilerAndErrCount"))
+        Assert.Equal({"1099-MISC", "1099-NEC"}, errors.GetFormTypes(payer("Id")).Rows.Cast(Of DataRow)().Select(Function(r) r("FileType").ToString()))
+        Assert.Equal({"12-3456789 111-22-3333 Smith: Invalid AmtRent", "12-3456789 12345 Bad: Invalid TIN"},
+                     errors.GetErrorList(payer("Id"), "1099-MISC").Rows.Cast(Of DataRow)().Select(Function(r) $"{r("FEDERALID")} {r("TaxId")} {r("LastName")}: {r("ValidationError")}"))
+
+        errors.DeleteErrors(payer("Id"), "1099-MISC")
+        Assert.Empty(errors.GetErrorList(payer("Id"), "1099-MISC").Rows)
+        Assert.Equal({"1099-NEC"}, errors.GetFormTypes(payer("Id")).Rows.Cast(Of DataRow)().Select(Function(r) r("FileType").ToString()))
+        Assert.Equal("Payer Co (1)", errors.GetFilerAndErrCount().Rows(0)("FilerAndErrCount"))
     End Sub
 
     <Fact>

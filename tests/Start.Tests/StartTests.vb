@@ -1,9 +1,14 @@
 Imports System.Configuration
 Imports System.Data.SQLite
+Imports System.Reflection
 Imports System.Threading
+Imports LanraNix.TaxSoftware
 Imports LanraNix.TaxSoftware.UpdateCheck
 Imports LanraNix.TaxSoftware.ViewModel
 Imports LanraNix.Utilities
+
+' The screens' tests read the database that these tests build afresh, so no two run at once.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' The start's jobs on a database built fresh from the shipped script for each test; one class,
@@ -95,6 +100,24 @@ Public Class StartTests
         Assert.Equal("Beta Co", Sql("SELECT StateID FROM StateCode").Rows.Cast(Of DataRow).Single()(0))
         Assert.True(vm.PayerExist(beta))
         File.Delete(prior)
+    End Sub
+
+    <Fact>
+    Public Sub RegisteringStoresThePreparerAndCountsAsRegistered()
+        Dim screen As New View.FrmRegistration()
+        screen.Show()
+        Dim box = Function(name As String) CType(GetType(View.FrmRegistration).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(screen), Windows.Forms.TextBox)
+        box("txtFirstName").Text = "Ann"
+        box("txtLastName").Text = "Lee"
+        box("txtEmail").Text = " ann@example.com "
+        ' The screen thanks the user in a message box; the timer answers it.
+        Using answer As New Windows.Forms.Timer With {.Interval = 200, .Enabled = True}
+            AddHandler answer.Tick, Sub() Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(f) f.Modal).ToList().ForEach(Sub(f) f.Close())
+            GetType(View.FrmRegistration).GetMethod("cmdRegister_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(screen, {Nothing, EventArgs.Empty})
+        End Using
+
+        Assert.Equal("Ann|Lee|ann@example.com|1", Sql("SELECT PreparerFirstName || '|' || PreparerLastName || '|' || PreparerEmail || '|' || IsRegistered FROM Preparer").Rows(0)(0))
+        Assert.Equal("True", New MdiHostVm().CheckRegistration())
     End Sub
 
     <Fact>
