@@ -115,6 +115,7 @@ Public Class PrintTaxTests
         Assert.Equal("5111_LMB-1099MISC-2020_FrVwng.pdf", template(PrintTax1099Misc.FindPrintClass("1099-MISC", 2020, "B", False)))
         Assert.Equal("5110_LMA-1099MISC-2020_CopyA_Output.pdf", template(PrintTax1099Misc.FindPrintClass("1099-MISC", 2020, "A", False)))
         Assert.Equal("5143_LRD1-1099R-2020-OUTPUT.pdf", template(PrintTax1099R.FindPrintClass("1099-R", 2020, "D", True)))
+        Assert.Equal("5205_L4UP-W2-2020_OUTPUT.pdf", template(PrintTaxW2.FindPrintClass("W-2", 2020, "4UP", False)))
         Assert.Null(PrintTax1099Misc.FindPrintClass("1099-MISC", 2021, "B", True))
         Assert.Null(PrintTax1099A.FindPrintClass("1099-A", 2020, "B", False))
     End Sub

@@ -245,7 +245,7 @@ Public MustInherit Class PrintTaxBase(Of TSelf)
             Dim offset As New PointF(CSng(Val(leftRight)), CSng(Val(upDown)))
             Dim printClass = FindPrintClass(FormName, CInt(Val(SoftwareTaxYear)), copy, String.Equals(formsFormat, "PrePrinted", StringComparison.OrdinalIgnoreCase))
             If printClass IsNot Nothing AndAlso DataMap <> "" AndAlso Items.Any(Function(i) i.Kind = "") Then
-                PrintThroughLibrary(printClass, output, offset)
+                PrintThroughLibrary(printClass, output, offset, copy.EndsWith("UP"))
             Else
                 PrintPlain(output, copy, offset, CSng(Val(secondForm)), formsPerPage)
             End If
@@ -269,7 +269,7 @@ Public MustInherit Class PrintTaxBase(Of TSelf)
         Return If(m.Success, m.Groups(1).Value, Nothing)
     End Function
 
-    ''' <summary>The print class of form, year and copy, for pre-printed paper (output only) or plain paper (whole form).</summary>
+    ''' <summary>The print class of form, year and copy, for pre-printed paper (output only) or plain paper (whole form); backers and classes with no form slots hold no values and are left out.</summary>
     Public Shared Function FindPrintClass(form As String, year As Integer, copy As String, prePrinted As Boolean) As Type
         Dim candidates = PrintClasses.Where(Function(t)
                                                 Dim ft = t.GetCustomAttribute(Of FormTypeAttribute)()
@@ -277,14 +277,15 @@ Public MustInherit Class PrintTaxBase(Of TSelf)
                                                 Dim pa = t.GetCustomAttribute(Of PrintAttribute)()
                                                 Return ft IsNot Nothing AndAlso fy IsNot Nothing AndAlso pa IsNot Nothing AndAlso
                                                     String.Equals(ft.FormType, form, StringComparison.OrdinalIgnoreCase) AndAlso fy.Year = year AndAlso
-                                                    Not pa.TemplateFileName.ToUpperInvariant().Contains("BACKER") AndAlso
+                                                    Not pa.TemplateFileName.ToUpperInvariant().Contains("BACKER") AndAlso CInt(If(t.GetField("FORMS_PER_PAGE")?.GetValue(Nothing), 1)) <> 0 AndAlso
                                                     (CopyOfTemplate(pa.TemplateFileName) = copy OrElse (copy.Length > 2 AndAlso pa.TemplateFileName.ToUpperInvariant().Contains(copy)))
                                             End Function).ToList()
         Dim wanted = If(prePrinted, "OU?T?PUT", "FRVW")
         Return If(candidates.FirstOrDefault(Function(t) Regex.IsMatch(t.GetCustomAttribute(Of PrintAttribute)().TemplateFileName.ToUpperInvariant(), wanted)), candidates.FirstOrDefault())
     End Function
 
-    Private Sub PrintThroughLibrary(printClass As Type, output As String, offset As PointF)
+    ''' <summary>A 3-up or 4-up sheet (copy "3UP" or "4UP") holds one recipient's copies in every slot.</summary>
+    Private Sub PrintThroughLibrary(printClass As Type, output As String, offset As PointF, sameRecipientPerPage As Boolean)
         Dim printer = CType(Activator.CreateInstance(printClass), IPrint)
         Dim iface = printClass.GetMethod("ExtractOperableItems").ReturnType.GetGenericArguments()(0)
         Dim dataType = printClass.Assembly.GetTypes().First(Function(t) iface.IsAssignableFrom(t) AndAlso t.IsClass AndAlso Not t.IsAbstract)
@@ -292,7 +293,7 @@ Public MustInherit Class PrintTaxBase(Of TSelf)
         For Each item In Items.Where(Function(i) i.Kind = "" OrElse i.Kind = "TOTAL")
             forms.Add(ToDataObject(dataType, item))
         Next
-        Dim parameters As New PrintParameters With {.PrintType = PrintParameters.PrintTypeEnum.Flatten, .FormKind = PrintParameters.FormKindEnum.Packed, .PrePrintedOffset = offset}
+        Dim parameters As New PrintParameters With {.PrintType = PrintParameters.PrintTypeEnum.Flatten, .FormKind = If(sameRecipientPerPage, PrintParameters.FormKindEnum.Recipient, PrintParameters.FormKindEnum.Packed), .PrePrintedOffset = offset}
         If output = "View" Then
             Using pdf = printer.PrintToPDF(forms, parameters)
                 ShowPdf(pdf)

@@ -157,7 +157,7 @@ Public Class PrintTaxW3
 
     Private Function W2Totals(state As String, method As Integer) As DataTable
         Dim sums = {"COUNT(f.Id) AS W2Num"}.Concat(Boxes.Select(Function(b) "COALESCE(SUM(f.Amt" & b & "), 0) AS Sum" & b))
-        If String.IsNullOrEmpty(state) OrElse state = "X" Then Return Totals("IrsFormDataW2", sums, MethodFilter("IrsFormDataW2", method))
+        If If(state, "").Length <> 2 Then Return Totals("IrsFormDataW2", sums, MethodFilter("IrsFormDataW2", method))
         sums = sums.Concat({"f.StateCode1 AS StateCode", "COALESCE(SUM(f.AmtStateWages1), 0) AS SumStateWages", "COALESCE(SUM(f.AmtStateIncome1), 0) AS SumStateTax"})
         Return Totals("IrsFormDataW2", sums, " AND f.StateCode1 = @State" & MethodFilter("IrsFormDataW2", method), New SQLiteParameter("@State", state))
     End Function
@@ -178,7 +178,7 @@ Public Class PrintTaxW3
     End Sub
 
     Public Overloads Sub PopulateRecipientsForPrinting(filerId As Integer, payees As ListBox, printed As ListBox, taxForm As String, sort As String, search As String, state As String, method As Integer, printTopHalf As Boolean)
-        FillLists("IrsFormDataW2", filerId, payees, printed, sort, search, Nothing, method, "StateCode1", If(state = "X", Nothing, state))
+        FillLists("IrsFormDataW2", filerId, payees, printed, sort, search, Nothing, method, "StateCode1", If(state?.Length = 2, state, Nothing))
     End Sub
 
     Public Sub PrepareW3ByFilerByState(compId As String, state As String, stateId As String)
