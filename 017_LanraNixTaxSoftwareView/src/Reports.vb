@@ -192,7 +192,8 @@ Friend Class Reports
             .StrTaxForm = cboTaxForms.Text
             .StrReport = cboReports.Text
             If cboPayer.Items.Count > 0 Then
-                .StrWhere = cboPayer.SelectedValue.ToString
+                ' No payer selected (its prompt, as the Master report leaves it) reads as 0, all payers.
+                .StrWhere = If(cboPayer.SelectedValue, 0).ToString
             End If
             If cboRecipient.Items.Count > 0 Then
 

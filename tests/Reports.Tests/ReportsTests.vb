@@ -65,6 +65,8 @@ Public Class ReportsTests
         Assert.Equal({"333-33-3333"}, Shown(Load("Payer/Recipient Report", "", "2"), "R_SSN"))
         Assert.Equal({"111-11-1111|100", "222-22-2222|50"}, Shown(Load("Summary Report", "1099-MISC", "1"), "R_SSN", "RENTS"))
         Assert.Equal({"222-22-2222|11-1111111|50"}, Shown(Load("Summary Report", "1099-MISC", "1", "2"), "R_SSN", "FEDERALID", "RENTS"))
+        ' All Payers: the window leaves the last chosen recipient behind, and it is not read.
+        Assert.Equal({"111-11-1111|100", "222-22-2222|50", "333-33-3333|70"}, Shown(Load("Summary Report", "1099-MISC", "0", "2"), "R_SSN", "RENTS"))
         Assert.Equal({"22-2222222|70.00"}, Shown(Load("Totals Report", "1099-MISC", "2"), "FEDERALID", "RENTS"))
         ' The import error list comes decrypted, as the Import Error List shows it.
         Assert.Equal({"111-11-1111", "222-22-2222"}, Load("Error", "1099-MISC", "1").Rows.Cast(Of DataRow).Select(Function(r) r("TaxId").ToString()).ToArray())

@@ -20,7 +20,7 @@ Public Class ReportContainerVm
     Public Property StrReport As String
     ''' <summary>The payer's Filer Id; 0 for all payers.</summary>
     Public Property StrWhere As String
-    ''' <summary>The recipient's Id; 0 for all recipients.</summary>
+    ''' <summary>The recipient's Id; 0 for all recipients. Read only with a chosen payer: for All Payers the window leaves the last choice here.</summary>
     Public Property StrRecipient As String
     Public Property StrSort As String
 
@@ -43,7 +43,7 @@ Public Class ReportContainerVm
             Case "Summary Report"
                 Dim source = PerRecipientSource(StrTaxForm)
                 If source IsNot Nothing Then
-                    Dt = Query("SELECT * FROM (" & source & ") WHERE (@FilerId = 0 OR COMPFEDID = @FilerId) AND (@RecipientId = 0 OR PERSID = @RecipientId)", filer, recipient)
+                    Dt = Query("SELECT * FROM (" & source & ") WHERE (@FilerId = 0 OR COMPFEDID = @FilerId) AND (@FilerId = 0 OR @RecipientId = 0 OR PERSID = @RecipientId)", filer, recipient)
                     If StrTaxForm = "1095-B" Then Dt2 = Dt.Copy()
                 End If
             Case "Totals Report"
