@@ -375,9 +375,9 @@ Partial Friend Class MdiHost
 
                 pdfPath = CurrMdiHostVm.HelpfileTfp
             End If
-            ' The help file path is taken relative to the application's install folder, and the
-            ' file opens at its table of contents.
-            Help.ShowHelp(Me, My.Application.Info.DirectoryPath & "\" & pdfPath, HelpNavigator.TableOfContents, Nothing)
+            ' The help file path is taken relative to the application's install folder; the PDF
+            ' opens in the desktop's viewer (Mono's Help.ShowHelp does nothing).
+            ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & pdfPath)
             Cursor = Cursors.Default
         End If
     End Sub

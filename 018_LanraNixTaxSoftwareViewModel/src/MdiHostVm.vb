@@ -50,12 +50,12 @@ Public Class MdiHostVm
 #End Region
 
 #Region "Files and product ids"
-    Public ReadOnly Property Helpfile As String = "LaserLink.chm"
-    Public ReadOnly Property HelpfileTfp As String = "TFP.chm"
-    Public ReadOnly Property HelpFileAca As String = "ACA.chm"
+    Public ReadOnly Property Helpfile As String = "LaserLink.pdf"
+    Public ReadOnly Property HelpfileTfp As String = "TFP.pdf"
+    Public ReadOnly Property HelpFileAca As String = "ACA.pdf"
     Public ReadOnly Property QuickHelp As String = "QuickHelp.pdf"
-    Public ReadOnly Property VideoFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "HowTo.mp4")
-    Public ReadOnly Property VideoFileAca As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "HowToAca.mp4")
+    Public ReadOnly Property VideoFile As String = "https://support.example/how-to-use-the-software"
+    Public ReadOnly Property VideoFileAca As String = "https://support.example/how-to-use-the-aca-software"
     Public ReadOnly Property ExtensionRequest As String = "https://www.irs.gov/forms-pubs/about-form-8809"
     Public ReadOnly Property ProductIdLaserlink As Integer = 1
     Public ReadOnly Property ProductIdTfp As Integer = 2
