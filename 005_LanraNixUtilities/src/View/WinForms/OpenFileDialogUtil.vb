@@ -17,7 +17,7 @@ Namespace View.WinForms
         End Function
 
         Public Function OpenFileDialogBackupDb(initialDirectory As String, title As String) As String
-            Return ShowDialog(New OpenFileDialog(), "Database Backup (*.db)|*.db|All Files (*.*)|*.*", initialDirectory, title, "")
+            Return ShowDialog(New OpenFileDialog(), "Backup File (*.bak)|*.bak|Data File (*.db)|*.db|All Files (*.*)|*.*", initialDirectory, title, "")
         End Function
 
         ''' <summary>
