@@ -74,7 +74,7 @@ Public Class CreateAcount
                     Dim validator As New RecipientAndFilerValidator
                     messageList = validator.EmailValid(CreateAccountStep11.txtEmail.Text)
 
-                    messageList = validator.PasswordValid(CreateAccountStep11.txtPassword.Text)
+                    For Each m In validator.PasswordValid(CreateAccountStep11.txtPassword.Text) : messageList(m.Key) = m.Value : Next
                     If messageList.Count > 0 Then
                         Dim presenter As New MessagePresenter(messageList)
                         presenter.ShowDialog()

@@ -595,7 +595,7 @@ Public Class EfileForms
         LabChange(lbl)
     End Sub
 
-    Private Sub RecipientsToEfile_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Friend Sub RecipientsToEfile_SelectedIndexChanged(sender As Object, e As EventArgs)
 
         'Use LabChange as handler. This handler need clean the selctindex of the other list
         LabChange(0)
@@ -603,7 +603,7 @@ Public Class EfileForms
     ' isEfiled: to e-file list is 0, e-filed list is 1, others (initial) is 2
 
 
-    Private Sub LabChange(ByRef isEfiled As Integer)
+    Friend Sub LabChange(ByRef isEfiled As Integer)
         ' Keeps the two lists from holding selections at the same time. 1 (a change in the e-filed
         ' list) clears the to-e-file selection, 0 clears the e-filed selection, and 2 clears
         ' neither and only refreshes the labels. The reset helpers detach the handlers first, so
@@ -654,7 +654,7 @@ Public Class EfileForms
         If Vm.SessionExpired Then Me.Close()
     End Sub
 
-    Private Sub RecipientsEfiled_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Friend Sub RecipientsEfiled_SelectedIndexChanged(sender As Object, e As EventArgs)
         LabChange(1)
         ' In multiple-payer mode, every change that leaves at least one payer selected opens a
         ' modal report. It covers the chosen form type, or exported payers in export mode. Outside

@@ -51,9 +51,14 @@ Public Class EfileProgress
         Close()
     End Sub
 
-    ''' <summary>Loads the window's two lists again, as its Reset button does.</summary>
+    ''' <summary>
+    ''' Loads the window's two lists again with their selection handlers detached, as a change of
+    ''' form does, so the rebinding opens no e-file report; then refreshes the counts.
+    ''' </summary>
     Private Sub RefreshLists()
         With _efileForms
+            RemoveHandler .RecipientsToEfile.SelectedIndexChanged, AddressOf .RecipientsToEfile_SelectedIndexChanged
+            RemoveHandler .RecipientsEfiled.SelectedIndexChanged, AddressOf .RecipientsEfiled_SelectedIndexChanged
             If .SinglePayer.Checked AndAlso .cboPayer.SelectedValue IsNot Nothing Then
                 Dim payerId = .cboPayer.SelectedValue.ToString
                 If _vm.SelectedItem = "Payers_Recipients" Then
@@ -74,6 +79,9 @@ Public Class EfileProgress
             End If
             .RecipientsToEfile.SelectedIndex = -1
             .RecipientsEfiled.SelectedIndex = -1
+            AddHandler .RecipientsToEfile.SelectedIndexChanged, AddressOf .RecipientsToEfile_SelectedIndexChanged
+            AddHandler .RecipientsEfiled.SelectedIndexChanged, AddressOf .RecipientsEfiled_SelectedIndexChanged
+            .LabChange(2)
         End With
     End Sub
 End Class
