@@ -42,7 +42,7 @@ Public Module MyMsg
             Dim line As New FlowLayoutPanel With {.AutoSize = True}
             Dim icon As Icon = GetIcon(flags)
             If icon IsNot Nothing Then line.Controls.Add(New PictureBox With {.Image = icon.ToBitmap(), .Size = icon.Size})
-            line.Controls.Add(New Label With {.Text = prompt, .AutoSize = True, .MaximumSize = New Size(420, 0)})
+            line.Controls.Add(New Label With {.Text = prompt, .UseMnemonic = False, .AutoSize = True, .MaximumSize = New Size(420, 0)})
             Dim buttons As New FlowLayoutPanel With {.AutoSize = True, .Anchor = AnchorStyles.Right}
             For i = 0 To 2
                 If String.IsNullOrEmpty(labels(i)) Then Continue For
