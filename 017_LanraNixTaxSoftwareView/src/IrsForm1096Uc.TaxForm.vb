@@ -32,4 +32,13 @@ Partial Public Class IrsForm1096Uc
         End If
     End Sub
 
+    ''' <summary>
+    ''' The contact boxes are locked unless the filing method is Paper; a click on one says so.
+    ''' </summary>
+    Private Sub ContactBox_Click(sender As Object, e As EventArgs) Handles txtEmailAddress.Click, txtFaxNum.Click, txtPersonName.Click, txtPhone.Click
+        If Not CType(Me.ParentForm, DataList).cbGetEfile.Text.Contains("Paper") Then
+            MsgBox("The 'Paper' filing method must be selected in order to edit this field.", MsgBoxStyle.Exclamation, "1096")
+        End If
+    End Sub
+
 End Class

@@ -88,7 +88,7 @@ Public Class IrsFormW3CVm
     Public Sub RetrieveYearData(filerId As Integer, filing As Integer)
         CurrFilerId = filerId
         DtYearCorrected = Query("SELECT 0 AS Id, '' AS YearCorrected UNION ALL SELECT ROW_NUMBER() OVER (ORDER BY c.YearCorrected), CAST(c.YearCorrected AS TEXT)" &
-                                " FROM Recipient r INNER JOIN IrsFormDataW2c c ON c.RecipientId = r.Id WHERE r.FilerId = @FilerId AND c.IsFinished = 1" &
+                                " FROM Recipient r INNER JOIN IrsFormDataW2c c ON c.RecipientId = r.Id WHERE r.FilerId = @FilerId AND c.IsFinished = 1 AND c.YearCorrected IS NOT NULL" &
                                 FilingFilter(filing, "c") & " GROUP BY c.YearCorrected", New SQLiteParameter("@FilerId", filerId))
     End Sub
 
