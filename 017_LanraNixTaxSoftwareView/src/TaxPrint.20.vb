@@ -141,6 +141,7 @@ Partial Friend Class TaxPrint
 
         Me.cboState.DataSource = Nothing
         Me.cboState.Items.Clear()
+        Me.cboState.Text = String.Empty
 
         Me.fra96Info.Visible = True
 
