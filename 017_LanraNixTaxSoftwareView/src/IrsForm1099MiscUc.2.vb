@@ -97,6 +97,7 @@ Partial Public Class IrsForm1099MiscUc
             ' Only a clean validation reaches the update, and its result is what the caller
             ' receives.
             original = Vm.UpdateTaxData()
+            lblClientId.Text = Vm.TransId
             BChange = False
         End If
         Return original

@@ -108,6 +108,7 @@ Partial Public Class IrsForm1099NecUc
         End If
         If myDict.Count = 0 Then
             myDict = Vm.UpdateTaxData()
+            lblClientId.Text = Vm.TransId
             BChange = False
         End If
 

@@ -47,7 +47,7 @@ Partial Public Class IrsForm1099OidUc
         ' The instruction file is looked up under the application folder and opened through its
         ' shell file association.
         Dim path As String = My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099OidInstruction
-        Start(path)
+        ShellUtil.Open(path)
         Cursor = Cursors.Default
     End Sub
 
