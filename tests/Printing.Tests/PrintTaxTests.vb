@@ -79,7 +79,7 @@ Public Class PrintTaxTests
 
     <Fact>
     Public Sub FormWithoutPrintClass_PrintsItsBoxesAndValues_WithTotalsOfTheCombinedForms()
-        Run("INSERT INTO IrsFormData1099A (RecipientId, AmtBalance, AmtFairMarket) VALUES (1, 2500.00, 250.00), (2, 1500.00, 150.00);")
+        Run("INSERT INTO IrsFormData1099A (RecipientId, AmtBalance, AmtFairMarket, AcquisitionDate) VALUES (1, 2500.00, 250.00, '2020-07-07 00:00:00'), (2, 1500.00, 150.00, NULL);")
         Dim vm As New PrintTax1099A(Nothing)
         vm.Prepare1099A("1", "1", "01")
         vm.Prepare1099A("1", "2", "01")
@@ -94,6 +94,8 @@ Public Class PrintTaxTests
         Assert.Contains("Fair Market: 150.00", text)
         Assert.Contains("Balance: 4,000.00", text)
         Assert.Contains("Fair Market: 400.00", text)
+        Assert.Contains("Acquisition Date: 07/07/2020", text)
+        Assert.DoesNotContain("00:00:00", text)
     End Sub
 
     <Fact>

@@ -400,6 +400,8 @@ Public MustInherit Class PrintTaxBase(Of TSelf)
                     If CBool(value) Then lines.Add(BoxLabel(col.ColumnName) & ": X")
                 ElseIf IsAmount(col) Then
                     If CDec(Val(value.ToString())) <> 0 Then lines.Add(BoxLabel(col.ColumnName) & ": " & CDec(Val(value.ToString())).ToString("N2"))
+                ElseIf TypeOf value Is Date Then
+                    lines.Add(BoxLabel(col.ColumnName) & ": " & CDate(value).ToString("MM/dd/yyyy"))
                 Else
                     lines.Add(BoxLabel(col.ColumnName) & ": " & value.ToString())
                 End If
