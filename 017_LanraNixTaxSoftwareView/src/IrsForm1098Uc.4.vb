@@ -250,11 +250,11 @@ Partial Public Class IrsForm1098Uc
     ''' passes through "12/25" to "12/25/". Nothing is added while the last key was Backspace, so a
     ''' deleted slash stays deleted.
     ''' </summary>
-    Private Sub dtpOrigination_KeyUp(sender As Object, e As EventArgs) Handles dtpOrigination.TextChanged
+    Private Sub dtpOrigination_KeyUp(sender As Object, e As EventArgs) Handles dtpOrigination.TextChanged, dtpAcquisition.TextChanged
         If (_changeCode = Keys.Back) Or (String.IsNullOrEmpty(sender.text)) Then
         Else
 
-            dtpOrigination.ForeColor = Color.Black
+            sender.ForeColor = Color.Black
 
             If (Replace(sender.text, "/", "").Length = 2 Or Replace(sender.text, "/", "").Length = 4) Then
                 ' Setting Text below raises TextChanged again with the same digit count. This

@@ -110,6 +110,9 @@ Partial Class IrsFormW2CUc
         Me.Label52.Name = "Label52"
         Me.TextBox17.Name = "TextBox17"
         Dim layout As New IrsFormLayout(Me, Me.TabControl1.Bottom + 30)
+        layout.AddHidden(Me.Label2, NameOf(Label2))
+        layout.AddHidden(Me.Label59, NameOf(Label59))
+        layout.AddText(Me.lblInstruction, NameOf(lblInstruction), "Official W-2C IRS Instructions")
         layout.Add(Me.txtStateId1Correct, NameOf(txtStateId1Correct), "State Id 1 Correct")
         layout.AddHidden(Me.Label84, NameOf(Label84))
         layout.Add(Me.txtStateCode1Correct, NameOf(txtStateCode1Correct), "State Code 1 Correct")

@@ -117,7 +117,7 @@ Public Class TaxFormsTests
     <InlineData("IrsFormW2Vm", "Wages", "AmtWages")>
     <InlineData("IrsFormW2CVm", "WagesCorrect", "WagesCorrect")>
     <InlineData("IrsFormW2GVm", "AmtReportWinnings", "AmtReportWinnings", "DateWon", "DateWon")>
-    <InlineData("IrsForm1095BVm", Nothing, Nothing, "L18Dob", "L24_Dob")>
+    <InlineData("IrsForm1095BVm", Nothing, Nothing, "L17Dob", "L23_Dob")>
     <InlineData("IrsForm1095CVm", "ContributionAllMonths", "ContributionAllMonths", "L17_Dob", "L17_Dob")>
     Public Sub RecipientForm_SavesAndReadsBackItsOwnBoxes(form As String, amount As String, amountColumn As String, Optional dateBox As String = Nothing, Optional dateColumn As String = Nothing)
         Dim type = GetType(BaseIrsFormVm).Assembly.GetType("LanraNix.TaxSoftware.ViewModel." & form, True)

@@ -63,6 +63,7 @@ Public Class IrsForm1095BVm
             "Is40Feb=Is34Feb;Is40Jan=Is34Jan;Is40July=Is34July;Is40June=Is34June;Is40Mar=Is34Mar;" &
             "Is40May=Is34May;Is40Nov=Is34Nov;Is40Oct=Is34Oct;Is40Sep=Is34Sep;L23_FirstName=L17FirstName;" &
             "L23_LastName=L17LastName;L23_MI=L17Midname;L23_TIN=L17Tin;L24_Dob=L18Dob;" &
+            "L23_Dob=L17Dob;L23_Suffix=L17Suffix;L24_Suffix=L18Suffix;L25_Suffix=L19Suffix;L26_Suffix=L20Suffix;L27_Suffix=L21Suffix;L28_Suffix=L22Suffix;" &
             "L24_FirstName=L18FirstName;L24_LastName=L18LastName;L24_MI=L18Midname;L24_TIN=L18Tin;" &
             "L25_Dob=L19Dob;L25_FirstName=L19FirstName;L25_LastName=L19LastName;L25_MI=L19Midname;" &
             "L25_TIN=L19Tin;L26_Dob=L20Dob;L26_FirstName=L20FirstName;L26_LastName=L20LastName;" &
@@ -70,23 +71,23 @@ Public Class IrsForm1095BVm
             "L27_LastName=L21LastName;L27_MI=L21Midname;L27_TIN=L21Tin;L28_Dob=L22Dob;" &
             "L28_FirstName=L22FirstName;L28_LastName=L22LastName;L28_MI=L22Midname;L28_TIN=L22Tin;" &
             "L29_Dob=L23Dob;L29_FirstName=L23FirstName;L29_LastName=L23LastName;L29_MI=L23Midname;" &
-            "L23_Suffix=L23Suffix;L29_TIN=L23Tin;L30_Dob=L24Dob;L30_FirstName=L24FirstName;" &
-            "L30_LastName=L24LastName;L30_MI=L24Midname;L24_Suffix=L24Suffix;L30_TIN=L24Tin;" &
+            "L29_Suffix=L23Suffix;L29_TIN=L23Tin;L30_Dob=L24Dob;L30_FirstName=L24FirstName;" &
+            "L30_LastName=L24LastName;L30_MI=L24Midname;L30_Suffix=L24Suffix;L30_TIN=L24Tin;" &
             "L31_Dob=L25Dob;L31_FirstName=L25FirstName;L31_LastName=L25LastName;L31_MI=L25Midname;" &
-            "L25_Suffix=L25Suffix;L31_TIN=L25Tin;L32_Dob=L26Dob;L32_FirstName=L26FirstName;" &
-            "L32_LastName=L26LastName;L32_MI=L26Midname;L26_Suffix=L26Suffix;L32_TIN=L26Tin;" &
+            "L31_Suffix=L25Suffix;L31_TIN=L25Tin;L32_Dob=L26Dob;L32_FirstName=L26FirstName;" &
+            "L32_LastName=L26LastName;L32_MI=L26Midname;L32_Suffix=L26Suffix;L32_TIN=L26Tin;" &
             "L33_Dob=L27Dob;L33_FirstName=L27FirstName;L33_LastName=L27LastName;L33_MI=L27Midname;" &
-            "L27_Suffix=L27Suffix;L33_TIN=L27Tin;L34_Dob=L28Dob;L34_FirstName=L28FirstName;" &
-            "L34_LastName=L28LastName;L34_MI=L28Midname;L28_Suffix=L28Suffix;L34_TIN=L28Tin;" &
+            "L33_Suffix=L27Suffix;L33_TIN=L27Tin;L34_Dob=L28Dob;L34_FirstName=L28FirstName;" &
+            "L34_LastName=L28LastName;L34_MI=L28Midname;L34_Suffix=L28Suffix;L34_TIN=L28Tin;" &
             "L35_Dob=L29Dob;L35_FirstName=L29FirstName;L35_LastName=L29LastName;L35_MI=L29Midname;" &
-            "L29_Suffix=L29Suffix;L35_TIN=L29Tin;L36_Dob=L30Dob;L36_FirstName=L30FirstName;" &
-            "L36_LastName=L30LastName;L36_MI=L30Midname;L30_Suffix=L30Suffix;L36_TIN=L30Tin;" &
+            "L35_Suffix=L29Suffix;L35_TIN=L29Tin;L36_Dob=L30Dob;L36_FirstName=L30FirstName;" &
+            "L36_LastName=L30LastName;L36_MI=L30Midname;L36_Suffix=L30Suffix;L36_TIN=L30Tin;" &
             "L37_Dob=L31Dob;L37_FirstName=L31FirstName;L37_LastName=L31LastName;L37_MI=L31Midname;" &
-            "L31_Suffix=L31Suffix;L37_TIN=L31Tin;L38_Dob=L32Dob;L38_FirstName=L32FirstName;" &
-            "L38_LastName=L32LastName;L38_MI=L32Midname;L32_Suffix=L32Suffix;L38_TIN=L32Tin;" &
+            "L37_Suffix=L31Suffix;L37_TIN=L31Tin;L38_Dob=L32Dob;L38_FirstName=L32FirstName;" &
+            "L38_LastName=L32LastName;L38_MI=L32Midname;L38_Suffix=L32Suffix;L38_TIN=L32Tin;" &
             "L39_Dob=L33Dob;L39_FirstName=L33FirstName;L39_LastName=L33LastName;L39_MI=L33Midname;" &
-            "L33_Suffix=L33Suffix;L39_TIN=L33Tin;L40_Dob=L34Dob;L40_FirstName=L34FirstName;" &
-            "L40_LastName=L34LastName;L40_MI=L34Midname;L34_Suffix=L34Suffix;L40_TIN=L34Tin;" &
+            "L39_Suffix=L33Suffix;L39_TIN=L33Tin;L40_Dob=L34Dob;L40_FirstName=L34FirstName;" &
+            "L40_LastName=L34LastName;L40_MI=L34Midname;L40_Suffix=L34Suffix;L40_TIN=L34Tin;" &
             "OriginCoverage;EmployerPostal=Postal;RecipientDob;")
     End Sub
 
