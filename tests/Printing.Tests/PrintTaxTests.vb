@@ -78,6 +78,23 @@ Public Class PrintTaxTests
     End Sub
 
     <Fact>
+    Public Sub W2_PrintsItsStateAndTheEmployersStateId()
+        Run("INSERT INTO IrsFormDataW2 (RecipientId, AmtWages, StateCode1, StateId1, AmtStateWages1) VALUES (1, 5000, 'TN', '12345678', 4321);")
+        Dim vm As New PrintTaxW2(Nothing)
+        Dim payees As New ListBox With {.BindingContext = New BindingContext}, printed As New ListBox With {.BindingContext = New BindingContext}
+        vm.PopulateRecipientsForPrinting(1, payees, printed, "W-2", "TIN", "", False, 2, False)
+        For Each key In Keys(payees)
+            vm.PrepareW2("1", key(0), key(1))
+        Next
+        vm.PrintW2("2UP", "View", "B", "0", "0", "0", "Laser Generated")
+
+        Dim text = PdfText(vm.LastPdfPath)
+        Assert.Contains("4,321.00", text)
+        Assert.Contains("TN", text)
+        Assert.Contains("12345678", text)
+    End Sub
+
+    <Fact>
     Public Sub FormWithoutPrintClass_PrintsItsBoxesAndValues_WithTotalsOfTheCombinedForms()
         Run("INSERT INTO IrsFormData1099A (RecipientId, AmtBalance, AmtFairMarket, AcquisitionDate) VALUES (1, 2500.00, 250.00, '2020-07-07 00:00:00'), (2, 1500.00, 150.00, NULL);")
         Dim vm As New PrintTax1099A(Nothing)
