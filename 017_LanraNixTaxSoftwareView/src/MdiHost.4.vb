@@ -19,6 +19,21 @@ Partial Class MdiHost
         defaultPrinter = defaultPrinter
         Return defaultPrinter
     End Function
+    ''' <summary>
+    ''' Mono shares a named mutex only within one process; a lock on a file named like the mutex in
+    ''' the temp folder holds across processes and ends with the process. Only a lock held by another
+    ''' copy refuses the start.
+    ''' </summary>
+    Private _instanceLock As IO.FileStream
+    Private Function LockInstanceFile(name As String) As Boolean
+        Try
+            _instanceLock = New IO.FileStream(IO.Path.Combine(IO.Path.GetTempPath(), name & ".lock"), IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite)
+            _instanceLock.Lock(0, 1)
+        Catch ex As Exception
+            Return _instanceLock Is Nothing
+        End Try
+        Return True
+    End Function
     Private Sub frmMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         Try
@@ -32,7 +47,7 @@ Partial Class MdiHost
             ' The mutex is named after the executable's file name only, so copies started from
             ' different folders still block each other. WaitOne(0) returns at once, and End stops
             ' the whole process.
-            If Not (_objMutex.WaitOne(0, False)) Then
+            If Not (_objMutex.WaitOne(0, False)) OrElse Not LockInstanceFile(thispath) Then
                 _objMutex.Close()
                 _objMutex = Nothing
                 MsgBox("A copy of application is already running!", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, ViewModel.BaseVm.SoftwareTitle)
