@@ -54,8 +54,8 @@ Public Class MdiHostVm
     Public ReadOnly Property HelpfileTfp As String = "TFP.pdf"
     Public ReadOnly Property HelpFileAca As String = "ACA.pdf"
     Public ReadOnly Property QuickHelp As String = "QuickHelp.pdf"
-    Public ReadOnly Property VideoFile As String = "https://support.example/how-to-use-the-software"
-    Public ReadOnly Property VideoFileAca As String = "https://support.example/how-to-use-the-aca-software"
+    Public ReadOnly Property VideoFile As String = New TutorialOnScreenVm().HowToUseSoftware
+    Public ReadOnly Property VideoFileAca As String = New TutorialOnScreenVm().HowToUseAca
     Public ReadOnly Property ExtensionRequest As String = "https://www.irs.gov/forms-pubs/about-form-8809"
     Public ReadOnly Property ProductIdLaserlink As Integer = 1
     Public ReadOnly Property ProductIdTfp As Integer = 2
