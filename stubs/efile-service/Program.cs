@@ -2,13 +2,16 @@
 // It answers the program's calls (WebApiCall in the view models) on http://127.0.0.1:<port>/ from
 // what it is sent, and keeps its accounts, sessions and filings while it runs:
 //   POST /api/token     client or refresh token (two lines: access, refresh)
-//   POST /api/verify    ValidUser or InValidUser for the e-mail
-//   POST /api/register  "true" when the account is new
-//   POST /api/login     VALID!! with header X-Session-Token, or "Error: ..."
+//   POST /api/verify    InactivePartnerProductKey unless the productKey is active; else ValidUser or InValidUser for the e-mail
+//   POST /api/register  "true" when the product key is active and the account is new
+//   POST /api/login     VALID!! with header X-Session-Token, or "Error: ..." (also for a product key that is not active)
 //   POST /api/landing   the address of the site's page for a service, opened with the session
 //   POST /api/upload    an e-file workbook (ImportExport.Efile), read back and counted: "Accepted: n"
 //   GET  /<service>?session=...  the page: the account and its filings
-// Start: mono EfileService.exe [port]   (default 8766)
+// The partner product key check stays in force: a product key is active only when this run was
+// told so with --active-key KEY (a test's own start names the key of its own database). Started
+// without one, the stand-in answers every key, the empty one too, as not active.
+// Start: mono EfileService.exe [port] [--active-key KEY]...   (default port 8766, no key active)
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -44,14 +47,22 @@ namespace EfileService
         static readonly Dictionary<string, Account> Accounts = new Dictionary<string, Account>(StringComparer.OrdinalIgnoreCase);
         static readonly HashSet<string> Tokens = new HashSet<string>();
         static readonly Dictionary<string, string> Sessions = new Dictionary<string, string>();
+        /// <summary>The product keys this run was told are active; none unless the start names them.</summary>
+        static readonly HashSet<string> ActiveKeys = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
 
         static void Main(string[] args)
         {
-            int port = args.Length > 0 ? int.Parse(args[0]) : 8766;
+            int port = 8766;
+            for (int i = 0; i < args.Length; i++)
+            {
+                if (args[i] == "--active-key" && i + 1 < args.Length) ActiveKeys.Add(args[++i].Trim());
+                else port = int.Parse(args[i]);
+            }
+            ActiveKeys.Remove("");
             var listener = new HttpListener();
             listener.Prefixes.Add($"http://127.0.0.1:{port}/");
             listener.Start();
-            Console.WriteLine($"e-file stand-in listening on http://127.0.0.1:{port}/");
+            Console.WriteLine($"e-file stand-in listening on http://127.0.0.1:{port}/ ({ActiveKeys.Count} product key(s) active)");
             while (true)
             {
                 var context = listener.GetContext();
@@ -77,6 +88,7 @@ namespace EfileService
                 ? HttpUtility.ParseQueryString(new StreamReader(request.InputStream).ReadToEnd()) : request.QueryString;
             string email = form["email"] ?? "";
             Accounts.TryGetValue(email, out Account account);
+            bool keyActive = ActiveKeys.Contains((form["productKey"] ?? "").Trim());
             switch (path)
             {
                 case "api/token":
@@ -87,12 +99,15 @@ namespace EfileService
                     Tokens.Add(refresh);
                     return access + "\n" + refresh;
                 case "api/verify":
+                    if (!keyActive) return "InactivePartnerProductKey";
                     return account == null ? "InValidUser" : "ValidUser";
                 case "api/register":
+                    if (!keyActive) return "InactivePartnerProductKey";
                     if (!Tokens.Contains(form["token"] ?? "") || account != null || email == "") return "false";
                     Accounts[email] = new Account { Password = form["password"], FirstName = form["firstName"], LastName = form["lastName"], Company = form["company"], Site = form["site"] };
                     return "true";
                 case "api/login":
+                    if (!keyActive) return "Error: InactivePartnerProductKey - e-file access is denied; the product key is inactive.";
                     if (!Tokens.Contains(form["token"] ?? "")) return "Error: Bad Request - the token is unknown.";
                     if (account == null || account.Password != form["password"]) return "Error: The e-mail or password is incorrect.";
                     string session = NewToken();

@@ -5,11 +5,19 @@ Imports System.Net
 Imports LanraNix.TaxSoftware.ViewModel
 Imports LanraNix.Utilities
 
-''' <summary>Starts the e-file service stand-in (stubs/efile-service) on the port of the EfileApiUrl setting.</summary>
+''' <summary>
+''' Starts the e-file service stand-in (stubs/efile-service) on the port of the EfileApiUrl setting,
+''' told that one product key is active: ActiveKey, a key of the program's own list (the list
+''' QueryBuilder.InsertNewProductKeys writes on the first start), which the tests' database is given.
+''' Every other key, the shipped database's empty one too, stays inactive to this copy.
+''' </summary>
 Public Class EfileServiceFixture
     Implements IDisposable
 
-    Private ReadOnly _service As Process = Process.Start(New ProcessStartInfo("mono", "EfileService.exe " & New Uri(ConfigurationManager.AppSettings("EfileApiUrl")).Port) With {
+    Public Const ActiveKey As String = "8549 2573 TEST"
+
+    Private ReadOnly _service As Process = Process.Start(New ProcessStartInfo("mono",
+        $"EfileService.exe {New Uri(ConfigurationManager.AppSettings("EfileApiUrl")).Port} --active-key ""{ActiveKey}""") With {
         .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory, .UseShellExecute = False, .RedirectStandardOutput = True})
 
     Public Sub New()
@@ -23,7 +31,9 @@ End Class
 
 ''' <summary>
 ''' The e-file jobs as the screens join them (CreateAcount, LoginIn, EfileForms, EfileProgress),
-''' against the stand-in, on a database built fresh from the shipped script for each test.
+''' against the stand-in, on a database built fresh from the shipped script for each test, brought
+''' up to date as the first start does (DbUpdateVm) and given the stand-in's active product key as
+''' the Product Key dialog does (UpgradeVersionVm).
 ''' </summary>
 Public Class EfileTests
     Implements IClassFixture(Of EfileServiceFixture)
@@ -36,8 +46,29 @@ Public Class EfileTests
         Dim folder = AppDomain.CurrentDomain.BaseDirectory
         SQLiteConnection.ClearAllPools()
         File.Delete(Path.Combine(folder, "Database", "DataFile", "TaxSoftware_2020.db"))
+        File.Delete(_host.EfileInfoPath)
         DbUtils.ExecuteSqLiteDataset(_connection, File.ReadAllText(Path.Combine(folder, "TaxSoftware_2020.sql")))
+        Call New DbUpdateVm().Update()
+        UseProductKey(EfileServiceFixture.ActiveKey)
     End Sub
+
+    ''' <summary>The Product Key dialog's change of key: only a key the database holds for the edition is saved.</summary>
+    Private Sub UseProductKey(key As String)
+        Dim vm As New UpgradeVersionVm
+        Dim siteAndEdition = vm.ValidateLslProductKey(key).Split(","c)
+        Assert.Equal(String.Empty, vm.UpdateProductKey(key, siteAndEdition(1), siteAndEdition(0), ""))
+    End Sub
+
+    Private Function Preparer() As DataRow
+        Return DbUtils.ExecuteSqLiteDataset(_connection, QueryBuilder.GetPreparer).Tables(0).Rows(0)
+    End Function
+
+    ''' <summary>The preparer's product key, which CreateAcount and LoginIn send along.</summary>
+    Private ReadOnly Property ProductKey As String
+        Get
+            Return Preparer()("ProductKey").ToString()
+        End Get
+    End Property
 
     Private ReadOnly Property BaseUrl As String
         Get
@@ -70,20 +101,27 @@ Public Class EfileTests
         Return filerId
     End Function
 
-    ''' <summary>CreateAcount's last step for a new e-mail: verify, token, register, record locally.</summary>
+    Private Function NewToken() As String
+        Return WebApiCall.GetToken(New WebApiCall.AuthorizationRequest With {.ClientId = "id", .Secret = "secret", .Scope = "connect_software"}, BaseUrl, Site)
+    End Function
+
+    ''' <summary>
+    ''' CreateAcount's last step for a new e-mail, with the preparer's product key: verify, then for
+    ''' InValidUser a token, the registration and the local record. Gives the registration's reply,
+    ''' or the verification's when that is not InValidUser (and then nothing more is done).
+    ''' </summary>
     Private Function CreateAccount(password As String) As String
-        Assert.Equal("InValidUser", WebApiCall.VerifyUserAccount(BaseUrl, Site, _email, ""))
-        Dim token = WebApiCall.GetToken(New WebApiCall.AuthorizationRequest With {.ClientId = "id", .Secret = "secret", .Scope = "connect_software"}, BaseUrl, Site)
-        Dim result = WebApiCall.RegisterNewUser(BaseUrl, Site, token, _email, "", password, "Ann", "Lee", "Acme")
+        Dim verified = WebApiCall.VerifyUserAccount(BaseUrl, Site, _email, ProductKey)
+        If verified <> "InValidUser" Then Return verified
+        Dim result = WebApiCall.RegisterNewUser(BaseUrl, Site, NewToken(), _email, ProductKey, password, "Ann", "Lee", "Acme")
         If result = "true" Then Call New UpdateEfileAccount().CreateNewEfileAccount(_email, Site, True, Site & "/forgot-password", True)
         Return result
     End Function
 
-    ''' <summary>LoginIn for a verified user: a token, then the login.</summary>
+    ''' <summary>LoginIn for a verified user, with the preparer's product key: a token, then the login.</summary>
     Private Function LogIn(password As String) As String
-        Assert.Equal("ValidUser", WebApiCall.VerifyUserAccount(BaseUrl, Site, _email, ""))
-        Dim token = WebApiCall.GetToken(New WebApiCall.AuthorizationRequest With {.ClientId = "id", .Secret = "secret", .Scope = "connect_software"}, BaseUrl, Site)
-        Return WebApiCall.Login(BaseUrl, Site, token, _email, password, "")
+        Assert.Equal("ValidUser", WebApiCall.VerifyUserAccount(BaseUrl, Site, _email, ProductKey))
+        Return WebApiCall.Login(BaseUrl, Site, NewToken(), _email, password, ProductKey)
     End Function
 
     Private Function Page(service As String) As String
@@ -99,13 +137,42 @@ Public Class EfileTests
 
         Assert.Contains(_email, _host.RetrieveEfileAccount())
         Assert.Equal(_email, DbUtils.ExecuteSqLiteDataset(_connection, QueryBuilder.GetPreparer).Tables(0).Rows(0)("PreparerEmail"))
-        Assert.Equal("ValidUser", WebApiCall.VerifyUserAccount(BaseUrl, Site, _email, ""))
-        Assert.Equal("false", WebApiCall.RegisterNewUser(BaseUrl, Site, WebApiCall.Token, _email, "", "Other#2", "Ann", "Lee", ""))
+        Assert.Equal("ValidUser", WebApiCall.VerifyUserAccount(BaseUrl, Site, _email, ProductKey))
+        Assert.Equal("false", WebApiCall.RegisterNewUser(BaseUrl, Site, WebApiCall.Token, _email, ProductKey, "Other#2", "Ann", "Lee", ""))
+    End Sub
+
+    <Fact>
+    Public Sub AKeyTheServiceWasNotToldOfIsInactiveAndNoAccountIsRecorded()
+        ' Another key of the program's list: the program takes it, the stand-in was not told it is active.
+        UseProductKey("8549 2573 DM20")
+
+        Assert.Equal("InactivePartnerProductKey", CreateAccount("Secret#1"))
+
+        Assert.False(File.Exists(_host.EfileInfoPath))
+        Assert.NotEqual(_email, Preparer()("PreparerEmail").ToString())
+        Assert.Equal("InactivePartnerProductKey", WebApiCall.RegisterNewUser(BaseUrl, Site, NewToken(), _email, ProductKey, "Secret#1", "Ann", "Lee", "Acme"))
+        UseProductKey(EfileServiceFixture.ActiveKey)
+        Assert.Equal("InValidUser", WebApiCall.VerifyUserAccount(BaseUrl, Site, _email, ProductKey))
+    End Sub
+
+    <Fact>
+    Public Sub TheShippedDatabasesEmptyKeyIsInactive()
+        Assert.Equal("InactivePartnerProductKey", WebApiCall.VerifyUserAccount(BaseUrl, Site, _email, ""))
+        Assert.Equal("InactivePartnerProductKey", WebApiCall.RegisterNewUser(BaseUrl, Site, NewToken(), _email, "", "Secret#1", "Ann", "Lee", "Acme"))
+    End Sub
+
+    <Fact>
+    Public Sub AnAccountCannotLogInWithAKeyThatIsNotActive()
+        Assert.Equal("true", CreateAccount("Secret#1"))
+        UseProductKey("8549 2573 DM20")
+
+        Assert.Equal("InactivePartnerProductKey", WebApiCall.VerifyUserAccount(BaseUrl, Site, _email, ProductKey))
+        Assert.StartsWith("Error: InactivePartnerProductKey", WebApiCall.Login(BaseUrl, Site, NewToken(), _email, "Secret#1", ProductKey))
     End Sub
 
     <Fact>
     Public Sub AWrongPasswordGivesTheServicesError()
-        CreateAccount("Secret#1")
+        Assert.Equal("true", CreateAccount("Secret#1"))
 
         Dim reply = LogIn("wrong")
 
@@ -114,7 +181,7 @@ Public Class EfileTests
 
     <Fact>
     Public Sub UploadingTwo1099MiscMarksThemFiledAndTheServiceCountsThem()
-        CreateAccount("Secret#1")
+        Assert.Equal("true", CreateAccount("Secret#1"))
         Assert.Equal("VALID!!", LogIn("Secret#1"))
         Dim filerId = AddPayer("Acme Supply", {"Jane", "John"}, {1200.5D, 75D}).ToString()
         Dim vm As New EfileFormsVm With {.BaseUrl = BaseUrl, .PartnerSite = Site}
@@ -139,7 +206,7 @@ Public Class EfileTests
 
     <Fact>
     Public Sub ExportingTwoPayersReachesTheServiceAndMarksThemExported()
-        CreateAccount("Secret#1")
+        Assert.Equal("true", CreateAccount("Secret#1"))
         Assert.Equal("VALID!!", LogIn("Secret#1"))
         Dim payers = {AddPayer("North Co", {"Ada"}), AddPayer("South Co", {"Bob"})}
         Dim vm As New EfileFormsVm With {.BaseUrl = BaseUrl, .PartnerSite = Site}
