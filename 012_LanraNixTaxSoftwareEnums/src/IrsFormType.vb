@@ -44,6 +44,7 @@ Public Enum IrsFormType
     _1099g
     <Description("1099-INT")>
     _1099int
+    <Description("1099-K")>
     _1099k
     <Description("1099-LTC")>
     _1099ltc
@@ -215,8 +216,8 @@ Public Enum IrsFormType
     <Description("1099-INT")> Frm1099INT = _1099int
     <Description("1099-INT")> IrsForm1099Int = _1099int
     <Description("1099-INT")> FED_1099INT = _1099int
-    Form1099k = _1099k
-    Form_1099_K = _1099k
+    <Description("1099-K")> Form1099k = _1099k
+    <Description("1099-K")> Form_1099_K = _1099k
     <Description("1099-LTC")> A1099LTC = _1099ltc
     <Description("1099-LTC")> F1099Ltc = _1099ltc
     <Description("1099-LTC")> f1099_LTC = _1099ltc
