@@ -205,6 +205,8 @@ Friend Class Reports
                 .StrRecipient = cboRecipient.SelectedValue.ToString
             End If
             .StrSort = cboSort.Text
+            ' The W-2 totals come through their table adapter; the other forms' through their views.
+            .TotalsTable = If(.StrReport = _vm.TotalsReport AndAlso .StrTaxForm = EnumUtil.GetEnumDescription(IrsFormType.Form_W_2), New DataSetReportsTableAdapters.IrsFormW2TotalsTableAdapter().GetData(), Nothing)
             ' The dialog opens only when LoadReport reports success.
             If .LoadReport = True Then
                 ' Maps the sort caption to a column name; each name keeps a trailing space. The

@@ -2,12 +2,13 @@ Imports System.Data.SQLite
 Imports System.IO
 Imports System.Windows.Forms
 Imports LanraNix.TaxSoftware.Enums
+Imports LanraNix.TaxSoftware.View.DataSetReportsTableAdapters
 Imports LanraNix.TaxSoftware.ViewModel
 Imports LanraNix.Utilities
 
 ''' <summary>
 ''' The data of the Reports job on a copy of the shipped database with the update's 1099-MISC and
-''' payer views: three payers, two of them with 1099-MISC forms saved, TINs stored encrypted.
+''' payer views: three payers, two of them with 1099-MISC and W-2 forms saved, TINs stored encrypted.
 ''' </summary>
 Public Class ReportsTests
 
@@ -30,6 +31,7 @@ Public Class ReportsTests
              INSERT INTO Filer (Id, FilerEntityId) VALUES (1, 1), (2, 2), (3, 3);
              INSERT INTO Recipient (Id, RecipientEntityId, FilerId) VALUES (1, 4, 1), (2, 5, 1), (3, 6, 2), (4, 7, 3);
              INSERT INTO IrsFormData1099Misc (RecipientId, AmtRent, IsFinished) VALUES (1, 100, 1), (2, 50, 1), (2, 999, 0), (3, 70, 1);
+             INSERT INTO IrsFormDataW2 (RecipientId, AmtWages, AmtFedIncomeTWH, IsFinished) VALUES (1, 1000.25, 100, 1), (2, 500.5, 20, 1), (2, 9999, 99, 0), (3, 700, 70, 1);
              INSERT INTO ErrorExcel (FilerId, TaxId, FileType) VALUES (1, @T3, '1099-MISC'), (1, @T4, '1099-MISC'), (1, @T5, 'W-2'), (2, @T6, '1099-MISC');",
             tins.Select(Function(t, i) New SQLiteParameter("@T" & i, DataEncryption.Encrypt(t))).ToArray())
     End Sub
@@ -70,6 +72,17 @@ Public Class ReportsTests
         Assert.Equal({"22-2222222|70.00"}, Shown(Load("Totals Report", "1099-MISC", "2"), "FEDERALID", "RENTS"))
         ' The import error list comes decrypted, as the Import Error List shows it.
         Assert.Equal({"111-11-1111", "222-22-2222"}, Load("Error", "1099-MISC", "1").Rows.Cast(Of DataRow).Select(Function(r) r("TaxId").ToString()).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub W2TotalsReport_SumsEachPayersFinishedW2sThroughItsTableAdapter()
+        ' As the Reports window hands them on when W-2 is chosen.
+        Dim vm As New ReportContainerVm With {.StrReport = "Totals Report", .StrTaxForm = "W-2", .StrWhere = "0", .TotalsTable = New IrsFormW2TotalsTableAdapter().GetData()}
+        Assert.True(vm.LoadReport())
+        Assert.Equal({"11-1111111|1500.75|120", "22-2222222|700|70"}, Shown(ReportContainerVm.Dt, "FEDERALID", "WAGES", "FEDTX_WH"))
+        vm.StrWhere = "2"
+        Assert.True(vm.LoadReport())
+        Assert.Equal({"22-2222222|700|70"}, Shown(ReportContainerVm.Dt, "FEDERALID", "WAGES", "FEDTX_WH"))
     End Sub
 
     <Fact>

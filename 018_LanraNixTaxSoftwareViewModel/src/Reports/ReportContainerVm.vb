@@ -23,6 +23,8 @@ Public Class ReportContainerVm
     ''' <summary>The recipient's Id; 0 for all recipients. Read only with a chosen payer: for All Payers the window leaves the last choice here.</summary>
     Public Property StrRecipient As String
     Public Property StrSort As String
+    ''' <summary>The totals the window reads through its own table adapter, one row a payer (the W-2's); Nothing reads the form's IrsForm*Totals view.</summary>
+    Public Property TotalsTable As DataTable
 
     ''' <summary>Reads the report's rows; False when there are none, or the form has no data in the database.</summary>
     Public Function LoadReport() As Boolean
@@ -48,7 +50,14 @@ Public Class ReportContainerVm
                 End If
             Case "Totals Report"
                 Dim totals = "IrsForm" & FormCode(StrTaxForm) & "Totals"
-                If Exists(totals) Then Dt = Query("SELECT * FROM " & totals & " WHERE @FilerId = 0 OR Id = @FilerId", filer)
+                If TotalsTable IsNot Nothing Then
+                    Dt = TotalsTable.Clone()
+                    For Each row As DataRow In TotalsTable.Rows
+                        If CLng(filer.Value) = 0 OrElse CLng(row("Id")) = CLng(filer.Value) Then Dt.ImportRow(row)
+                    Next
+                ElseIf Exists(totals) Then
+                    Dt = Query("SELECT * FROM " & totals & " WHERE @FilerId = 0 OR Id = @FilerId", filer)
+                End If
             Case "Error"
                 Dt = New ExcelErrorVm(Nothing).GetErrorList(StrWhere, StrTaxForm)
             Case "Efile"
