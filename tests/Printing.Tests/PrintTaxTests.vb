@@ -116,6 +116,21 @@ Public Class PrintTaxTests
     End Sub
 
     <Fact>
+    Public Sub Printed1096_ShowsThe1096ScreensTotals_LeavingOutQualifiedDividends()
+        Run("INSERT INTO IrsFormData1099Div (RecipientId, AmtTotalDividends, AmtQualifiedDividends, AmtTotalCapital, AmtFederalTax) VALUES (1, 1500.25, 1200.10, 1234.56, 10.00), (2, 2750.40, 2100.20, 987.65, 5.50);")
+        Dim screen = New IrsForm1096Vm().RetrieveTaxData("IrsFormData1099Div", 1).Rows(0)
+        Assert.Equal(6472.86D, CDec(screen("TotalAmount")))
+        Dim vm As New PrintTax1096(Nothing)
+        vm.Prepare1096ByMethod("1", "IrsFormData1099Div", 2, 0)
+        vm.Print1096("View", "A", "0", "0", "Laser Generated")
+
+        Dim text = PdfText(vm.LastPdfPath)
+        Assert.Contains("6,472.86", text)
+        Assert.Contains("15.50", text)
+        Assert.DoesNotContain("9,773.16", text)
+    End Sub
+
+    <Fact>
     Public Sub AlignmentSaved_IsReadBackForTheNextPrint()
         Dim saving As New PrintTaxForms
         saving.UpdateAlignment("1099-NEC", "0.50 Line Down", "0.25 Column Right", "0.00 Line")

@@ -10,7 +10,7 @@ Public MustInherit Class PrintTaxSummaryBase(Of TSelf)
     Inherits PrintTaxBase(Of TSelf)
 
     Protected FilerId As Integer
-    Private _onlyFinished As Boolean
+    Protected _onlyFinished As Boolean
 
     Protected Sub New(host As MdiHostVm, formName As String, tableName As String)
         MyBase.New(host, formName, tableName)
@@ -65,14 +65,16 @@ Public Class PrintTax1096
         MyBase.New(host, "1096", "IrsFormData1096")
     End Sub
 
+    ''' <summary>
+    ''' The 1096 screen's totals of table (IrsForm1096Vm.TotalsSql) over the payer's corrected or
+    ''' original forms; this screen's method 1 is e-file and 0 paper, the query's filing the reverse.
+    ''' </summary>
     Private Function FormTotals(table As String, isCorrected As Boolean, method As Integer) As DataTable
-        Dim columns = Query("PRAGMA table_info(" & table & ")").Rows.Cast(Of DataRow)().Where(Function(c) c("type").ToString().StartsWith("DECIMAL", StringComparison.OrdinalIgnoreCase)).Select(Function(c) c("name").ToString()).ToList()
-        Dim fed = {"AmtFederalIncomeTaxWithheld", "AmtFederalTax", "FederalIncome", "AmtFedIncomeTWH", "AmtFederalIncomeTax"}.FirstOrDefault(Function(c) columns.Contains(c))
-        Dim reported = columns.Where(Function(c) c <> fed AndAlso Not c.Contains("State") AndAlso Not c.Contains("Local")).Select(Function(c) "COALESCE(f." & c & ", 0)").ToList()
-        Dim where = If(HasColumn(table, "IsCorrected"), " AND f.IsCorrected = " & If(isCorrected, "1", "0"), "") & MethodFilter(table, method)
-        Return Totals(table, {"COUNT(f.Id) AS TotalFormCount", "COALESCE(SUM(f.IsPrinted), 0) AS TotalPrinted",
-                              "COALESCE(SUM(" & If(fed Is Nothing, "0", "f." & fed) & "), 0) AS FederalTaxWithheld",
-                              "COALESCE(SUM(" & If(reported.Count = 0, "0", String.Join(" + ", reported)) & "), 0) AS TotalReportedAmount"}, where)
+        Dim where = If(HasColumn(table, "IsCorrected"), " AND f.IsCorrected = @IsCorrected", "")
+        Dim printed = Totals(table, {"COALESCE(SUM(f.IsPrinted), 0)"}, where & MethodFilter(table, method), New SQLiteParameter("@IsCorrected", isCorrected))
+        Dim sql = IrsForm1096Vm.TotalsSql(table, If(method = 0 OrElse method = 1, 1 - method, 2)) & where.Replace("f.", "frm.") & If(_onlyFinished, " AND frm.IsFinished = 1", "")
+        Return Query("SELECT totalForms AS TotalFormCount, @Printed AS TotalPrinted, IfNull(FederalIncomeTaxWithheld, 0) AS FederalTaxWithheld, IfNull(TotalAmount, 0) AS TotalReportedAmount FROM (" & sql & ")",
+                     New SQLiteParameter("@FilerId", FilerId), New SQLiteParameter("@IsCorrected", isCorrected), New SQLiteParameter("@Printed", printed.Rows(0)(0)))
     End Function
 
     Public Sub RetrieveTaxData(table As String, filerId As Integer, isCorrected As Boolean, method As Integer)

@@ -28,7 +28,7 @@ Public Class IrsForm1096Vm
     ''' The totals query of a form table, e.g. IrsFormData1099Misc gives Get1099MiscDataForAll;
     ''' filing 0 counts e-filed forms, 1 paper forms, anything else all.
     ''' </summary>
-    Private Shared Function TotalsSql(taxForm As String, filing As Integer) As String
+    Friend Shared Function TotalsSql(taxForm As String, filing As Integer) As String
         Dim method = GetType(QueryBuilder).GetMethod("Get" & taxForm.Substring("IrsFormData".Length) & "DataForAll",
                                                      BindingFlags.Public Or BindingFlags.Static Or BindingFlags.IgnoreCase)
         If method Is Nothing Then Return Nothing
