@@ -17,7 +17,7 @@ Public Class CorrectionFormNotice
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        ' Process.Start hands the address to the shell, which opens it in the default browser.
+        ' ShellUtil.Open hands the address to the desktop's default browser.
         ShellUtil.Open("https://support.example/hc/en-us/articles/210239426")
     End Sub
 

@@ -146,8 +146,7 @@ Friend Class Instructions
             End If
         End If
 
-        ' Process.Start on a .pdf path opens the file in whatever viewer is associated with .pdf
-        ' on this machine. The path is the application folder plus "\Instructions\" plus the file
+        ' ShellUtil.Open opens the .pdf in the desktop's viewer for .pdf. The path is the application folder plus "\Instructions\" plus the file
         ' name.
         ShellUtil.Open(My.Application.Info.DirectoryPath & "\Instructions\" & strInstructions)
         Cursor = System.Windows.Forms.Cursors.Default

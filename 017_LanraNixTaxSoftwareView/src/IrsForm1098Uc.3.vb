@@ -205,7 +205,7 @@ Partial Public Class IrsForm1098Uc
     End Sub
     Private Sub lbInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
         ' The instructions file is looked up under the application directory and opened with its
-        ' associated program. Process.Start throws if the file is missing.
+        ' associated program through ShellUtil.Open.
         Dim strIrsFolder As String = My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\"
         ShellUtil.Open(strIrsFolder & Vm.F1098Instruction)
         Me.Cursor = Cursors.Default

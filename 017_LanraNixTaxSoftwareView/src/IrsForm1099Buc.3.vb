@@ -350,8 +350,7 @@ Partial Public Class IrsForm1099Buc
 
         'File Path for viewing instruction
         sFileName = My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099BInstruction
-        ' The file opens in the program Windows associates with it. A missing file makes
-        ' Process.Start throw.
+        ' ShellUtil.Open opens the file in the program the desktop associates with it.
         ShellUtil.Open(sFileName)
         Me.Cursor = Cursors.Default
     End Sub

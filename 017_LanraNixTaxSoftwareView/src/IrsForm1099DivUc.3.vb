@@ -273,8 +273,8 @@ Partial Public Class IrsForm1099DivUc
     ''' <param name="sender">lbInstruction</param>
     ''' <param name="e">Click event</param>
     Private Sub lbInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
-        ' The path is relative to the application folder. Process.Start opens the file with its
-        ' associated program and throws if the file or the association is missing.
+        ' The path is relative to the application folder. ShellUtil.Open opens the file with its
+        ' associated program.
         ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099DivInstruction)
         ' Resets the cursor in case the caller set a wait cursor before the document was opened.
         Me.Cursor = Cursors.Default

@@ -104,8 +104,7 @@ Partial Public Class IrsForm1099MiscUc
         chkStateFiling2.Enabled = False
     End Sub
     Private Sub lblInstruction_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lblInstruction.Click
-        ' The instructions file is opened through the shell with its associated program. A
-        ' missing file makes Process.Start throw.
+        ' ShellUtil.Open opens the instructions file with its associated program.
         ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099MiscInstruction)
         Me.Cursor = Cursors.Default
     End Sub

@@ -70,7 +70,7 @@ Partial Public Class IrsForm1099NecUc
 
     Private Sub lblInstruction_Click(eventSender As Object, eventArgs As EventArgs) Handles lblInstruction.Click
         ' The path is the application folder plus Vm.StrFolder and Vm.F1099MiscInstruction;
-        ' Process.Start opens it with its associated program and throws if the file is missing.
+        ' ShellUtil.Open opens it with its associated program.
         ShellUtil.Open(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" & Vm.F1099MiscInstruction)
         Cursor = Cursors.Default
     End Sub

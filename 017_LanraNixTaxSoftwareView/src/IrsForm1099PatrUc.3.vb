@@ -237,8 +237,7 @@ Partial Public Class IrsForm1099PatrUc
 
     Private Sub lbInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
         ' The instructions file is looked up under the application folder, inside Vm.StrFolder.
-        ' Process.Start opens it with the program associated with its type and throws if the file
-        ' cannot be opened.
+        ' ShellUtil.Open opens it with the program associated with its type.
         Dim strPath As String = My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099PatrInstruction
         ShellUtil.Open(strPath)
         Me.Cursor = Cursors.Default

@@ -314,8 +314,7 @@ Partial Public Class IrsForm1099Ruc
 
     Private Sub lbInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
         ' The instructions file sits under the application folder in Vm.StrFolder.
-        ' Process.Start opens it with the program the shell associates with it, and a missing
-        ' file raises an exception here.
+        ' ShellUtil.Open opens it with the program the desktop associates with it.
         ShellUtil.Open(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" + Vm.F1099RInstruction)
         Cursor = Cursors.Default
     End Sub

@@ -277,9 +277,9 @@ Partial Public Class IrsForm5498Uc
     Private Sub lbInstruction_Click(sender As Object, _
                                     e As EventArgs) Handles lblInstruction.Click
         ' The path is the application directory, then StrFolder, then the instruction file name.
-        ' Process.Start opens it with its associated program and throws if it cannot be opened.
+        ' ShellUtil.Open opens it with its associated program.
         ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.F1099RInstruction)
-        ' The cursor is restored only after Process.Start returns.
+        ' The cursor is restored only after ShellUtil.Open returns.
         Cursor = Cursors.Default
     End Sub
 

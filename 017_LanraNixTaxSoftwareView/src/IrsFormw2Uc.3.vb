@@ -224,8 +224,7 @@ Partial Public Class IrsFormw2Uc
         Vm.TransId = String.Empty
     End Sub
     Private Sub lbInstruction_Click(sender As Object, e As EventArgs) Handles lblInstruction.Click
-        ' The file opens in its associated program. A missing file or no associated program raises
-        ' an exception from Process.Start.
+        ' ShellUtil.Open opens the file in its associated program.
         ShellUtil.Open(My.Application.Info.DirectoryPath + "\" + Vm.StrFolder + "\" + Vm.Fw2Instruction)
         ' The cursor is reset after the launch call returns.
         Me.Cursor = Cursors.Default

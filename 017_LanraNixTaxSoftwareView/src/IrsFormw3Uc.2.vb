@@ -287,8 +287,7 @@ Partial Public Class IrsFormw3Uc
 
     Private Sub lblInstruction_Click(sender As System.Object, e As System.EventArgs) Handles lblInstruction.Click
         ' The path is the application folder, then StrFolder, then the instruction file name.
-        ' The file opens in whatever program is associated with it. A missing file throws
-        ' here, and nothing in this handler catches it.
+        ' ShellUtil.Open opens the file in whatever program is associated with it.
         ShellUtil.Open(My.Application.Info.DirectoryPath & "\" & Vm.StrFolder & "\" & Vm.Fw2Instruction)
         Me.Cursor = Cursors.Default
     End Sub

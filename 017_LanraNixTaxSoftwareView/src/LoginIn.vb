@@ -201,8 +201,8 @@ Public Class LoginIn
                                         Dim sToken As String = WebApiCall.SessionToken
                                         Dim url As String = WebApiCall.LandingPage(apiSite, token, sService, sToken)
                                         WebApiCall.SessionToken = sToken
-                                        ' Process.Start on a URL opens it with the system's
-                                        ' default handler, normally the browser.
+                                        ' ShellUtil.Open opens the URL in the desktop's
+                                        ' default browser.
                                         ShellUtil.Open(url)
 
                                     Catch timeEx As TimeoutException

@@ -507,7 +507,7 @@ Partial Friend Class MdiHost
     End Sub
 
     Private Sub picQuickHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picQuickHelp.Click
-        ' QuickHelp is a path relative to the program directory; Process.Start opens it with the
+        ' QuickHelp is a path relative to the program directory; ShellUtil.Open opens it with the
         ' program associated with its file type.
         Dim filePath = My.Application.Info.DirectoryPath & "\" + CurrMdiHostVm.QuickHelp
         ShellUtil.Open(filePath)

@@ -132,7 +132,7 @@ Partial Class TutorialOnScreen
         CheckShowTutorial()
     End Sub
     Private Sub Label21_Click(eventSender As Object, eventArgs As EventArgs) Handles Label21.Click
-        ' Process.Start with a web address opens it in the system's default handler.
+        ' ShellUtil.Open opens the web address in the desktop's default browser.
         ShellUtil.Open(Vm.RegisterSite)
         Exit Sub
     End Sub

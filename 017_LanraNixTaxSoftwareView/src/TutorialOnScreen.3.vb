@@ -215,9 +215,7 @@ Partial Friend Class TutorialOnScreen
 
     Private Sub SupportWebSite()
 
-        ' Process.Start with a URL hands it to the shell's default handler, normally the browser.
-        ' Vm must be assigned before any link is clicked, or this line throws
-        ' NullReferenceException.
+        ' ShellUtil.Open hands the URL to the desktop's default browser.
         ShellUtil.Open(Vm.SupportSite)
 
     End Sub

@@ -12,7 +12,7 @@ typedef struct { char *name; char *value; } cups_option_t;
 typedef struct { char *name; char *instance; int is_default; int num_options; cups_option_t *options; } cups_dest_t;
 
 extern int cupsGetDests(cups_dest_t **dests);
-extern int cupsSetDests(int num_dests, cups_dest_t *dests);
+extern int cupsSetDests2(void *http, int num_dests, cups_dest_t *dests); /* 0 when saved, -1 on error */
 extern void cupsFreeDests(int num_dests, cups_dest_t *dests);
 
 /* Returns 1 when the printer exists and is now the default, else 0 (as the Windows call). */
@@ -30,7 +30,7 @@ int SetDefaultPrinter(const char *printer)
         found |= match;
     }
     if (found)
-        found = cupsSetDests(count, dests) == 0;
+        found = cupsSetDests2(NULL, count, dests) == 0;
     cupsFreeDests(count, dests);
     return found;
 }

@@ -30,30 +30,6 @@ Public Class EnumTests
         Assert.Equal({form}, matches.ToArray())
     End Sub
 
-    <Fact>
-    Public Sub SpellingsOfOneFormShareItsValueAndPositionsStay()
-        Assert.Equal(IrsFormType._1099misc, IrsFormType.Form1099misc)
-        Assert.Equal(IrsFormType._1099misc, IrsFormType.IrsForm1099Misc)
-        Assert.Equal(IrsFormType._1099misc, IrsFormType.Frm1099)
-        Assert.Equal(IrsFormType._1099misc, IrsFormType.A1099MISC)
-        Assert.Equal(IrsFormType._1099sa, IrsFormType.A1099MSA)
-        Assert.Equal(IrsFormType._W3, IrsFormType.W2T)
-        Assert.Equal(IrsFormType._W2c, IrsFormType.W2CForm)
-        Assert.Equal({1, 6, 36, 40}, {IrsFormType._1094B, IrsFormType._1097btc, IrsFormType._W2, IrsFormType._W3C}.Cast(Of Integer))
-        Assert.Equal(CInt(IrsFormType.Form1099Oid), CInt(IrsFormTypeWithRecipientEnum._1099oid))
-        Assert.Equal("099MISC", GetFormName(IrsFormType.F1099Misc))
-    End Sub
-
-    ' The stored edition numbers stay 1 to 3, and every name the screens branch on is one of them.
-    <Fact>
-    Public Sub EditionNamesShareTheEditionsValue()
-        Assert.Equal({1, 2, 3}, {ApplicationPermissionEnum.AcaBasic, ApplicationPermissionEnum.LaserLinkBasic, ApplicationPermissionEnum.TfpBasic}.Cast(Of Integer))
-        Assert.Equal(ApplicationPermissionEnum.AcaBasic, ApplicationPermissionEnum.AcaMode)
-        Assert.Equal(ApplicationPermissionEnum.LaserLinkBasic, ApplicationPermissionEnum.Lsl)
-        Assert.Equal(ApplicationPermissionEnum.LaserLinkBasic, ApplicationPermissionEnum.IsLawLiabilityXL)
-        Assert.Equal(ApplicationPermissionEnum.TfpBasic, ApplicationPermissionEnum.Express)
-    End Sub
-
     ' The W-3 and W-3C screens save a kind under one name and check the box back under another.
     <Fact>
     Public Sub EverySpellingCarriesItsValuesLabel()

@@ -25,7 +25,7 @@ Public Class TaxFormsTests
         AppDomain.CurrentDomain.SetData("DataDirectory", folder)
         _connection = "data source=" & db
         _filerId = AddEntity("INSERT INTO Filer (FilerEntityId) VALUES (@Id)", "Acme Payroll", "", "12-3456789")
-        _recipientId = AddEntity("INSERT INTO Recipient (RecipientEntityId, FilerId) VALUES (@Id, " & _filerId & ")", "", "Smith", "123-45-6789")
+        _recipientId = AddEntity("INSERT INTO Recipient (RecipientEntityId, FilerId) VALUES (@Id, @FilerId)", "", "Smith", "123-45-6789")
     End Sub
 
     ''' <summary>A business entity (its TIN stored encrypted) and the Filer or Recipient row insert makes of it.</summary>
@@ -34,7 +34,7 @@ Public Class TaxFormsTests
             "INSERT INTO BusinessEntity (EntityName1, PersNameLast, TaxId, IsTaxIdSSN, AddressCountryCode, AddressStateOrProvince, AddressCity) " &
             "VALUES (@Name, @Last, @Tin, 0, 'US', 'TX', 'Austin'); SELECT last_insert_rowid();",
             {New SQLiteParameter("@Name", company), New SQLiteParameter("@Last", lastName), New SQLiteParameter("@Tin", DataEncryption.Encrypt(tin))}).Tables(0).Rows(0)(0))
-        Return CInt(DbUtils.ExecuteSqLiteDataset(_connection, insert & "; SELECT last_insert_rowid();", {New SQLiteParameter("@Id", entityId)}).Tables(0).Rows(0)(0))
+        Return CInt(DbUtils.ExecuteSqLiteDataset(_connection, insert & "; SELECT last_insert_rowid();", {New SQLiteParameter("@Id", entityId), New SQLiteParameter("@FilerId", _filerId)}).Tables(0).Rows(0)(0))
     End Function
 
     Private Function Scalar(sql As String) As Object
@@ -160,7 +160,7 @@ Public Class TaxFormsTests
         Assert.Equal(0, vm.RetrieveTaxData("IrsFormData1099Int", _filerId).Rows.Count)
 
         Assert.Empty(vm.UpdateTaxData("IrsFormData1099Misc"))
-        Dim saved = DbUtils.ExecuteSqLiteDataset(_connection, "SELECT * FROM IrsFormData1096 WHERE FilerId = " & _filerId).Tables(0)
+        Dim saved = DbUtils.ExecuteSqLiteDataset(_connection, "SELECT * FROM IrsFormData1096 WHERE FilerId = @FilerId", {New SQLiteParameter("@FilerId", _filerId)}).Tables(0)
         Assert.Equal(1, saved.Rows.Count)
         Assert.Equal(2L, CLng(saved.Rows(0)("TotalFormCount")))
         Assert.Equal(300.25D, CDec(saved.Rows(0)("TotalReportedAmount")))
@@ -199,7 +199,7 @@ Public Class TaxFormsTests
         vm.Wages = "3,500.00"
         Assert.Empty(vm.UpdateTaxData())
         Assert.Empty(vm.UpdateTaxData())
-        Dim saved = DbUtils.ExecuteSqLiteDataset(_connection, "SELECT * FROM IrsFormDataW3 WHERE FilerId = " & _filerId).Tables(0)
+        Dim saved = DbUtils.ExecuteSqLiteDataset(_connection, "SELECT * FROM IrsFormDataW3 WHERE FilerId = @FilerId", {New SQLiteParameter("@FilerId", _filerId)}).Tables(0)
         Assert.Equal(1, saved.Rows.Count)
         Assert.Equal("C-1", saved.Rows(0)("ControlNo"))
         Assert.True(CBool(saved.Rows(0)("is941")))
