@@ -469,7 +469,7 @@ Namespace DataSetReportsTableAdapters
                 "3) AS Other3, SUM(W2.AmtStateWages1) AS STWGS_LN1, SUM(W2.AmtStateWages2) AS STW"& _ 
                 "GS_LN2, SUM(W2.AmtStateIncome1) AS STTX_LN1, SUM(W2.AmtStateIncome2) AS STTX_LN2"& _ 
                 ", SUM(W2.AmtLocalWages1) AS LOCWG_LN1, SUM(W2.AmtLocalWages2) AS LOCWG_LN2, SUM("& _ 
-                "W2.AmtLocalIncome1) AS LOCTX_LN2, SUM(W2.AmtLocalIncome2) AS LOCTX_LN1, COUNT(Fi"& _ 
+                "W2.AmtLocalIncome1) AS LOCTX_LN1, SUM(W2.AmtLocalIncome2) AS LOCTX_LN2, COUNT(Fi"& _ 
                 "lerEntity.TaxId) AS CountOfCOMPFEDID"&Global.Microsoft.VisualBasic.ChrW(13)&Global.Microsoft.VisualBasic.ChrW(10)&"FROM            Filer INNER JOIN"&Global.Microsoft.VisualBasic.ChrW(13)&Global.Microsoft.VisualBasic.ChrW(10)&"                        "& _ 
                 " Recipient ON Filer.Id = Recipient.FilerId INNER JOIN"&Global.Microsoft.VisualBasic.ChrW(13)&Global.Microsoft.VisualBasic.ChrW(10)&"                         Bu"& _ 
                 "sinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JO"& _ 
