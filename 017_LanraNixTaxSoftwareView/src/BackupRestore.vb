@@ -61,10 +61,8 @@ Friend Class BackupRestore
             ' Also empty when the save dialog was cancelled.
             If sErrStr <> String.Empty Then
                 MsgBox(sErrStr, MsgBoxStyle.Information, "Backup Database")
-                'If the Vm.BExit property is set when calling this form, then backup must be done before exit
+                ' From the closing prompt (Vm.BExit), the main window goes on closing once this form is closed.
                 Me.Close()
-                ' The form is closed first; when BExit is set, the whole application then ends.
-                If Vm.BExit Then Windows.Forms.Application.Exit()
             End If
         Catch ex As Exception
             ' Any failure while reporting the result just closes the form.

@@ -34,4 +34,44 @@ Public Class MainWindowTests
         Dim fte = CType(host.GetType().GetField("_FTECalculator", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(host), ToolStripItem)
         Assert.False(fte.Available)
     End Sub
+
+    <Fact>
+    Public Sub BackupMadeOnClosingEndsTheProgramWithoutAskingAgain()
+        Dim host = CType(Activator.CreateInstance(GetType(MenuBuilder).Assembly.GetType("LanraNix.TaxSoftware.View.MdiHost"), True), Form)
+        Dim backup = Path.Combine(Path.GetTempPath(), "closing-" & Guid.NewGuid().ToString("N") & ".bak")
+        Dim all As Func(Of Control, IEnumerable(Of Control)) = Function(c) c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(all(x)))
+        Dim button = Function(f As Form, text As String) all(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = text)
+        ' A click that opens a modal window runs after the tick, so the timer goes on ticking in that window.
+        Dim click = Sub(f As Form, text As String) f.BeginInvoke(New Action(AddressOf button(f, text).PerformClick))
+        Dim prompts = 0
+        ' The timer answers the topmost modal window as the user would: Yes to the backup question
+        ' (No to a second one), Back up, the file's name and Save, then OK.
+        Using answer As New Timer With {.Interval = 300, .Enabled = True}
+            AddHandler answer.Tick, Sub()
+                                        Dim top = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                                        If top Is Nothing Then Return
+                                        If top.Text = "Data Backup" Then
+                                            prompts += 1
+                                            click(top, If(prompts = 1, "Yes", "No"))
+                                        ElseIf button(top, "Back up") IsNot Nothing Then
+                                            click(top, "Back up")
+                                        ElseIf button(top, "Save") IsNot Nothing Then
+                                            all(top).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = backup
+                                            click(top, "Save")
+                                        Else
+                                            click(top, "OK")
+                                        End If
+                                    End Sub
+            ' Shown, the main window is one of the open forms (Mono adds it in Form.OnLoad); here it is
+            ' added so, without the start that its Load runs.
+            Dim handle = host.Handle
+            GetType(Application).GetMethod("AddForm", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {host})
+            host.Close()
+        End Using
+
+        Assert.True(File.Exists(backup))
+        Assert.Equal(1, prompts)
+        Assert.True(host.IsDisposed)
+        File.Delete(backup)
+    End Sub
 End Class
