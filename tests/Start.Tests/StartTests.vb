@@ -59,6 +59,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub RestoreBringsBackTheBackedUpRow()
+        Call New DbUpdateVm().Update()
         Dim vm As New BackupRestoreVm
         Dim backup = Path.Combine(Path.GetTempPath(), "start-tests-" & Guid.NewGuid().ToString("N") & ".bak")
         Sql("UPDATE Preparer SET PreparerEmail = 'before@example.com'")
@@ -171,5 +172,51 @@ Public Class StartTests
                 File.Delete(installer)
             End Try
         End Using
+    End Sub
+    <Fact>
+    Public Sub OnlyADatabaseOfThisYearsProductCountsAsThisYearsBackup()
+        Call New DbUpdateVm().Update()
+        Sql(QueryBuilder.UpdateTitleVersion("v20.1.0.1"))
+        Dim other = Path.Combine(Path.GetDirectoryName(_dbFile), "TaxSoftware_2019.db")
+        File.Copy(_dbFile, other, True)
+        Dim vm As New BackupRestoreVm
+
+        ' This year's database, as an earlier release of this year left it: Restore takes it, the
+        ' prior-year import refuses it.
+        Sql(QueryBuilder.UpdateTitleVersion("v20.0.3.0"), other)
+        Assert.True(vm.IsCurrentYearBackup(other))
+        ' Last year's database of the product: the other way round.
+        Sql(QueryBuilder.UpdateTitleVersion("v19.1.0.1"), other)
+        Assert.False(vm.IsCurrentYearBackup(other))
+        Assert.Equal(String.Empty, vm.RestoreDb(other))
+        ' This year's database of another product.
+        Sql(QueryBuilder.UpdateTitleVersion("v20.1.0.1"), other)
+        DbUtils.ExecuteSqLiteNonQuery("Data Source=" & other, "UPDATE Setting SET SoftwareTitle = @title", {New SQLiteParameter("@title", "TFP")})
+        Assert.False(vm.IsCurrentYearBackup(other))
+        File.Delete(other)
+    End Sub
+
+    <Fact>
+    Public Sub PriorYearImportTakesTheEfileAccountOnlyWhenThisYearHasNone()
+        Dim prior = Path.Combine(Path.GetDirectoryName(_dbFile), "TaxSoftware_2019.db")
+        Dim account = Sub(email As String) Call New UpdateEfileAccount().CreateNewEfileAccount(email, "127.0.0.1", True, "127.0.0.1/forgot-password", True)
+        ' Last year's database is this one once an account was made in it.
+        File.Copy(_dbFile, prior & ".new", True)
+        account("ann@example.com")
+        SQLiteConnection.ClearAllPools()
+        File.Copy(_dbFile, prior, True)
+        File.Copy(prior & ".new", _dbFile, True)
+        Dim vm As New RolloverDataVm
+        vm.LinkPreviousEfile(prior, New DataTable)
+
+        vm.CreateEfileAccountforPreparer()
+        Assert.Equal("ann@example.com|1|1", Sql("SELECT PreparerEmail || '|' || IsAccountCreated || '|' || IsUsed FROM Preparer").Rows(0)(0))
+        account("bob@example.com")
+        vm.CreateEfileAccountforPreparer()
+        Assert.Equal("bob@example.com", Sql("SELECT PreparerEmail FROM Preparer").Rows(0)(0))
+
+        File.Delete(prior)
+        File.Delete(prior & ".new")
+        File.Delete(New MdiHostVm().EfileInfoPath)
     End Sub
 End Class

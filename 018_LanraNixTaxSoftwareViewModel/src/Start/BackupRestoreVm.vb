@@ -48,15 +48,24 @@ Public Class BackupRestoreVm
         Return backupFile
     End Function
 
-    ''' <summary>True when the file is a database of this software's year (same Setting title).</summary>
+    ''' <summary>
+    ''' True when the file is a database of this software (same Setting title) made for this year: the
+    ''' major number of Setting.TitleVersion as DbUpdate writes it ("v20.1.0.1" for 2020).
+    ''' </summary>
     Public Function IsCurrentYearBackup(dbFile As String) As Boolean
+        Const titleAndVersion As String = "SELECT SoftwareTitle, TitleVersion FROM Setting ORDER BY Id LIMIT 1"
         Try
-            Dim other = Utilities.DbUtils.ExecuteSqLiteDataset("Data Source=" & dbFile, "SELECT SoftwareTitle FROM Setting").Tables(0)
-            Dim current = Query("SELECT SoftwareTitle FROM Setting")
+            Dim other = Utilities.DbUtils.ExecuteSqLiteDataset("Data Source=" & dbFile, titleAndVersion).Tables(0)
+            Dim current = Query(titleAndVersion)
             Return other.Rows.Count > 0 AndAlso current.Rows.Count > 0 AndAlso
-                   other.Rows(0)(0).ToString() = current.Rows(0)(0).ToString()
+                   other.Rows(0)(0).ToString() = current.Rows(0)(0).ToString() AndAlso
+                   TaxYear(other.Rows(0)(1)) = TaxYear(current.Rows(0)(1))
         Catch ex As Exception
             Return False
         End Try
+    End Function
+
+    Private Shared Function TaxYear(titleVersion As Object) As String
+        Return titleVersion.ToString().TrimStart("v"c).Split("."c)(0)
     End Function
 End Class

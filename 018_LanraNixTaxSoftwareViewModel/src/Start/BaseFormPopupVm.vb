@@ -100,12 +100,16 @@ Public MustInherit Class BaseFormPopupVm
         CopyRecipients(payerId)
     End Sub
 
-    ''' <summary>Takes the other file's e-file account when this database has none.</summary>
+    ''' <summary>
+    ''' Takes the other file's e-file account when this database has none: what account creation
+    ''' writes (UpdateEfileAccount), the e-mail and the IsAccountCreated and IsUsed flags.
+    ''' </summary>
     Public Sub CreateEfileAccountforPreparer()
-        WithOther("UPDATE Preparer SET UserId = (SELECT UserId FROM other.Preparer ORDER BY Id LIMIT 1),
+        WithOther("UPDATE Preparer SET PreparerEmail = (SELECT PreparerEmail FROM other.Preparer ORDER BY Id LIMIT 1),
                           IsAccountCreated = (SELECT IsAccountCreated FROM other.Preparer ORDER BY Id LIMIT 1),
                           IsUsed = (SELECT IsUsed FROM other.Preparer ORDER BY Id LIMIT 1)
-                    WHERE IFNULL(UserId, '') = '' AND EXISTS (SELECT 1 FROM other.Preparer WHERE IFNULL(UserId, '') <> '')", False, Nothing)
+                    WHERE IFNULL(IsAccountCreated, 0) = 0 AND
+                          (SELECT IsAccountCreated = 1 AND IFNULL(PreparerEmail, '') <> '' FROM other.Preparer ORDER BY Id LIMIT 1)", False, Nothing)
     End Sub
 
     Private Sub CopyPayers(payerId As String)
