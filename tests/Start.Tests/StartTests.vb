@@ -78,11 +78,12 @@ Public Class StartTests
         Dim prior = Path.Combine(Path.GetDirectoryName(_dbFile), "TaxSoftware_2019.db")
         File.Copy(_dbFile, prior, True)
         For Each payer In {"Alpha Co", "Beta Co"}
-            Sql("INSERT INTO BusinessEntity (EntityName1, TaxId) VALUES ('" & payer & "', '" & DataEncryption.Encrypt(payer.Length & "1234567") & "');
+            DbUtils.ExecuteSqLiteNonQuery("Data Source=" & prior, "INSERT INTO BusinessEntity (EntityName1, TaxId) VALUES (@Payer, @Tin);
                  INSERT INTO Filer (FilerEntityId) VALUES (last_insert_rowid());
-                 INSERT INTO BusinessEntity (EntityName1) VALUES ('Recipient of " & payer & "');
+                 INSERT INTO BusinessEntity (EntityName1) VALUES ('Recipient of ' || @Payer);
                  INSERT INTO Recipient (RecipientEntityId, FilerId) VALUES (last_insert_rowid(), (SELECT MAX(Id) FROM Filer));
-                 INSERT INTO StateCode (StateCode, StateID, FilerID) VALUES ('NY', '" & payer & "', (SELECT MAX(Id) FROM Filer));", prior)
+                 INSERT INTO StateCode (StateCode, StateID, FilerID) VALUES ('NY', @Payer, (SELECT MAX(Id) FROM Filer));",
+                 {New SQLiteParameter("@Payer", payer), New SQLiteParameter("@Tin", DataEncryption.Encrypt(payer.Length & "1234567"))})
         Next
         Dim vm As New RolloverDataVm
         Assert.Equal(prior, vm.CheckLastYearDataImport())
