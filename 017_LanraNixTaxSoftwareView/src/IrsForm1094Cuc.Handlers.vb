@@ -236,8 +236,10 @@ Partial Public Class IrsForm1094Cuc
 
     Private Sub IsCorrected_Click(sender As Object, e As EventArgs) Handles IsCorrected.Click
         If IsCorrected.Checked Then
-            Dim frm As New CorrectMessage
-            frm.ShowDialog(Me)
+            ' Disposed here, on the UI thread: under Mono the finalizer would do it on its own thread.
+            Using frm As New CorrectMessage
+                frm.ShowDialog(Me)
+            End Using
         End If
     End Sub
 

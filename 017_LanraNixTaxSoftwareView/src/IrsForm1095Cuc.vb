@@ -4,8 +4,8 @@ Imports LanraNix.TaxSoftware.ViewModel
 ''' The 1095-C screen: employer-provided health insurance offer and coverage.
 ''' IrsFormEntryUc lays out the boxes below and runs the form through IrsForm1095CVm: the plan
 ''' start month, the offer of coverage, the employee's share and the section 4980H code by month
-''' (lines 14 to 16) and, for each covered individual of lines 17 to 34, the name, TIN, date of
-''' birth and the months covered.
+''' (lines 14 to 16), whether the employer provided self-insured coverage (Part III) and, for
+''' each covered individual of lines 17 to 34, the name, TIN, date of birth and the months covered.
 ''' </summary>
 Public Class IrsForm1095Cuc
     Inherits IrsFormEntryUc(Of IrsForm1095CVm)
@@ -21,6 +21,7 @@ Public Class IrsForm1095Cuc
         list.AddRange(Months.Select(Function(m) "Coverage" & m & "=14 Offer of coverage code, " & MonthCaption(m)))
         list.AddRange(Months.Select(Function(m) "Contribution" & m & "=15 Employee share, " & MonthCaption(m)))
         list.AddRange(Months.Select(Function(m) "Section4980h" & m & "=16 Section 4980H safe harbor code, " & MonthCaption(m)))
+        list.Add("IsCOVERAGE=Part III: employer provided self-insured coverage")
         For line = 17 To 34
             list.AddRange({"FirstName=first name", "MI=middle initial", "LastName=last name", "Suffix=name suffix", "TIN=SSN or other TIN"}.Select(Function(f) "L" & line & "_" & f.Replace("=", "=Line " & line & " ")))
             list.Add("L" & line & "_Dob=Line " & line & " date of birth (MM/DD/YYYY)")
