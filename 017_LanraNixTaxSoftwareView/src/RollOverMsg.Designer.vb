@@ -747,6 +747,7 @@ Partial Class RollOverMsg
         Me.Name = "RollOverMsg"
         Me.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.ShowInTaskbar = False
+        Me.MdiParent = MdiHost
         Me.picCorrection.ResumeLayout(False)
         Me.picTestPrint.ResumeLayout(False)
         Me.picEfileMsg.ResumeLayout(False)

@@ -54,6 +54,8 @@ Partial Friend Class RollOverMsg
     End Sub
 
     Private Sub frmRollOverMsg_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        ' Already set by InitializeComponent, as it must be before Show: set first here, it would make
+        ' the shown window again, and under Mono leave the first one to a form later disposed.
         Me.MdiParent = MdiHost
         Me.BringToFront()
         ' MdiParent must be set and non-null for the ACA check; OrElse reads its Text only when
