@@ -58,6 +58,7 @@ Friend Class AboutSoftware
                 Dim frmUpgrade = New UpgradeVersion(CurrMdiHostVm, Me) With {.Text = Vm.KeyUpdate}
                 frmUpgrade.lbXLkey.Text = Vm.KeyEntry
                 frmUpgrade.ShowDialog()
+                frmUpgrade.Dispose()
                 ' The About form closes once the upgrade dialog returns, whatever the user did
                 ' there.
                 Me.Close()

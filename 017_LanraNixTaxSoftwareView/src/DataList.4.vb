@@ -195,6 +195,7 @@ Partial Friend Class DataList
                             frm.Width = 445
                             frm.StartPosition = FormStartPosition.CenterParent
                             frm.ShowDialog(Me)
+                            frm.Dispose()
                             Return
                         End If
                     End If

@@ -663,9 +663,11 @@ Public Class EfileForms
             If Not Me.Text.Contains("Export") Then
                 Dim a As New EfileReport(cboForm.SelectedItem.ToString)
                 a.ShowDialog()
+                a.Dispose()
             Else
                 Dim a As New EfileReport("Payers_Recipients") With {.Text = "Exported Payers/Recipients"}
                 a.ShowDialog()
+                a.Dispose()
             End If
 
         End If

@@ -1112,6 +1112,7 @@ Friend Class Filer
         If Me.Text.Contains("Edit") Then
             Dim fiForm As New StateId(_currFilerVm.Id)
             fiForm.ShowDialog(Me)
+            fiForm.Dispose()
         End If
     End Sub
 

@@ -191,6 +191,7 @@ Public Class FilerUc
         filerDialog.StartPosition = FormStartPosition.CenterParent
         ' ShowDialog blocks, so the reload below runs after the dialog closes.
         filerDialog.ShowDialog(Me)
+        filerDialog.Dispose()
 
         ' The panel is rebuilt only when Reload is 1 after the dialog closes.
         If _vm.Reload = 1 Then
@@ -221,6 +222,7 @@ Public Class FilerUc
         Dim importvm As New ExcelImport(_currMdiHostVm, _vm)
 
         importvm.ShowDialog()
+        importvm.Dispose()
         ' The grid is unbound and cleared before the reload, so no rows from the previous list
         ' remain.
         dgvRecipients.DataSource = Nothing
@@ -295,6 +297,7 @@ Public Class FilerUc
 
             newRecipientDialog.StartPosition = FormStartPosition.CenterParent
             newRecipientDialog.ShowDialog()
+            newRecipientDialog.Dispose()
 
             '         refresh the display
             CopyVmToView()
@@ -343,6 +346,7 @@ Public Class FilerUc
 
         locRecipient.lbRecipientName.Font = New Font(locRecipient.lbRecipientName.Font, FontStyle.Bold)
         locRecipient.ShowDialog()
+        locRecipient.Dispose()
 
         CurrentFilerVm.GetData(CurrentFilerVm.Id)
         dgvRecipients.DataSource = CurrentFilerVm.Recipients

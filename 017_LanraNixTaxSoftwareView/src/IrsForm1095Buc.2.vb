@@ -233,6 +233,7 @@ Partial Public Class IrsForm1095Buc
 
             frmDetailRecipient.CheckSave = "return"
             Dim validation = frmDetailRecipient.SaveData()
+            frmDetailRecipient.Dispose()
 
             If validation.Count = 0 Then
 
@@ -256,6 +257,7 @@ Partial Public Class IrsForm1095Buc
             Dim frmdetailFaca = New RecipientVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
             Dim dlgFaca = New Filer(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, frmdetailFaca, Filer.EntityTypeEnum.FacaRecipient)
             dlgFaca.ShowDialog()
+            dlgFaca.Dispose()
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
             Vm.RetrieveRecipientData(Vm.CurrRecipientVm.Id, Vm.CurrRecipientVm.ParentFilerVm.Id)
             FillData()
@@ -317,6 +319,7 @@ Partial Public Class IrsForm1095Buc
         frmFilerDetail.StartPosition = FormStartPosition.CenterParent
 
         frmFilerDetail.ShowDialog(Me)
+        frmFilerDetail.Dispose()
 
         ' Reloads only when a recipient is shown, so an empty form stays empty.
         If Not String.IsNullOrEmpty(txtRecipientNameFirst.Text) Then

@@ -109,10 +109,12 @@ Partial Public Class IrsForm1098Uc
                     FillData()
 
                     ' Exit here so the selection logic of the edit branch is not run.
+                    form1.Dispose()
                     Exit Sub
 
                 End If
             End If
+            form1.Dispose()
 
         Else
 
@@ -121,6 +123,7 @@ Partial Public Class IrsForm1098Uc
             Dim rec As New ViewModel.RecipientVm(Me._currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
             Dim form2 As New Filer(Me._currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, rec, Filer.EntityTypeEnum.F1099Recipient)
             form2.ShowDialog()
+            form2.Dispose()
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
             Vm.RetrieveRecipientData(Vm.CurrRecipientVm.Id, Vm.CurrRecipientVm.ParentFilerVm.Id)
 
@@ -159,6 +162,7 @@ Partial Public Class IrsForm1098Uc
         filerForm.GetData()
         filerForm.StartPosition = FormStartPosition.CenterParent
         filerForm.ShowDialog(Me)
+        filerForm.Dispose()
         If String.IsNullOrEmpty(txtRecipientNameFirst.Text) AndAlso String.IsNullOrEmpty(txtCompanyName.Text) Then
             SetNewViewModelByBtn(Vm.CurrRecipientVm.ParentFilerVm.Id)
         Else

@@ -345,6 +345,7 @@ Partial Public Class IrsForm1099Buc
 			addNewForm.CheckSave = "return"
 
 			Dim recArr = addNewForm.SaveData()
+			addNewForm.Dispose()
 			' When SaveData returns an empty result, the first not-ready row is selected, its id
 			' from cell 0 is loaded into Vm, and the form is refilled.
 			If recArr.Count = 0 Then
@@ -365,6 +366,7 @@ Partial Public Class IrsForm1099Buc
 			                              Filer.EntityTypeEnum.F1099Recipient)
 			' The dialog result is ignored; payer and recipient data are reloaded in every case.
 			recipientForm.ShowDialog()
+			recipientForm.Dispose()
 			Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
 			Vm.RetrieveRecipientData(Vm.CurrRecipientVm.Id, Vm.CurrRecipientVm.ParentFilerVm.Id)
 

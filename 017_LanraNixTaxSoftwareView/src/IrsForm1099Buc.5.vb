@@ -22,6 +22,7 @@ Partial Public Class IrsForm1099Buc
         ar.StartPosition = FormStartPosition.CenterParent
 
         ar.ShowDialog(Me)
+        ar.Dispose()
         ' With no recipient name and no company on screen, the dialog was opened from an empty
         ' form. Only payer data is reloaded and the rest is reset. Otherwise the payer and the
         ' current recipient are both reread and redrawn.
@@ -207,6 +208,7 @@ Partial Public Class IrsForm1099Buc
             txtState1.Text = "" 'Force user to select a state after filling the state ID list
             Dim frmState As New StateId(_payerId)
             frmState.ShowDialog(Me)
+            frmState.Dispose()
         End If
 
         ' The lookup runs again because the StateId dialog may have added rows for this payer.
@@ -244,6 +246,7 @@ Partial Public Class IrsForm1099Buc
             txtState2.Text = "" 'Force user to select a state after filling the state ID list
             Dim frmState As New StateId(_payerId)
             frmState.ShowDialog(Me)
+            frmState.Dispose()
         End If
 
         If stateVm.GetStateByStateCode(txtState2.Text, _payerId).Rows.Count > 0 Then

@@ -228,10 +228,12 @@ Partial Public Class IrsForm1099DivUc
                     datashow.dgvRecipFormsNotReadyForFiling.CurrentCell = datashow.dgvRecipFormsNotReadyForFiling(1, 0)
                     Vm.RetrieveRecipientData(tempRecipientId, datashow.SelectedFiler.Id)
                     FillData()
+                    rp.Dispose()
                     Return
                 End If
 
             End If
+            rp.Dispose()
 
         Else
             ' An existing recipient is edited. Payer and recipient are both reloaded afterwards,
@@ -239,6 +241,7 @@ Partial Public Class IrsForm1099DivUc
             Dim objRecipientVm As New RecipientVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
             Dim fRecipient = New Filer(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, objRecipientVm, Filer.EntityTypeEnum.F1099Recipient)
             fRecipient.ShowDialog()
+            fRecipient.Dispose()
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
             Vm.RetrieveRecipientData(Vm.CurrRecipientVm.Id, Vm.CurrRecipientVm.ParentFilerVm.Id)
 
@@ -284,6 +287,7 @@ Partial Public Class IrsForm1099DivUc
         f.GetData()
         f.StartPosition = FormStartPosition.CenterParent
         f.ShowDialog(Me)
+        f.Dispose()
         ' With no recipient name or company on screen, the form is reset to a blank recipient
         ' under the same payer rather than reloading a recipient.
         If String.IsNullOrEmpty(txtRecipientNameFirst.Text) AndAlso String.IsNullOrEmpty(txtCompanyName.Text) Then

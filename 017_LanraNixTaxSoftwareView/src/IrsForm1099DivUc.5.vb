@@ -174,6 +174,7 @@ Partial Public Class IrsForm1099DivUc
                 txtState1.Text = ""
                 Dim objStateId As New StateId(_payerId)
                 objStateId.ShowDialog(Me)
+                objStateId.Dispose()
 
             End If
 
@@ -200,6 +201,7 @@ Partial Public Class IrsForm1099DivUc
                 txtState2.Text = ""
                 Dim objStateId As New StateId(_payerId)
                 objStateId.ShowDialog(Me)
+                objStateId.Dispose()
 
             End If
 

@@ -199,12 +199,14 @@ Partial Public Class IrsForm1099GUc
                     FillData()
                 End If
             End If
+            rform.Dispose()
 
         Else
             Dim selectedRecipientVm As RecipientVm = New RecipientVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
             'PV-27363 2015 changes 
             Dim rform As Filer = New Filer(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, selectedRecipientVm, Filer.EntityTypeEnum.F1099Recipient)
             rform.ShowDialog()
+            rform.Dispose()
             ' Payer and recipient are reloaded whatever the dialog result, since the dialog may
             ' have saved changes to either.
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
@@ -240,6 +242,7 @@ Partial Public Class IrsForm1099GUc
         End With
         pform.StartPosition = FormStartPosition.CenterParent
         pform.ShowDialog(Me)
+        pform.Dispose()
         ' With no recipient name or company on screen, only the payer is loaded and the tax fields
         ' are reset. Otherwise both payer and recipient are reloaded.
         If String.IsNullOrEmpty(txtRecipientNameFirst.Text) AndAlso String.IsNullOrEmpty(txtCompanyName.Text) Then

@@ -31,6 +31,7 @@ Partial Public Class IrsForm1099GUc
                 txtState1.Text = ""
                 Dim frm = New StateId(_payerId)
                 frm.ShowDialog(Me)
+                frm.Dispose()
             End If
 
             Dim dt As DataTable
@@ -69,6 +70,7 @@ Partial Public Class IrsForm1099GUc
                 txtState2.Text = ""
                 Dim frm = New StateId(_payerId)
                 frm.ShowDialog(Me)
+                frm.Dispose()
             End If
 
             Dim dt As DataTable

@@ -181,6 +181,7 @@ Partial Public Class IrsForm1099IntUc
             ' the first not-ready row.
             frmAdd.CheckSave = "return"
             Dim Buttontext = frmAdd.SaveData()
+            frmAdd.Dispose()
             If Buttontext.Count = 0 Then
                 dl.CollectingRecipients()
                 If dl.dgvRecipFormsNotReadyForFiling.Rows.Count > 0 Then
@@ -200,6 +201,7 @@ Partial Public Class IrsForm1099IntUc
             Dim frmadd1 = New ViewModel.RecipientVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
             Dim frmAdd As New Filer(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, frmadd1, Filer.EntityTypeEnum.F1099Recipient)
             frmAdd.ShowDialog()
+            frmAdd.Dispose()
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
             Vm.RetrieveRecipientData(Vm.CurrRecipientVm.Id, Vm.CurrRecipientVm.ParentFilerVm.Id)
             FillData()
@@ -240,6 +242,7 @@ Partial Public Class IrsForm1099IntUc
             .GetData()
             .StartPosition = FormStartPosition.CenterParent
             .ShowDialog(Me)
+            .Dispose()
         End With
 
         ' With neither a first name nor a company name, there is no recipient to reload. The view

@@ -146,6 +146,7 @@ Partial Public Class IrsForm1099IntUc
                 Me.txtState1.Text = ""
                 Dim objform As New StateId(_payerId)
                 objform.ShowDialog(Me)
+                objform.Dispose()
             End If
             ' txtState1 may have been cleared just above, so an unknown code leaves the ID empty.
             ' An ID already typed by the user is never overwritten here.
@@ -174,6 +175,7 @@ Partial Public Class IrsForm1099IntUc
                 Me.txtState2.Text = ""
                 Dim objform As New StateId(_payerId)
                 objform.ShowDialog(Me)
+                objform.Dispose()
             End If
             If objStateCode.GetStateByStateCode(Me.txtState2.Text, _payerId).Rows.Count > 0 AndAlso Me.txtStateIDNo2.Text.Trim = "" Then
                 Me.txtStateIDNo2.Text = objStateCode.GetStateByStateCode(Me.txtState2.Text, _payerId).Rows(0).Item("StateID").ToString.Trim

@@ -125,13 +125,16 @@ Partial Public Class IrsForm1099LtcUc
                     baseForm.dgvRecipFormsNotReadyForFiling.CurrentCell = baseForm.dgvRecipFormsNotReadyForFiling.Item(1, 0)
                     Vm.RetrieveRecipientData(CInt(recipient), baseForm.SelectedFiler.Id)
                     FillData()
+                    rec.Dispose()
                     Exit Sub
                 End If
             End If
+            rec.Dispose()
         Else
             Dim currentRecipientVm = New RecipientVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
             Dim rec As New Filer(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, currentRecipientVm, Filer.EntityTypeEnum.F1099Recipient)
             rec.ShowDialog()
+            rec.Dispose()
             ' Payer and recipient are reloaded whatever the dialog returned, because either
             ' may have been edited.
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
@@ -167,6 +170,7 @@ Partial Public Class IrsForm1099LtcUc
         payer.GetData()
         payer.StartPosition = FormStartPosition.CenterParent
         payer.ShowDialog(Me)
+        payer.Dispose()
 
         ' With no recipient name or company, the form is treated as new: the payer is reloaded
         ' and the recipient and tax fields are blanked.

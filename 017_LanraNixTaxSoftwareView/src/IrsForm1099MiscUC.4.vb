@@ -380,6 +380,7 @@ Partial Public Class IrsForm1099MiscUc
             ' succeeded.
             sR.CheckSave = "return"
             Dim dtRetError As Dictionary(Of String, String) = sR.SaveData()
+            sR.Dispose()
             If dtRetError.Count = 0 Then
                 dl.CollectingRecipients()
                 ' After a successful save, the first not-ready row is selected and loaded.
@@ -401,6 +402,7 @@ Partial Public Class IrsForm1099MiscUc
             ' The dialog result is ignored, and payer and recipient data are reloaded either
             ' way.
             f.ShowDialog()
+            f.Dispose()
 
             Me.Vm.RetrievePayerData(Me.Vm.CurrRecipientVm.ParentFilerVm.Id)
             Me.Vm.RetrieveRecipientData(Me.Vm.CurrRecipientVm.Id, Me.Vm.CurrRecipientVm.ParentFilerVm.Id)

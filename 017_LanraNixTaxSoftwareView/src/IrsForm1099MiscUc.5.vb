@@ -41,6 +41,7 @@ Partial Public Class IrsForm1099MiscUc
         fEditor.StartPosition = FormStartPosition.CenterParent
         ' Show the Modal dialog and give it an owner.
         fEditor.ShowDialog(Me)
+        fEditor.Dispose()
 
         ' The dialog has closed by now. If both name boxes are empty, no recipient is shown, so a
         ' new view model is built for the payer. Otherwise payer and recipient are reloaded by Id
@@ -144,6 +145,7 @@ Partial Public Class IrsForm1099MiscUc
             txtStateCode1.Text = ""
             objStateId = New StateId(_payerId)
             objStateId.ShowDialog(Me)
+            objStateId.Dispose()
         End If
 
         ' The looked-up ID is filled in only when the box is empty, so an ID the user typed is
@@ -183,6 +185,7 @@ Partial Public Class IrsForm1099MiscUc
             txtStateCode2.Text = ""
             objStateId = New StateId(_payerId)
             objStateId.ShowDialog(Me)
+            objStateId.Dispose()
         End If
 
         If stateCodeVm.GetStateByStateCode(txtStateCode2.Text, _payerId).Rows.Count > 0 Then

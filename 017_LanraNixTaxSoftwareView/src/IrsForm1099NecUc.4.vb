@@ -323,11 +323,13 @@ Partial Public Class IrsForm1099NecUc
                     FillData()
                 End If
             End If
+            recFrm.Dispose()
         Else
             '' The Recipient form collects and saves the data in the view model.
             Dim currRecipientVm As New RecipientVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
             Dim recFrm As New Filer(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, currRecipientVm, Filer.EntityTypeEnum.F1099Recipient)
             recFrm.ShowDialog()
+            recFrm.Dispose()
             '' Payer may be updated, load its data.
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
             Vm.RetrieveRecipientData(Vm.CurrRecipientVm.Id, Vm.CurrRecipientVm.ParentFilerVm.Id)
@@ -369,6 +371,7 @@ Partial Public Class IrsForm1099NecUc
         filerFrm.GetData()
         filerFrm.StartPosition = FormStartPosition.CenterParent
         filerFrm.ShowDialog(Me)
+        filerFrm.Dispose()
 
         ' With no recipient first name and no company, the view model is rebuilt for the payer
         ' instead of reloading the current recipient.
@@ -454,6 +457,7 @@ Partial Public Class IrsForm1099NecUc
             Dim newStateId As StateId
             newStateId = New StateId(_payerId)
             newStateId.ShowDialog(Me)
+            newStateId.Dispose()
         End If
         ' The listed ID fills the box only when it is blank, so an ID the user typed is kept here
         ' and checked in txtStateId1_Leave.
@@ -480,6 +484,7 @@ Partial Public Class IrsForm1099NecUc
             Dim newStateId As StateId
             newStateId = New StateId(_payerId)
             newStateId.ShowDialog(Me)
+            newStateId.Dispose()
         End If
         If SCVM.GetStateByStateCode(txtStateCode2.Text, _payerId).Rows.Count > 0 AndAlso txtStateId2.Text.Trim = "" Then
             txtStateId2.Text = SCVM.GetStateByStateCode(txtStateCode2.Text, _payerId).Rows(0)("StateID").ToString.Trim 'Load value

@@ -127,6 +127,7 @@ Partial Public Class IrsForm1099OidUc
                 txtState1.Text = ""
                 Dim frm As New StateId(_payerId)
                 frm.ShowDialog(Me)
+                frm.Dispose()
             End If
             ' Fills the ID only when its box is blank, so an ID the user already typed is kept.
             ' The ID box's own Leave handler then warns if it differs.
@@ -163,6 +164,7 @@ Partial Public Class IrsForm1099OidUc
                 txtState2.Text = ""
                 Dim frm As New StateId(_payerId)
                 frm.ShowDialog(Me)
+                frm.Dispose()
             End If
             If scd.GetStateByStateCode(txtState2.Text, _payerId).Rows.Count > 0 Then
                 If txtStateIDNo2.Text.Trim() = "" Then

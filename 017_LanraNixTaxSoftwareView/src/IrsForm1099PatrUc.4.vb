@@ -108,6 +108,7 @@ Partial Public Class IrsForm1099PatrUc
             newRecipient.CheckSave = "return"
 
             Dim errMessages As Dictionary(Of String, String) = newRecipient.SaveData()
+            newRecipient.Dispose()
 
             If errMessages.Count = 0 Then
                 host.CollectingRecipients()
@@ -134,6 +135,7 @@ Partial Public Class IrsForm1099PatrUc
             Dim tempRecipientVm As New RecipientVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
             Dim frm As New Filer(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, tempRecipientVm, Filer.EntityTypeEnum.F1099Recipient)
             frm.ShowDialog()
+            frm.Dispose()
 
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
 
@@ -187,6 +189,7 @@ Partial Public Class IrsForm1099PatrUc
 
         f.StartPosition = FormStartPosition.CenterParent
         f.ShowDialog(Me)
+        f.Dispose()
 
         ' when user cancels from the Add payer form and if the Payer vm data does not exists then fill the original payer vm details.
         If String.IsNullOrEmpty(txtRecipientNameFirst.Text) AndAlso String.IsNullOrEmpty(txtCompanyName.Text) Then

@@ -217,6 +217,7 @@ Partial Public Class IrsForm1099Ruc
             ' has disabled the control.
             newRecipientForm.CheckSave = "return"
             Dim roleList = newRecipientForm.SaveData()
+            newRecipientForm.Dispose()
             If roleList.Count = 0 Then
                 mainList.CollectingRecipients()
                 If mainList.dgvRecipFormsNotReadyForFiling.Rows.Count > 0 Then
@@ -237,6 +238,7 @@ Partial Public Class IrsForm1099Ruc
             ' The dialog result is ignored. Payer and recipient are reloaded and the form is
             ' refilled even after a cancel.
             newRecipientForm.ShowDialog()
+            newRecipientForm.Dispose()
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
             Vm.RetrieveRecipientData(Vm.CurrRecipientVm.Id, Vm.CurrRecipientVm.ParentFilerVm.Id)
             FillData()
@@ -277,6 +279,7 @@ Partial Public Class IrsForm1099Ruc
         ' Shown modally with this control as owner. Whatever the result, the checks below reload
         ' the form.
         newRecipientForm.ShowDialog(Me)
+        newRecipientForm.Dispose()
 
         ' No first name and no company name counts as a blank form. Only the payer is reloaded,
         ' and the recipient and tax fields are cleared.

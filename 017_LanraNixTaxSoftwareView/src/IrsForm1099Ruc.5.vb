@@ -180,6 +180,7 @@ Partial Public Class IrsForm1099Ruc
                 txtState1.Text = ""
                 Dim FrmStateId As New StateId(_payerId)
                 FrmStateId.ShowDialog(Me)
+                FrmStateId.Dispose()
             End If
 
 
@@ -219,6 +220,7 @@ Partial Public Class IrsForm1099Ruc
                 txtState2.Text = ""
                 Dim FrmStateId As New StateId(_payerId)
                 FrmStateId.ShowDialog(Me)
+                FrmStateId.Dispose()
             End If
 
             If vmStateCode.GetStateByStateCode(txtState2.Text, _payerId).Rows.Count > 0 Then

@@ -193,12 +193,14 @@ Partial Public Class IrsForm5498Uc
                     FillData()
                 End If
             End If
+            frmFiler.Dispose()
         Else
             ' For an existing recipient, payer and recipient are reloaded after the dialog
             ' whatever its result.
             Dim currRecipientVM As New ViewModel.RecipientVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
             Dim frmFiler = New Filer(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, currRecipientVM, Filer.EntityTypeEnum.F1099Recipient)
             frmFiler.ShowDialog()
+            frmFiler.Dispose()
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
             Vm.RetrieveRecipientData(Vm.CurrRecipientVm.Id, Vm.CurrRecipientVm.ParentFilerVm.Id)
             FillData()
@@ -235,6 +237,7 @@ Partial Public Class IrsForm5498Uc
         frmFiler.GetData()
         frmFiler.StartPosition = FormStartPosition.CenterParent
         frmFiler.ShowDialog(Me)
+        frmFiler.Dispose()
         ' No recipient first name means a blank form, which is reset for this payer instead of
         ' reloaded.
         If String.IsNullOrEmpty(txtRecipientNameFirst.Text) Then

@@ -175,10 +175,12 @@ Partial Public Class IrsFormW2GUc
                     FillData()
                 End If
             End If
+            frmNewEditMultiForm.Dispose()
         Else
             Dim objRecipient As New RecipientVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
             Dim objForm1099 As New Filer(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, objRecipient, Filer.EntityTypeEnum.F1099Recipient)
             objForm1099.ShowDialog()
+            objForm1099.Dispose()
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
             Vm.RetrieveRecipientData(Vm.CurrRecipientVm.Id, Vm.CurrRecipientVm.ParentFilerVm.Id)
 
@@ -217,6 +219,7 @@ Partial Public Class IrsFormW2GUc
 
         frmFiler.StartPosition = FormStartPosition.CenterParent
         frmFiler.ShowDialog(Me)
+        frmFiler.Dispose()
 
         ' With no recipient shown, only the payer is refreshed and the tax fields are cleared.
         ' Otherwise payer and recipient are both reloaded.

@@ -140,6 +140,7 @@ Partial Public Class IrsFormW2GUc
             txtStateName.Text = ""
             Dim stateId As New StateId(_payerId)
             stateId.ShowDialog(Me)
+            stateId.Dispose()
         End If
         If stateCodeVm.GetStateByStateCode(txtStateName.Text, _payerId).Rows.Count > 0 Then
             ' A State ID the user already typed is kept. A mismatch is only reported when the

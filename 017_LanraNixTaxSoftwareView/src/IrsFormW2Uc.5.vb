@@ -209,9 +209,11 @@ Partial Public Class IrsFormw2Uc
 
                     Vm.RetrieveRecipientData(vRecipId, frmMain.SelectedFiler.Id)
                     FillData()
+                    recip.Dispose()
                     Return
                 End If
             End If
+            recip.Dispose()
         Else
             Dim editRecipientVm As RecipientVm = New RecipientVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
             Dim recip = New Filer(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, editRecipientVm, Filer.EntityTypeEnum.Fw2Recipient) With {
@@ -220,6 +222,7 @@ Partial Public Class IrsFormw2Uc
             ' The dialog result is not checked. Payer and recipient are always reloaded
             ' afterwards.
             recip.ShowDialog()
+            recip.Dispose()
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
             Vm.RetrieveRecipientData(Vm.CurrRecipientVm.Id, Vm.CurrRecipientVm.ParentFilerVm.Id)
             FillData()
@@ -262,6 +265,7 @@ Partial Public Class IrsFormw2Uc
         ' Modal, owned by this control's form. The result is ignored and the data is reloaded
         ' either way.
         filer1.ShowDialog(Me)
+        filer1.Dispose()
         ' Here a blank first name, not last name, together with a blank city/state/zip line
         ' means no recipient is shown. In that case the recipient and tax fields are cleared
         ' for a new entry.

@@ -129,6 +129,7 @@ Partial Public Class IrsFormw2Uc
                 txtStateCode1.Text = ""
                 Dim frmState As New StateId(_payerId)
                 frmState.ShowDialog(Me)
+                frmState.Dispose()
             End If
             ' On leave the ID is filled only when it is blank, so an ID already present is kept.
             If stateCode.GetStateByStateCode(txtStateCode1.Text, _payerId).Rows.Count > 0 AndAlso txtStateId1.Text.Trim = "" Then
@@ -156,6 +157,7 @@ Partial Public Class IrsFormw2Uc
                 txtStateCode2.Text = ""
                 Dim frmState As New StateId(_payerId)
                 frmState.ShowDialog(Me)
+                frmState.Dispose()
             End If
             If stateCode.GetStateByStateCode(txtStateCode2.Text, _payerId).Rows.Count > 0 AndAlso txtStateId2.Text.Trim = "" Then
                 txtStateId2.Text = stateCode.GetStateByStateCode(txtStateCode2.Text, _payerId).Rows(0)("StateID").ToString.Trim

@@ -145,6 +145,7 @@ Partial Public Class IrsFormw2Uc
             frmFiler.GetData()
             frmFiler.StartPosition = FormStartPosition.CenterParent
             frmFiler.ShowDialog(Me)
+            frmFiler.Dispose()
             ' The dialog is modal, so this reload runs only after it closes and picks up whatever
             ' was saved there.
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)

@@ -259,6 +259,7 @@ Partial Public Class IrsForm1099OidUc
                     FillData()
                 End If
             End If
+            frmRecipient.Dispose()
 
         Else
             ' The edit dialog's result is ignored; payer, recipient and grids are reloaded whether
@@ -266,6 +267,7 @@ Partial Public Class IrsForm1099OidUc
             Dim recipientVm = New RecipientVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
             Dim frmRecipient = New Filer(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, recipientVm, Filer.EntityTypeEnum.F1099Recipient)
             frmRecipient.ShowDialog()
+            frmRecipient.Dispose()
 
             Vm.RetrievePayerData(Vm.CurrRecipientVm.ParentFilerVm.Id)
             Vm.RetrieveRecipientData(Vm.CurrRecipientVm.Id, Vm.CurrRecipientVm.ParentFilerVm.Id)
@@ -311,6 +313,7 @@ Partial Public Class IrsForm1099OidUc
         payerForm.GetData()
         payerForm.StartPosition = FormStartPosition.CenterParent
         payerForm.ShowDialog(Me)
+        payerForm.Dispose()
         ' With no first name and no company name, no recipient is loaded, so the control is reset
         ' to a blank form for this payer.
         If String.IsNullOrEmpty(txtRecipientNameFirst.Text) AndAlso String.IsNullOrEmpty(txtCompanyName.Text) Then

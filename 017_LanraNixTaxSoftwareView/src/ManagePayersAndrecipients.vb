@@ -92,6 +92,7 @@ Friend Class ManagePayersAndRecipients
         f.StartPosition = FormStartPosition.CenterParent
         f.lbPhone.Font = New System.Drawing.Font(f.lbPhone.Font, FontStyle.Bold)
         f.ShowDialog()
+        f.Dispose()
         CopyVmToView()
         If dgvFiler.Rows.Count > 0 Then dgvFiler.Rows(0).Selected = False
 

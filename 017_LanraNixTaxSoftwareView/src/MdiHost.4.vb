@@ -191,7 +191,9 @@ Partial Class MdiHost
             CurrMdiHostVm.DefaultPrinter = GetDefaultPrinterName()
             ' The offer to export payers and recipients stands until it is taken or refused.
             If CurrMdiHostVm.IsEfileAvailable AndAlso New ViewModel.OptionToEfileVm().IsOffered() Then
-                Call New OptionToEfile With {.CurrMdiHostVm = CurrMdiHostVm}.ShowDialog()
+                Using offer As New OptionToEfile With {.CurrMdiHostVm = CurrMdiHostVm}
+                    offer.ShowDialog()
+                End Using
             End If
 
             CurrMdiHostVm.BInitial = False
@@ -251,6 +253,7 @@ Partial Class MdiHost
                         CurrMdiHostVm.BExit = True
                         Dim updateWindow As New BackupRestore
                         updateWindow.ShowDialog()
+                        updateWindow.Dispose()
 
                     ElseIf response = MsgBoxResult.No Then
                         ' The database is compacted only when backup is declined. The Yes path
@@ -307,6 +310,7 @@ Partial Class MdiHost
         If Me.MdiChildren.Where(Function(child) child.Name.ToLower().Contains("datalist")).Select(Function(child) 1).Count <= 0 Then
             Dim NewForm As New AboutSoftware
             NewForm.ShowDialog()
+            NewForm.Dispose()
         End If
     End Sub
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click

@@ -234,6 +234,7 @@ Partial Friend Class MdiHost
         If (From child In Me.MdiChildren Where child.Name.ToLower.Contains("datalist") Select 1).Count <= 0 Then
             Dim objInstructions As New Instructions()
             objInstructions.ShowDialog()
+            objInstructions.Dispose()
         End If
     End Sub
 
@@ -272,6 +273,7 @@ Partial Friend Class MdiHost
 
             Dim frmExcel = New ExcelImport(CurrMdiHostVm, Nothing)
             frmExcel.ShowDialog()
+            frmExcel.Dispose()
         End If
     End Sub
 
@@ -280,6 +282,7 @@ Partial Friend Class MdiHost
         If (From child In Me.MdiChildren Where child.Name.ToLower.Contains("datalist") Select 1).Count <= 0 Then
             Dim frmPayeeErr As New PayeesErr(CurrMdiHostVm)
             frmPayeeErr.ShowDialog()
+            frmPayeeErr.Dispose()
         End If
     End Sub
 

@@ -63,6 +63,7 @@ Partial Friend Class MdiHost
         If active <= 0 Then
             Dim frm As New BackupRestore
             frm.ShowDialog()
+            frm.Dispose()
         End If
 
     End Sub
@@ -503,6 +504,7 @@ Partial Friend Class MdiHost
         If active <= 0 Then
             Dim FTECalculatorForm As New FteCalculator
             FTECalculatorForm.ShowDialog()
+            FTECalculatorForm.Dispose()
         End If
     End Sub
 
@@ -562,5 +564,6 @@ Partial Friend Class MdiHost
         CloseForms()
         Dim updateForm = New UpgradeVersion(CurrMdiHostVm, Me)
         updateForm.ShowDialog()
+        updateForm.Dispose()
     End Sub
 End Class

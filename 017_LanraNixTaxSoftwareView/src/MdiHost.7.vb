@@ -87,6 +87,7 @@ Partial Friend Class MdiHost
         CloseForms()
         Dim Form As New View.DeadLines(CurrMdiHostVm)
         Form.ShowDialog()
+        Form.Dispose()
 
     End Sub
 

@@ -406,6 +406,7 @@ Partial Friend Class TaxPrint
                             dlg.RecipId = txtCompID.Text
                             dlg.ShowDialog()
                             msgResult = dlg.MsgResult
+                            dlg.Dispose()
 
                         Else
                             msgResult = True

@@ -1,0 +1,99 @@
+Imports System.Configuration
+Imports System.Data.SQLite
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports LanraNix.TaxSoftware.View
+Imports LanraNix.TaxSoftware.ViewModel
+Imports LanraNix.Utilities
+
+''' <summary>
+''' Dialogs that close rather than dispose themselves are disposed by the screens that show them
+''' once their modal loop ends: under Mono, the finalizer of an undisposed dialog ends the program
+''' (J2, J3, J6, J13, J16, J20). Needs a display: .ci/run starts Xvfb.
+''' </summary>
+Public Class DialogTests
+
+    Private Shared ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
+
+    Public Sub New()
+        SQLiteConnection.ClearAllPools()
+        Dim database = Path.Combine(Folder, "Database", "DataFile", "TaxSoftware_2020.db")
+        Directory.CreateDirectory(Path.GetDirectoryName(database))
+        File.Delete(database)
+        DbUtils.ExecuteSqLiteDataset(ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ToString(), File.ReadAllText(Path.Combine(Folder, "TaxSoftware_2020.sql")))
+        Call New DbUpdateVm().Update()
+    End Sub
+
+    ''' <summary>
+    ''' Runs open while a timer closes each dialog it shows, as the user would: a dialog of type
+    ''' opener first opens its next dialog through the button named opens, twice; then each closes
+    ''' through its visible close button, else its window's close. Opens twice; returns every dialog
+    ''' shown, after a forced collection.
+    ''' </summary>
+    Private Shared Function ShownAndClosed(open As Action, close As String, Optional opener As String = Nothing, Optional opens As String = Nothing) As List(Of Form)
+        Dim shown As New List(Of Form)
+        Dim openedFrom As New Dictionary(Of Form, Integer)
+        Dim timer As New Timer With {.Interval = 300}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                If dialog Is Nothing Then Return
+                If Not shown.Contains(dialog) Then shown.Add(dialog)
+                Dim button = dialog.Controls.Find(close, True).OfType(Of Button)().FirstOrDefault(Function(b) b.Visible)
+                Dim count As Integer
+                openedFrom.TryGetValue(dialog, count)
+                If dialog.GetType().Name = opener AndAlso count < 2 Then
+                    openedFrom(dialog) = count + 1
+                    button = CType(dialog.Controls.Find(opens, True).First(), Button)
+                End If
+                ' Posted, so that a dialog it opens runs its loop after this tick, while the timer ticks on.
+                dialog.BeginInvoke(New MethodInvoker(Sub() If button Is Nothing Then dialog.Close() Else button.PerformClick()))
+            End Sub
+        timer.Start()
+        open()
+        open()
+        timer.Dispose()
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+        GC.Collect()
+        Return shown
+    End Function
+
+    <Fact>
+    Public Sub EditingAPayerDisposesItsEditAndStateIdDialogs()
+        Dim host As New MdiHostVm
+        Dim payer As New FilerVm(host, 0) With {.EntityName1 = "Acme Tools", .TaxId = "12-3456789", .OfficeLocationCode = "0001"}
+        payer.EntityAddress = New AddressInfo With {.AddressLine1 = "1 Main St", .City = "Austin", .StateOrProvince = "TX", .PostalCode = "78701", .CountryCode = "US"}
+        payer.Phone.Number = "512-555-0100"
+        Assert.Empty(payer.Update())
+
+        ' Manage Payers & Recipients hands the chosen payer to its details panel.
+        Dim screen As New Form
+        Dim details As New FilerUc With {.CurrentMdiHostVm = host, .CurrentFilerVm = New FilerVm(host, payer.Id, String.Empty)}
+        screen.Controls.Add(details)
+        screen.Show()
+        Dim edit = CType(details.Controls.Find("btnEditFilerDetails", True).First(), Button)
+
+        Dim shown = ShownAndClosed(AddressOf edit.PerformClick, "btnCancel", "Filer", "btStateId")
+
+        Assert.Equal({"Filer", "StateId", "StateId", "Filer", "StateId", "StateId"}, shown.Select(Function(f) f.GetType().Name))
+        Assert.All(shown, Sub(f) Assert.True(f.IsDisposed, f.Text))
+        screen.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub MainMenuDialogsAreDisposedOnceClosed()
+        Dim view As Assembly = GetType(MenuBuilder).Assembly
+        Dim forms As Object = view.GetType("LanraNix.TaxSoftware.View.My.MyProject").
+            GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim host = CType(forms.GetType().GetProperty("MdiHost").GetValue(forms), Form)
+
+        For Each menu In {"mnuAboutTaxSoftware_Click", "mnuInstructions_Click", "mnuDeadlines_Click", "FTECalculator_Click", "mnuBakRes_Click", "mnuPayeeErr_Click", "mnuImportCurrentYear_Click", "mnuUpgradeToXL_Click"}
+            Dim handler = host.GetType().GetMethod(menu, BindingFlags.NonPublic Or BindingFlags.Instance)
+            Dim shown = ShownAndClosed(Sub() handler.Invoke(host, {Nothing, EventArgs.Empty}), "cmdClose")
+
+            Assert.Equal(2, shown.Count)
+            Assert.All(shown, Sub(f) Assert.True(f.IsDisposed, menu))
+        Next
+    End Sub
+End Class
