@@ -8,10 +8,10 @@
 //   POST /api/landing   the address of the site's page for a service, opened with the session
 //   POST /api/upload    an e-file workbook (ImportExport.Efile), read back and counted: "Accepted: n"
 //   GET  /<service>?session=...  the page: the account and its filings
-// The partner product key check stays in force: a product key is active only when this run was
-// told so with --active-key KEY (a test's own start names the key of its own database). Started
-// without one, the stand-in answers every key, the empty one too, as not active.
-// Start: mono EfileService.exe [port] [--active-key KEY]...   (default port 8766, no key active)
+// The partner product key check stays in force: no start option, setting or environment makes a
+// product key active, so a started stand-in refuses every key, the empty one too. Only a test's
+// own call in its own process adds a key to ActiveKeys (the e-file tests, for their own database).
+// Start: mono EfileService.exe [port]   (default port 8766)
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -19,7 +19,6 @@ using System.IO;
 using System.Linq;
 using System.Net;
 using System.Text;
-using System.Web;
 using FireFormInterfaces;
 using ImportExport.Efile;
 
@@ -42,30 +41,38 @@ namespace EfileService
         public int FiledForms, ExportedRecipients;
     }
 
-    static class Program
+    public static class Program
     {
         static readonly Dictionary<string, Account> Accounts = new Dictionary<string, Account>(StringComparer.OrdinalIgnoreCase);
         static readonly HashSet<string> Tokens = new HashSet<string>();
         static readonly Dictionary<string, string> Sessions = new Dictionary<string, string>();
-        /// <summary>The product keys this run was told are active; none unless the start names them.</summary>
-        static readonly HashSet<string> ActiveKeys = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
+        /// <summary>The active product keys: empty on every start; only a test's own call adds one.</summary>
+        public static readonly HashSet<string> ActiveKeys = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
 
         static void Main(string[] args)
         {
-            int port = 8766;
-            for (int i = 0; i < args.Length; i++)
-            {
-                if (args[i] == "--active-key" && i + 1 < args.Length) ActiveKeys.Add(args[++i].Trim());
-                else port = int.Parse(args[i]);
-            }
-            ActiveKeys.Remove("");
+            int port = args.Length > 0 ? int.Parse(args[0]) : 8766;
+            var listener = Listen(port);
+            Console.WriteLine($"e-file stand-in listening on http://127.0.0.1:{port}/ (no product key active)");
+            Serve(listener);
+        }
+
+        public static HttpListener Listen(int port)
+        {
             var listener = new HttpListener();
             listener.Prefixes.Add($"http://127.0.0.1:{port}/");
             listener.Start();
-            Console.WriteLine($"e-file stand-in listening on http://127.0.0.1:{port}/ ({ActiveKeys.Count} product key(s) active)");
+            return listener;
+        }
+
+        /// <summary>Answers the listener's requests until it is closed.</summary>
+        public static void Serve(HttpListener listener)
+        {
             while (true)
             {
-                var context = listener.GetContext();
+                HttpListenerContext context;
+                try { context = listener.GetContext(); }
+                catch (Exception) when (!listener.IsListening) { return; }
                 string reply;
                 try { reply = Answer(context); }
                 catch (Exception ex) { reply = "Error: " + ex.Message; }
@@ -85,7 +92,7 @@ namespace EfileService
             if (path == "api/upload")
                 return Upload(request.QueryString, request.InputStream);
             NameValueCollection form = request.HttpMethod == "POST"
-                ? HttpUtility.ParseQueryString(new StreamReader(request.InputStream).ReadToEnd()) : request.QueryString;
+                ? Form(new StreamReader(request.InputStream).ReadToEnd()) : request.QueryString;
             string email = form["email"] ?? "";
             Accounts.TryGetValue(email, out Account account);
             bool keyActive = ActiveKeys.Contains((form["productKey"] ?? "").Trim());
@@ -120,10 +127,25 @@ namespace EfileService
                 default:
                     if (!Sessions.TryGetValue(request.QueryString["session"] ?? "", out string owner)) return "Error: Session expired. Please log in again.";
                     account = Accounts[owner];
-                    return $"<html><body><h1>{HttpUtility.HtmlEncode(path)}</h1><p>Account: {HttpUtility.HtmlEncode(owner)}</p>" +
+                    return $"<html><body><h1>{WebUtility.HtmlEncode(path)}</h1><p>Account: {WebUtility.HtmlEncode(owner)}</p>" +
                            $"<p>Filed forms: {account.FiledForms}</p><p>Exported recipients: {account.ExportedRecipients}</p><ul>" +
-                           string.Concat(account.Filings.Select(f => "<li>" + HttpUtility.HtmlEncode(f) + "</li>")) + "</ul></body></html>";
+                           string.Concat(account.Filings.Select(f => "<li>" + WebUtility.HtmlEncode(f) + "</li>")) + "</ul></body></html>";
             }
+        }
+
+        /// <summary>
+        /// The fields of a form body. Not System.Web's HttpUtility: under Mono, in an AppDomain that
+        /// is not the first (the e-file tests'), it swaps that domain's configuration for its own.
+        /// </summary>
+        static NameValueCollection Form(string body)
+        {
+            var form = new NameValueCollection();
+            foreach (var field in body.Split(new[] { '&' }, StringSplitOptions.RemoveEmptyEntries))
+            {
+                var pair = field.Split(new[] { '=' }, 2);
+                form.Add(WebUtility.UrlDecode(pair[0]), WebUtility.UrlDecode(pair.Length > 1 ? pair[1] : ""));
+            }
+            return form;
         }
 
         /// <summary>Reads the workbook back with ImportExport.Efile and files its records to the session's account.</summary>

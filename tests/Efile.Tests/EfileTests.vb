@@ -1,31 +1,34 @@
 Imports System.Configuration
 Imports System.Data.SQLite
-Imports System.Diagnostics
 Imports System.Net
+Imports System.Threading
 Imports LanraNix.TaxSoftware.ViewModel
 Imports LanraNix.Utilities
 
 ''' <summary>
-''' Starts the e-file service stand-in (stubs/efile-service) on the port of the EfileApiUrl setting,
-''' told that one product key is active: ActiveKey, a key of the program's own list (the list
-''' QueryBuilder.InsertNewProductKeys writes on the first start), which the tests' database is given.
-''' Every other key, the shipped database's empty one too, stays inactive to this copy.
+''' Runs the e-file service stand-in (stubs/efile-service) on a background thread of the test process,
+''' on the port of the EfileApiUrl setting, and makes one product key active by the test's own call:
+''' ActiveKey, a key of the program's own list (the list QueryBuilder.InsertNewProductKeys writes on
+''' the first start), which the tests' database is given. Every other key, the shipped database's
+''' empty one too, stays inactive, as it does for every start of the stand-in.
 ''' </summary>
 Public Class EfileServiceFixture
     Implements IDisposable
 
     Public Const ActiveKey As String = "8549 2573 TEST"
 
-    Private ReadOnly _service As Process = Process.Start(New ProcessStartInfo("mono",
-        $"EfileService.exe {New Uri(ConfigurationManager.AppSettings("EfileApiUrl")).Port} --active-key ""{ActiveKey}""") With {
-        .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory, .UseShellExecute = False, .RedirectStandardOutput = True})
+    Private ReadOnly _listener As HttpListener = EfileService.Program.Listen(New Uri(ConfigurationManager.AppSettings("EfileApiUrl")).Port)
+    Private ReadOnly _serving As New Thread(Sub() EfileService.Program.Serve(_listener)) With {.IsBackground = True}
 
     Public Sub New()
-        _service.StandardOutput.ReadLine()
+        EfileService.Program.ActiveKeys.Add(ActiveKey)
+        _serving.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        _service.Kill()
+        _listener.Stop()
+        _listener.Close()
+        _serving.Join()
     End Sub
 End Class
 
