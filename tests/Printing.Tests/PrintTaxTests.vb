@@ -117,7 +117,7 @@ Public Class PrintTaxTests
 
     <Fact>
     Public Sub Printed1096_ShowsThe1096ScreensTotals_LeavingOutQualifiedDividends()
-        Run("INSERT INTO IrsFormData1099Div (RecipientId, AmtTotalDividends, AmtQualifiedDividends, AmtTotalCapital, AmtFederalTax) VALUES (1, 1500.25, 1200.10, 1234.56, 10.00), (2, 2750.40, 2100.20, 987.65, 5.50);")
+        Run("INSERT INTO IrsFormData1099Div (RecipientId, AmtTotalDividends, AmtQualifiedDividends, AmtTotalCapital, AmtFederalTax) VALUES (1, 1500.25, 1200.10, 1234.56, 10.00), (2, 2750.40, 2100.20, 987.65, 5.00);")
         Dim screen = New IrsForm1096Vm().RetrieveTaxData("IrsFormData1099Div", 1).Rows(0)
         Assert.Equal(6472.86D, CDec(screen("TotalAmount")))
         Dim vm As New PrintTax1096(Nothing)
@@ -126,7 +126,8 @@ Public Class PrintTaxTests
 
         Dim text = PdfText(vm.LastPdfPath)
         Assert.Contains("6,472.86", text)
-        Assert.Contains("15.50", text)
+        Assert.Contains("Federal Tax Withheld: 15.00", text)
+        Assert.Contains("Total Form Count: 2" & vbLf, text)
         Assert.DoesNotContain("9,773.16", text)
     End Sub
 

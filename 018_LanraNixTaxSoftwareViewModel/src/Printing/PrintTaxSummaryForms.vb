@@ -68,12 +68,13 @@ Public Class PrintTax1096
     ''' <summary>
     ''' The 1096 screen's totals of table (IrsForm1096Vm.TotalsSql) over the payer's corrected or
     ''' original forms; this screen's method 1 is e-file and 0 paper, the query's filing the reverse.
+    ''' The sums are REAL, to print as amounts: SQLite's SUM of whole amounts is an integer.
     ''' </summary>
     Private Function FormTotals(table As String, isCorrected As Boolean, method As Integer) As DataTable
         Dim where = If(HasColumn(table, "IsCorrected"), " AND f.IsCorrected = @IsCorrected", "")
         Dim printed = Totals(table, {"COALESCE(SUM(f.IsPrinted), 0)"}, where & MethodFilter(table, method), New SQLiteParameter("@IsCorrected", isCorrected))
         Dim sql = IrsForm1096Vm.TotalsSql(table, If(method = 0 OrElse method = 1, 1 - method, 2)) & where.Replace("f.", "frm.") & If(_onlyFinished, " AND frm.IsFinished = 1", "")
-        Return Query("SELECT totalForms AS TotalFormCount, @Printed AS TotalPrinted, IfNull(FederalIncomeTaxWithheld, 0) AS FederalTaxWithheld, IfNull(TotalAmount, 0) AS TotalReportedAmount FROM (" & sql & ")",
+        Return Query("SELECT totalForms AS TotalFormCount, @Printed AS TotalPrinted, CAST(IfNull(FederalIncomeTaxWithheld, 0) AS REAL) AS FederalTaxWithheld, CAST(IfNull(TotalAmount, 0) AS REAL) AS TotalReportedAmount FROM (" & sql & ")",
                      New SQLiteParameter("@FilerId", FilerId), New SQLiteParameter("@IsCorrected", isCorrected), New SQLiteParameter("@Printed", printed.Rows(0)(0)))
     End Function
 
