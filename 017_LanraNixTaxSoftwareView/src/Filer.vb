@@ -282,6 +282,8 @@ Friend Class Filer
             tbProvince.Visible = True
         Else
             cboStateOrProvince.SelectedValue = selectedStateOrProvince
+            ' A state that isn't in the list leaves no state chosen; Mono would leave the first entry.
+            If cboStateOrProvince.SelectedValue <> selectedStateOrProvince Then cboStateOrProvince.SelectedIndex = -1
             cboStateOrProvince.Visible = True
             tbProvince.Visible = False
         End If

@@ -59,13 +59,19 @@ Public Class DialogTests
         Return shown
     End Function
 
-    <Fact>
-    Public Sub EditingAPayerDisposesItsEditAndStateIdDialogs()
-        Dim host As New MdiHostVm
+    ''' <summary>A payer in Texas, saved.</summary>
+    Private Shared Function SavedPayer(host As MdiHostVm) As FilerVm
         Dim payer As New FilerVm(host, 0) With {.EntityName1 = "Acme Tools", .TaxId = "12-3456789", .OfficeLocationCode = "0001"}
         payer.EntityAddress = New AddressInfo With {.AddressLine1 = "1 Main St", .City = "Austin", .StateOrProvince = "TX", .PostalCode = "78701", .CountryCode = "US"}
         payer.Phone.Number = "512-555-0100"
         Assert.Empty(payer.Update())
+        Return payer
+    End Function
+
+    <Fact>
+    Public Sub EditingAPayerDisposesItsEditAndStateIdDialogs()
+        Dim host As New MdiHostVm
+        Dim payer = SavedPayer(host)
 
         ' Manage Payers & Recipients hands the chosen payer to its details panel.
         Dim screen As New Form
@@ -79,6 +85,40 @@ Public Class DialogTests
         Assert.Equal({"Filer", "StateId", "StateId", "Filer", "StateId", "StateId"}, shown.Select(Function(f) f.GetType().Name))
         Assert.All(shown, Sub(f) Assert.True(f.IsDisposed, f.Text))
         screen.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Save &amp; Add Another starts the next payer with no state chosen, so that saving it without
+    ''' one is refused as a first New Payer is; under Mono the state list was left on Alabama (J2).
+    ''' </summary>
+    <Fact>
+    Public Sub SaveAndAddAnotherStartsTheNextPayerWithNoState()
+        Dim host As New MdiHostVm
+        Dim payer = SavedPayer(host)
+        ' Manage Payers & Recipients hands the payer clicked in its list to its details panel.
+        Dim screen = CType(Activator.CreateInstance(GetType(FilerUc).Assembly.GetType("LanraNix.TaxSoftware.View.ManagePayersAndRecipients"), host), Form)
+        screen.Show()
+        Dim details = CType(screen.Controls.Find("ucFilerDetails", True).First(), FilerUc)
+        details.CurrentFilerVm = New FilerVm(host, payer.Id, String.Empty)
+        details.CurrentMdiHostVm = host
+        Dim state As Object = "unread"
+        Dim timer As New Timer With {.Interval = 300}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                CType(dialog.Controls.Find("btnSaveAndSetNew", True).First(), Button).PerformClick()
+                state = CType(dialog.Controls.Find("cboStateOrProvince", True).First(), ComboBox).SelectedValue
+                dialog.Close()
+            End Sub
+        timer.Start()
+
+        GetType(FilerUc).GetMethod("btnEditFilerDetails_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(details, {Nothing, EventArgs.Empty})
+
+        timer.Dispose()
+        screen.Dispose()
+        Assert.Null(state)
     End Sub
 
     <Fact>
