@@ -147,12 +147,12 @@ Public Class LoginIn
 
                 Case "ValidUserNoPass"
                     MsgBox("We've sent you an email confirmation.  Click the provided link in the email to continue setting up your account.  If you did not receive this email, please try creating your account again.  If you still experience issues, please contact us.", vbInformation, "E-file Account Setup")
-                    ' Dispose ends the dialog, and no further steps run for this status.
-                    Dispose()
+                    ' Close ends the dialog, and no further steps run for this status.
+                    Close()
 
                 Case "InactivePartnerProductKey"
                     MsgBox("E-file Access is denied.  Your product key is inactive.  Please contact support for assistance.", vbCritical, "E-file")
-                    Dispose()
+                    Close()
 
                 Case "ValidUser"
                     ' The token from this request is passed to the login call and to every

@@ -1,5 +1,6 @@
 Imports System.Configuration
 Imports System.Data.SQLite
+Imports System.Diagnostics
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports LanraNix.TaxSoftware.View
@@ -95,5 +96,51 @@ Public Class DialogTests
             Assert.Equal(2, shown.Count)
             Assert.All(shown, Sub(f) Assert.True(f.IsDisposed, menu))
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Check Status of E-filed Forms with a product key the e-file service refuses (its stand-in,
+    ''' started here, refuses every key): once the denial is answered the login has ended as a closed
+    ''' dialog does, so the main window that its ShowDialog disabled is enabled again (J9).
+    ''' </summary>
+    <Fact>
+    Public Sub ARefusedEfileLoginGivesBackTheMainWindow()
+        Dim host = CType(Activator.CreateInstance(GetType(MenuBuilder).Assembly.GetType("LanraNix.TaxSoftware.View.MdiHost"), True), Form)
+        ' The main window is one of the open forms, as shown, without the start that its Load runs.
+        Dim handle = host.Handle
+        GetType(Application).GetMethod("AddForm", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {host})
+        Dim login As Form = Nothing
+        Dim answered As New List(Of String)
+        Using service = Process.Start(New ProcessStartInfo("mono", "EfileService.exe " & New Uri(ConfigurationManager.AppSettings("EfileApiUrl")).Port) With {
+                                      .WorkingDirectory = Folder, .UseShellExecute = False, .RedirectStandardOutput = True}),
+              answer As New Timer With {.Interval = 300, .Enabled = True}
+            service.StandardOutput.ReadLine()
+            ' The timer answers the topmost window as the user would: e-mail, password and Log In, then OK.
+            AddHandler answer.Tick,
+                Sub()
+                    Dim top = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                    If top Is Nothing Then Return
+                    answered.Add(top.Text)
+                    If TypeOf top Is LoginIn Then
+                        login = top
+                        top.Controls.Find("txtEmail", True).First().Text = "ann.lee@example.com"
+                        top.Controls.Find("txtPassword", True).First().Text = "Secret#1"
+                    End If
+                    Dim button = CType(top.Controls.Find("btLogIn", True).Concat(top.Controls.OfType(Of Button)().Where(Function(b) b.Text = "OK")).First(), Button)
+                    top.BeginInvoke(New MethodInvoker(AddressOf button.PerformClick))
+                End Sub
+            Try
+                host.GetType().GetMethod("mnuEfiledStatus_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(host, {Nothing, EventArgs.Empty})
+            Finally
+                service.Kill()
+            End Try
+        End Using
+        ' The closed login is disposed once its loop has ended (LoginIn.Closed.vb).
+        Application.DoEvents()
+
+        Assert.Equal({"Log In to E-file", "E-file"}, answered)
+        Assert.True(host.Enabled)
+        Assert.True(login.IsDisposed)
+        host.Dispose()
     End Sub
 End Class
