@@ -31,7 +31,7 @@ Public Class ReportsTests
              INSERT INTO Filer (Id, FilerEntityId) VALUES (1, 1), (2, 2), (3, 3);
              INSERT INTO Recipient (Id, RecipientEntityId, FilerId) VALUES (1, 4, 1), (2, 5, 1), (3, 6, 2), (4, 7, 3);
              INSERT INTO IrsFormData1099Misc (RecipientId, AmtRent, IsFinished) VALUES (1, 100, 1), (2, 50, 1), (2, 999, 0), (3, 70, 1);
-             INSERT INTO IrsFormDataW2 (RecipientId, AmtWages, AmtFedIncomeTWH, AmtLocalIncome1, IsFinished) VALUES (1, 1000.25, 100, 0, 1), (2, 500.5, 20, 0, 1), (2, 9999, 99, 0, 0), (3, 700, 70, 7, 1);
+             INSERT INTO IrsFormDataW2 (RecipientId, AmtWages, AmtFedIncomeTWH, AmtLocalIncome1, IsFinished) VALUES (1, 1000, 100, 0, 1), (2, 500, 20, 0, 1), (2, 9999, 99, 0, 0), (3, 700.5, 70.25, 7.26, 1);
              INSERT INTO ErrorExcel (FilerId, TaxId, FileType) VALUES (1, @T3, '1099-MISC'), (1, @T4, '1099-MISC'), (1, @T5, 'W-2'), (2, @T6, '1099-MISC');",
             tins.Select(Function(t, i) New SQLiteParameter("@T" & i, DataEncryption.Encrypt(t))).ToArray())
     End Sub
@@ -76,13 +76,13 @@ Public Class ReportsTests
 
     <Fact>
     Public Sub W2TotalsReport_SumsEachPayersFinishedW2sThroughItsTableAdapter()
-        ' As the Reports window hands them on when W-2 is chosen.
+        ' As the Reports window hands them on when W-2 is chosen. The first payer's sums are whole, the second's carry cents.
         Dim vm As New ReportContainerVm With {.StrReport = "Totals Report", .StrTaxForm = "W-2", .StrWhere = "0", .TotalsTable = New IrsFormW2TotalsTableAdapter().GetData()}
         Assert.True(vm.LoadReport())
-        Assert.Equal({"11-1111111|1500.75|120", "22-2222222|700|70"}, Shown(ReportContainerVm.Dt, "FEDERALID", "WAGES", "FEDTX_WH"))
+        Assert.Equal({"11-1111111|1500|120", "22-2222222|700.5|70.25"}, Shown(ReportContainerVm.Dt, "FEDERALID", "WAGES", "FEDTX_WH"))
         vm.StrWhere = "2"
         Assert.True(vm.LoadReport())
-        Assert.Equal({"22-2222222|700|70|7"}, Shown(ReportContainerVm.Dt, "FEDERALID", "WAGES", "FEDTX_WH", "LOCTX_LN1"))
+        Assert.Equal({"22-2222222|700.5|70.25|7.26"}, Shown(ReportContainerVm.Dt, "FEDERALID", "WAGES", "FEDTX_WH", "LOCTX_LN1"))
     End Sub
 
     <Fact>

@@ -29,7 +29,21 @@ Public Class DataSetReports
     Public Class viewForm1099miscPerRecipientPerFilerDataTable : Inherits ReportDataTable : End Class
     Public Class IrsForm1099miscTotalsDataTable : Inherits ReportDataTable : End Class
     Public Class viewFormW2PerRecipientPerFilerDataTable : Inherits ReportDataTable : End Class
-    Public Class IrsFormW2TotalsDataTable : Inherits ReportDataTable : End Class
+    ''' <summary>
+    ''' Each column that Fill adds for a sum (all but the names below) is made Decimal: SQLite's SUM of whole amounts is an
+    ''' integer, and Fill types a column from its first row, so a later payer's cents were rounded away.
+    ''' </summary>
+    Public Class IrsFormW2TotalsDataTable
+        Inherits ReportDataTable
+
+        Public Sub New()
+            AddHandler Columns.CollectionChanged,
+                Sub(sender, e)
+                    Dim column = CType(e.Element, DataColumn)
+                    If e.Action = ComponentModel.CollectionChangeAction.Add AndAlso Not {"Id", "P_NAME", "FINISHED", "P_NAME2", "Location", "FEDERALID", "CountOfCOMPFEDID"}.Contains(column.ColumnName) Then column.DataType = GetType(Decimal)
+                End Sub
+        End Sub
+    End Class
     Public Class IrsForm1099NecTotalsDataTable : Inherits ReportDataTable : End Class
     Public Class viewForm1099NecRecipientPerFilerDataTable : Inherits ReportDataTable : End Class
 End Class
