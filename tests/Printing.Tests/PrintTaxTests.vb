@@ -132,6 +132,19 @@ Public Class PrintTaxTests
     End Sub
 
     <Fact>
+    Public Sub PrintedW3_ShowsSumsOfWholeDollarW2sAsAmounts_AndTheW2CountAsACount()
+        Run("INSERT INTO IrsFormDataW2 (RecipientId, AmtWages, AmtFedIncomeTWH) VALUES (1, 60000, 10000), (2, 82000, 15000);")
+        Dim vm As New PrintTaxW3(Nothing)
+        vm.PrepareW3ByFilerByState("1", "", "")
+        vm.PrintW3("View", "A", "0", "0", "Laser Generated")
+
+        Dim text = PdfText(vm.LastPdfPath)
+        Assert.Contains("Wages: 142,000.00", text)
+        Assert.Contains("Fed Income TWH: 25,000.00", text)
+        Assert.Contains("W2 Num: 2" & vbLf, text)
+    End Sub
+
+    <Fact>
     Public Sub AlignmentSaved_IsReadBackForTheNextPrint()
         Dim saving As New PrintTaxForms
         saving.UpdateAlignment("1099-NEC", "0.50 Line Down", "0.25 Column Right", "0.00 Line")

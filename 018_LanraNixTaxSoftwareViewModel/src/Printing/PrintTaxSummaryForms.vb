@@ -158,10 +158,11 @@ Public Class PrintTaxW3
         MyBase.New(host, "W-3", "IrsFormDataW3")
     End Sub
 
+    ' The sums are REAL, to print as amounts: SQLite's SUM of whole amounts is an integer.
     Private Function W2Totals(state As String, method As Integer) As DataTable
-        Dim sums = {"COUNT(f.Id) AS W2Num"}.Concat(Boxes.Select(Function(b) "COALESCE(SUM(f.Amt" & b & "), 0) AS Sum" & b))
+        Dim sums = {"COUNT(f.Id) AS W2Num"}.Concat(Boxes.Select(Function(b) "CAST(COALESCE(SUM(f.Amt" & b & "), 0) AS REAL) AS Sum" & b))
         If If(state, "").Length <> 2 Then Return Totals("IrsFormDataW2", sums, MethodFilter("IrsFormDataW2", method))
-        sums = sums.Concat({"f.StateCode1 AS StateCode", "COALESCE(SUM(f.AmtStateWages1), 0) AS SumStateWages", "COALESCE(SUM(f.AmtStateIncome1), 0) AS SumStateTax"})
+        sums = sums.Concat({"f.StateCode1 AS StateCode", "CAST(COALESCE(SUM(f.AmtStateWages1), 0) AS REAL) AS SumStateWages", "CAST(COALESCE(SUM(f.AmtStateIncome1), 0) AS REAL) AS SumStateTax"})
         Return Totals("IrsFormDataW2", sums, " AND f.StateCode1 = @State" & MethodFilter("IrsFormDataW2", method), New SQLiteParameter("@State", state))
     End Function
 
@@ -272,11 +273,11 @@ Public Class PrintTaxW3C
         FillLists("IrsFormDataW2c", filerId, payees, printed, sort, search, Nothing, method, "YearCorrected", year)
     End Sub
 
-    ''' <summary>The W-3C sums of the year's W-2Cs, reported and correct, of the state when one is given.</summary>
+    ''' <summary>The W-3C sums (REAL, to print as amounts) of the year's W-2Cs, reported and correct, of the state when one is given.</summary>
     Public Sub PrepareW3CByFilerByState(compId As String, stateCodeCorrect As String, stateIdCorrect As String, newStateCode As String, newStateId As String, year As String)
         FilerId = CInt(Val(compId))
         Dim boxes = {"Wages", "FederalTax", "SSwages", "SStax", "MedicareWages", "MedicareTax", "SStips", "AllocatedTips", "DependentCare", "NonqualifiedPlans"}
-        Dim sums = {"COUNT(f.Id) AS W2CNum", "f.YearCorrected AS YearCorrected"}.Concat(boxes.SelectMany(Function(b) {"COALESCE(SUM(f." & b & "Reported), 0) AS " & b & "Reported", "COALESCE(SUM(f." & b & "Correct), 0) AS " & b & "Correct"}))
+        Dim sums = {"COUNT(f.Id) AS W2CNum", "f.YearCorrected AS YearCorrected"}.Concat(boxes.SelectMany(Function(b) {"CAST(COALESCE(SUM(f." & b & "Reported), 0) AS REAL) AS " & b & "Reported", "CAST(COALESCE(SUM(f." & b & "Correct), 0) AS REAL) AS " & b & "Correct"}))
         Dim where = " AND f.YearCorrected = @Year"
         If Not String.IsNullOrEmpty(stateCodeCorrect) AndAlso stateCodeCorrect <> "X" Then where &= " AND f.StateCode1Correct = @State"
         PrepareSummary(compId, Totals("IrsFormDataW2c", sums, where, New SQLiteParameter("@Year", year), New SQLiteParameter("@State", stateCodeCorrect)))
