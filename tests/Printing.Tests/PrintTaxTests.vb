@@ -78,8 +78,9 @@ Public Class PrintTaxTests
     End Sub
 
     <Fact>
-    Public Sub W2_PrintsItsStateAndTheEmployersStateId()
-        Run("INSERT INTO IrsFormDataW2 (RecipientId, AmtWages, StateCode1, StateId1, AmtStateWages1) VALUES (1, 5000, 'TN', '12345678', 4321);")
+    Public Sub W2_PrintsItsStateAndTheEmployersStateId_AndAPersonsNameInItsFields()
+        Run("UPDATE BusinessEntity SET EntityName1 = NULL, PersNameFirst = 'Ann', PersNameMiddle = 'Q', PersNameLast = 'Alder' WHERE Id = 2;
+             INSERT INTO IrsFormDataW2 (RecipientId, AmtWages, StateCode1, StateId1, AmtStateWages1) VALUES (1, 5000, 'TN', '12345678', 4321);")
         Dim vm As New PrintTaxW2(Nothing)
         Dim payees As New ListBox With {.BindingContext = New BindingContext}, printed As New ListBox With {.BindingContext = New BindingContext}
         vm.PopulateRecipientsForPrinting(1, payees, printed, "W-2", "TIN", "", False, 2, False)
@@ -92,6 +93,8 @@ Public Class PrintTaxTests
         Assert.Contains("4,321.00", text)
         Assert.Contains("TN", text)
         Assert.Contains("12345678", text)
+        Assert.Matches("111-22-3333 +Ann\n", text)
+        Assert.Matches("Employees_suffix_\n +Q +Alder\n", text)
     End Sub
 
     <Fact>

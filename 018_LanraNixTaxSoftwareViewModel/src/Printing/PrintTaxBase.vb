@@ -326,6 +326,12 @@ Public MustInherit Class PrintTaxBase(Of TSelf)
                 recipient.TinNumber = RecipientTin(item.Recipient)
                 recipient.FirstName = EntityName(item.Recipient)
                 recipient.LastName = Text(item.Recipient, "EntityName2")
+                If FormName = "W-2" AndAlso Text(item.Recipient, "PersNameLast") <> "" Then
+                    recipient.FirstName = Text(item.Recipient, "PersNameFirst")
+                    recipient.MiddleName = Text(item.Recipient, "PersNameMiddle")
+                    recipient.LastName = Text(item.Recipient, "PersNameLast")
+                    recipient.Suffix = Text(item.Recipient, "PersNameSuffix")
+                End If
                 recipient.StreetAddress1 = Text(item.Recipient, "AddressStreetLine1")
                 recipient.StreetAddress2 = Text(item.Recipient, "AddressStreetLine2")
                 recipient.City = Text(item.Recipient, "AddressCity")
