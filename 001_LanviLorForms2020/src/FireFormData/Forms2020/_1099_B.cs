@@ -71,7 +71,9 @@ namespace FireFormData.Forms2020
             _payerFields.Add(nameof(LENDERS_email_));
 
             //Validate recipient fields
+            _formErrors.Add(Validators.IsRequired(RECIPIENTS_TIN_, nameof(RECIPIENTS_TIN_)));
             _recipientFields.Add(nameof(RECIPIENTS_TIN_));
+            _formErrors.Add(Validators.IsRequired(RECIPIENTS_name1_, nameof(RECIPIENTS_name1_)));
             _recipientFields.Add(nameof(RECIPIENTS_name1_));
             _recipientFields.Add(nameof(RECIPIENTS_name2_));
             _recipientFields.Add(nameof(RECIPIENTS_address1_));
