@@ -575,7 +575,7 @@ public class _1099_INT : I_1099_INT, IId, IFormValidation, IFireFormPayer, IFire
         // The same rule as Box 2 against Box 1, applied to Box 9 against Box 8. Both fields are
         // marked.
         ValidateTrue(!Bond_interest_.IsZero() && Bond_interest_.IsGreaterThanOrEqualTo(Tax_exempt_interest_), "Amount in Box 9 must be less than amount in Box 8.", "Bond_interest_", "Tax_exempt_interest_");
-        ValidateTrue(Foreign_tax_paid_.IsGreaterThanOrEqualTo(0) && Foreign_country_USPossession_.IsEmpty(), "Box 7 is required when an amount is entered in Box 6.", "Foreign_tax_paid_", "Foreign_country_USPossession_");
+        ValidateTrue(Foreign_tax_paid_ > 0 && Foreign_country_USPossession_.IsEmpty(), "Box 7 is required when an amount is entered in Box 6.", "Foreign_tax_paid_", "Foreign_country_USPossession_");
         // Box 9 cannot stand alone, because Box 8 must also be filled.
         ValidateTrue(!Bond_interest_.IsEmpty() && Tax_exempt_interest_.IsEmpty(), "A value is required in Box 8 when there is a value in Box 9.", "Bond_interest_", "Tax_exempt_interest_");
         // Box 13 is mutually exclusive with Boxes 8 and 9. All three fields are marked, so the
