@@ -635,10 +635,10 @@ namespace FireFormData.Forms2020
 
 
             // Flags Box 6 when it is equal to or above Box 5, or when Box 5 is empty and Box 6 is
-            // not below zero. Example: Box 5 1000.00 with Box 6 1000.00 fails; with 999.99 it
+            // above zero. Example: Box 5 1000.00 with Box 6 1000.00 fails; with 999.99 it
             // passes.
             ValidateTrue(
-                (Medicare_tax_withheld_.IsGreaterThanOrEqualTo(0) && Medicare_wages_tips_.IsEmpty()) || 
+                (!Medicare_tax_withheld_.IsZero() && Medicare_tax_withheld_.IsGreaterThanOrEqualTo(0) && Medicare_wages_tips_.IsEmpty()) || 
                     (!Medicare_tax_withheld_.IsZero() && Medicare_tax_withheld_.IsGreaterThanOrEqualTo(Medicare_wages_tips_)), 
                 "Amount in Box 6 must be less than amount in Box 5; if Medicare wages and tips (Box 5) is zero, then Medicare tax withheld (Box 6) must also be zero.", 
                 nameof(Medicare_wages_tips_), nameof(Medicare_tax_withheld_));
@@ -704,12 +704,12 @@ namespace FireFormData.Forms2020
                 nameof(Medicare_wages_tips_), nameof(Kind_of_Payer_));
 
             // For payer kinds other than Q and X: flags a nonzero Box 5 below Box 3 plus Box 7, or
-            // a zero Box 5 while Boxes 3 and 7 are both above zero. Example: 50,000 + 2,000 with
+            // a zero Box 5 while Box 3 or Box 7 is above zero. Example: 50,000 + 2,000 with
             // Box 5 51,000 fails.
             ValidateTrue(
                 (!Kind_of_Payer_.IsEqual("Q") && !Kind_of_Payer_.IsEqual("X")) && 
                     (!(Medicare_wages_tips_.IsZero() || !Medicare_wages_tips_.IsLessThan(Social_security_wages_, Social_security_tips_)) ||
-                    (Medicare_wages_tips_.IsZero() && Social_security_wages_.IsGreaterThan(0) && Social_security_tips_.IsGreaterThan(0))), 
+                    (Medicare_wages_tips_.IsZero() && (Social_security_wages_.IsGreaterThan(0) || Social_security_tips_.IsGreaterThan(0)))), 
                 "Box 5 must be greater than or equal to the sum of Box 3 and Box 7 when Medicare govt. emp. or CT-1 is not the Kind of Payer.", 
                 nameof(Medicare_wages_tips_), nameof(Social_security_wages_), nameof(Social_security_tips_), nameof(Kind_of_Payer_));
 
