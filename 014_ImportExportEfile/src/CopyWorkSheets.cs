@@ -16,8 +16,8 @@ namespace ImportExport.Efile
         /// </summary>
         public void CopySheet(string filename, string sheetName, string clonedSheetName, string destFileName)
         {
-            // The source is opened writable because the copied parts are added from it.
-            using (SpreadsheetDocument sourceDoc = SpreadsheetDocument.Open(filename, true))
+            // The source is opened read-only because the copied parts are only read from it.
+            using (SpreadsheetDocument sourceDoc = SpreadsheetDocument.Open(filename, false))
             {
                 //Get source document of the worksheet you want to copy
                 WorkbookPart sourceWorkbookPart = sourceDoc.WorkbookPart;
