@@ -27,10 +27,16 @@ namespace ImportExport.Efile
 
             SpreadsheetDocument document = LoadExcelFile(fileNameAndPath);
 
-            WriteData(document.WorkbookPart, types, data);
+            try
+            {
+                WriteData(document.WorkbookPart, types, data);
 
-            document.WorkbookPart.Workbook.Save();
-            document.Close();
+                document.WorkbookPart.Workbook.Save();
+            }
+            finally
+            {
+                document.Close();
+            }
         }
 
         /// <summary>
@@ -223,9 +229,9 @@ namespace ImportExport.Efile
                     retvalue = ((bool)obj) ? "TRUE" : "FALSE";
                     break;
                 case "Decimal":
-                    // Current culture can write a comma decimal separator, which a Number cell
-                    // does not read as a number.
-                    retvalue = ((decimal)obj).ToString(CultureInfo.CurrentCulture);
+                    // Invariant culture keeps a dot decimal separator, which a Number cell
+                    // reads as a number.
+                    retvalue = ((decimal)obj).ToString(CultureInfo.InvariantCulture);
                     break;
                 case "DateTime":
                     // Date text follows the machine's culture, so files differ between machines.
