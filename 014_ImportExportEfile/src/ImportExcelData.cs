@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Globalization;
 using System.Reflection;
 using DocumentFormat.OpenXml;
 using DocumentFormat.OpenXml.Packaging;
@@ -28,8 +29,15 @@ namespace ImportExport.Efile
             // reflects the most recent call.
             this.exceptions.Clear();
             SpreadsheetDocument document = LoadExcelFile(fileNameAndPath);
-            List<Object> results = ReadData(document.WorkbookPart, interfaceToConcreteTypes);
-            document.Close();
+            List<Object> results;
+            try
+            {
+                results = ReadData(document.WorkbookPart, interfaceToConcreteTypes);
+            }
+            finally
+            {
+                document.Close();
+            }
             return results;
         }
 
@@ -37,8 +45,15 @@ namespace ImportExport.Efile
         {
             this.exceptions.Clear();
             SpreadsheetDocument document = LoadExcelFile(fileStream);
-            List<Object> results = ReadData(document.WorkbookPart, interfaceToConcreteTypes);
-            document.Close();
+            List<Object> results;
+            try
+            {
+                results = ReadData(document.WorkbookPart, interfaceToConcreteTypes);
+            }
+            finally
+            {
+                document.Close();
+            }
             return results;
         }
 
@@ -106,8 +121,8 @@ namespace ImportExport.Efile
 
                     List<Row> dataRows = sheetData.Elements<Row>().Where(q => q.RowIndex > ImportConstants.DataDividerRow).ToList();
 
-                    // rowIndex advances once per data row, assuming rows are contiguous from
-                    // DataStartRow with no gaps.
+                    // rowIndex is taken from each data row's own index, so gaps between rows
+                    // are handled.
                     UInt32 rowIndex = ImportConstants.DataStartRow;
 
                     Type concreteType = interfaceToConcreteTypes[type];
@@ -120,6 +135,7 @@ namespace ImportExport.Efile
                     int Counter = 0;
                     foreach (Row dataRow in dataRows)
                     {
+                        rowIndex = dataRow.RowIndex.Value;
                         List<ImportException> cellExceptions = new List<ImportException>();
                         object item = Activator.CreateInstance(concreteType);
                         bool AreFieldsPopulated = false;
@@ -133,8 +149,7 @@ namespace ImportExport.Efile
                                     Cell columnVal1 = headerDictionary[info.Name];
                                     string rowChar = GetColumnFromReference(columnVal1.CellReference);
                                     // Cells are matched by reference built from the header's
-                                    // column letters and the expected row number, so a data row
-                                    // whose index differs from rowIndex finds no cells.
+                                    // column letters and the data row's own number.
                                     Cell dataCell = dataRow.Elements<Cell>().Where(q => q.CellReference.Equals(string.Concat(rowChar, rowIndex))).FirstOrDefault();
 
                                     PropertyInfo prop = GetMaxLength[info.Name];
@@ -339,7 +354,7 @@ namespace ImportExport.Efile
                           long oadateValue = long.Parse(columnValue);
                           DateTime dateCheck = DateTime.FromOADate(oadateValue);
                           dateCheck = dateCheck.Date;
-                          if(DateTime.TryParse(dateCheck.ToString("MM/dd/yyyy"), out dateTimeValue))
+                          if(DateTime.TryParse(dateCheck.ToString("MM/dd/yyyy", CultureInfo.InvariantCulture), CultureInfo.InvariantCulture, DateTimeStyles.None, out dateTimeValue))
                           {
                              info.SetValue(item, dateTimeValue.Date);
                           }
@@ -355,8 +370,16 @@ namespace ImportExport.Efile
                     }
                     break;
                 case "System.Guid":
-                    // Guid.Parse throws on malformed text rather than recording a row error.
-                    info.SetValue(item, Guid.Parse(columnValue));
+                    // Malformed text is recorded as a row error.
+                    Guid guidValue;
+                    if (Guid.TryParse(columnValue, out guidValue))
+                    {
+                        info.SetValue(item, guidValue);
+                    }
+                    else
+                    {
+                        exceptionList.Add(new ImportException(type.Name, info.Name, "Please enter a valid value."));
+                    }
                     break;
             }
             return areFieldsPopulated;
