@@ -63,7 +63,7 @@ namespace FireFormData.Forms2020
             _recipientFields.Add("STUDENTS_TIN_");
 
             _recipientFields.Add("STUDENTS_Name1_");
-            _formErrors.Add(Validators.IsRequired(STUDENTS_Name2_, "STUDENTS_Name2_"));
+            _formErrors.Add(Validators.IsRequired(STUDENTS_Name1_, "STUDENTS_Name1_"));
             _recipientFields.Add("STUDENTS_Name2_");
             _formErrors.Add(Validators.IsRequired(STUDENTS_address_1_, "STUDENTS_address_1_"));
             _recipientFields.Add("STUDENTS_address_1_");
