@@ -180,7 +180,7 @@ Partial Public Class QueryBuilder
     If formType <> "W-2" Then
       qry += " and frm.IsCorrected = 0 "
     Else
-      qry += " and (frm.AmtWages NOT NULL OR frm.AmtWages <> '') "
+      qry += " and (frm.AmtWages NOT NULL AND frm.AmtWages <> '') "
     End If
 
     ' Only 0 and 1 add a filter. Any other value lists payers whatever their e-file state.
