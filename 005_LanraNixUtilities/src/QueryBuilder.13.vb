@@ -168,8 +168,8 @@ Partial Public Class QueryBuilder
     ''' IsFinished = 1 then drops those groups, so only finished forms are summed. Grouping by
     ''' IsFinished splits finished and unfinished forms into separate groups, and HAVING keeps the
     ''' finished one. Filer.Id is in the GROUP BY, so two filers with identical names and TaxId
-    ''' still get separate rows. COUNT(FilerEntity.Phone) counts one per joined form row but skips
-    ''' NULLs. A filer with 2 finished forms gets 2, or 0 if the filer's Phone is NULL. This view
+    ''' still get separate rows. COUNT(*) counts one per joined form row, so a filer with 2
+    ''' finished forms gets 2. This view
     ''' has no lkupCountry join. Recipients the per-recipient view drops for an unmatched country
     ''' code are still summed and counted here, so the two can disagree.
     ''' </summary>
@@ -187,7 +187,7 @@ Partial Public Class QueryBuilder
                     Printf(" + DecimalString + ", SUM(Patr.AmtDomestic)) AS Domestic, Printf(" + DecimalString + ", SUM(Patr.AmtQualifiedPayment)) AS QualifiedPayements, 
                     Printf(" + DecimalString + ", SUM(Patr.AmtInvestment)) AS Investment, Printf(" + DecimalString + ", SUM(Patr.AmtWorkCredit)) AS WorkCredit, 
                     Printf(" + DecimalString + ", SUM(Patr.AmtAdjustment)) AS Adjustment, Printf(" + DecimalString + ", SUM(Patr.AmtOtherCredits)) AS OtherCredits, 
-                    Printf(" + DecimalString + ", SUM(Patr.AmtNonqualified)) AS AmtNonqualified, COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                    Printf(" + DecimalString + ", SUM(Patr.AmtNonqualified)) AS AmtNonqualified, COUNT(*) AS CountOfCOMPFEDID
             FROM Filer INNER JOIN
                      Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                      BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -307,7 +307,7 @@ Partial Public Class QueryBuilder
 
     ''' <summary>
     ''' Follows the same rules as the 1099-PATR totals. The LEFT JOIN plus HAVING esa98.IsFinished =
-    ''' 1 keeps only finished forms. CountOfCOMPFEDID counts form rows with a non-NULL filer Phone.
+    ''' 1 keeps only finished forms. CountOfCOMPFEDID counts the finished form rows.
     ''' The lkupCountry join is absent here too. The doubled semicolon after DROP VIEW is an empty
     ''' statement and does not change the result.
     ''' </summary>
@@ -320,7 +320,7 @@ Partial Public Class QueryBuilder
                 CREATE VIEW IrsForm5498esaTotals AS
                 SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, esa98.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2,
                     FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, Printf(" + DecimalString + ", SUM(esa98.AmtESA)) AS AmtESA, 
-                    Printf(" + DecimalString + ", SUM(esa98.AmtRollover)) AS Rollover, COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                    Printf(" + DecimalString + ", SUM(esa98.AmtRollover)) AS Rollover, COUNT(*) AS CountOfCOMPFEDID
               FROM Filer
                    INNER JOIN
                    Recipient ON Filer.Id = Recipient.FilerId
