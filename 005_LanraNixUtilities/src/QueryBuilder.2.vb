@@ -40,7 +40,7 @@ End Function
     End Function
     Public Shared Function CreateNewStateIdTable() As String
         Dim queryString As String = $"PRAGMA foreign_keys = 0;
-				DROP TABLE StateCode;
+				DROP TABLE IF EXISTS StateCode;
 				CREATE TABLE StateCode (
 					Id        INTEGER    PRIMARY KEY AUTOINCREMENT NOT NULL,
 					StateCode NCHAR (2)  COLLATE NOCASE,
