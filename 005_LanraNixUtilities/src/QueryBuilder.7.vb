@@ -290,9 +290,9 @@ Partial Public Class QueryBuilder
     ''' statements and must be run as one batch for BEGIN and COMMIT to enclose them all.
     ''' </summary>
     Public Shared Function CreateTableW3() As String
-        Return "BEGIN TRANSACTION;
+        Return "PRAGMA foreign_keys = 0;
+				BEGIN TRANSACTION;
 				DROP TABLE IF EXISTS sqlitestudio_temp_table;
-				PRAGMA foreign_keys = 0;
 				CREATE TABLE sqlitestudio_temp_table AS SELECT * FROM IrsFormDataW3;
 				DROP TABLE IrsFormDataW3;
 				CREATE TABLE IrsFormDataW3 (
@@ -351,8 +351,8 @@ Partial Public Class QueryBuilder
 					SumAllocatedTips, SumDependentCareBenefits, SumNonqualifiedPlans, SumDeferred, ThirdPartySickPay, AmtThirdPartyIncomeTax,
 					StateCode, StateId, SumStateWages, SumStateTax, SumLocalWages, SumLocalTax, IsEfile FROM sqlitestudio_temp_table;
 				DROP TABLE sqlitestudio_temp_table;
-				PRAGMA foreign_keys = 1;
-				COMMIT;"
+				COMMIT;
+				PRAGMA foreign_keys = 1;"
     End Function
 #End Region
 
