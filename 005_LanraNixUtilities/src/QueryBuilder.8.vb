@@ -13,6 +13,8 @@ Partial Public Class QueryBuilder
         ' filerId is an Integer and is concatenated unquoted.
         Dim safeStateCode As String = Replace(statecode, "'", "''")
         Dim safeStateId As String = Replace(stateid, "'", "''")
+        Dim slot1Cond As String = "1 = 1"
+        Dim slot2Cond As String = "1 = 1"
 
         sqlCriteria = "select sw2.*, w3.*, sw2codes.SumCodeAmt, sw2codes.W2Num AS W2number, sw2codes.HasCode " & vbCrLf & _
                     "from (select f.Id, f.TaxId, f.name1, f.name2, f.address1, f.address2, " & vbCrLf & _
@@ -27,12 +29,13 @@ Partial Public Class QueryBuilder
             ' of the all-states result must not expect them. They are constants, so the group by
             ' below needs no matching change.
             sqlCriteria = sqlCriteria & "'" & safeStateCode & "' as StateCode, '" & safeStateId & "' as StateId, "
+            slot1Cond = "w2.StateCode1 = '" & safeStateCode & "'"
+            slot2Cond = "w2.StateCode2 = '" & safeStateCode & "'"
         End If
 
-        ' In SQLite, SUM over only NULLs yields NULL, and NULL plus a number is NULL. If one
-        ' slot's column is NULL on every included row, the combined state or local total comes
-        ' back NULL. Both slots are added for every included row, whichever slot matched the state
-        ' filter.
+        ' In SQLite, SUM over only NULLs yields NULL. Each combined state or local total falls
+        ' back to the slot that has values, so it is NULL only when both slots are NULL on every
+        ' included row. When filtering by state, a slot counts only if its state code matches.
         sqlCriteria = sqlCriteria & "SUM(w2.Wages) as SumWages, " & vbCrLf & _
                     "SUM(w2.FEDTX_WH) as SumFedIncomeTWH, " & vbCrLf & _
                     "SUM(w2.SS_WAGES) as SumSSWages, " & vbCrLf & _
@@ -43,10 +46,10 @@ Partial Public Class QueryBuilder
                     "SUM(w2.ALLOC_TIPS) as SumAllocatedTips, " & vbCrLf & _
                     "SUM(w2.DEP_BENF) as SumDependentCareBenefits, " & vbCrLf & _
                     "SUM(w2.NON_PLAN) as SumNonqualifiedPlans, " & vbCrLf & _
-                    "SUM(w2.AmtStateIncome1) + SUM(w2.AmtStateIncome2) as SumStateIncome, " & vbCrLf & _
-                    "SUM(w2.AmtStateWages1) + SUM(w2.AmtStateWages2) as SumStateWages, " & vbCrLf & _
-                    "SUM(w2.AmtLocalWages1) + SUM(w2.AmtLocalWages2) as SumLocalWages, " & vbCrLf & _
-                    "SUM(w2.AmtLocalIncome1) + SUM(w2.AmtLocalIncome2) as SumLocalincome     " & vbCrLf & _
+                    SumSlots("AmtStateIncome1", "AmtStateIncome2", slot1Cond, slot2Cond) & " as SumStateIncome, " & vbCrLf & _
+                    SumSlots("AmtStateWages1", "AmtStateWages2", slot1Cond, slot2Cond) & " as SumStateWages, " & vbCrLf & _
+                    SumSlots("AmtLocalWages1", "AmtLocalWages2", slot1Cond, slot2Cond) & " as SumLocalWages, " & vbCrLf & _
+                    SumSlots("AmtLocalIncome1", "AmtLocalIncome2", slot1Cond, slot2Cond) & " as SumLocalincome     " & vbCrLf & _
                     "from vwFilers f inner join Recipient r on f.Id = r.FilerId " & vbCrLf & _
                     "inner join viewFormW2PerRecipientPerFiler w2 on r.Id = w2.PERSID where f.Id = " & filerId
 
@@ -214,6 +217,13 @@ Partial Public Class QueryBuilder
         End If
         Return sqlCriteria
 
+    End Function
+
+    Private Shared Function SumSlots(ByVal amt1 As String, ByVal amt2 As String, _
+        ByVal cond1 As String, ByVal cond2 As String) As String
+        Dim s1 As String = "SUM(case when " & cond1 & " then w2." & amt1 & " end)"
+        Dim s2 As String = "SUM(case when " & cond2 & " then w2." & amt2 & " end)"
+        Return "COALESCE(" & s1 & " + " & s2 & ", " & s1 & ", " & s2 & ")"
     End Function
 
 
