@@ -35,7 +35,7 @@ Partial Public Class QueryBuilder
         End If
         ' Each state and local total adds two separate SUMs. In SQLite, SUM over only NULLs is
         ' NULL, and NULL plus a number is NULL. Example: slot 1 sums to 500 and slot 2 is NULL on
-        ' every row, so the total is NULL rather than 500.
+        ' every row, so the second SUM of each pair is wrapped in IFNULL to keep the total at 500.
         returnValue &= $"SUM(w2c.WagesReported) as SumWagesReported, 
                 SUM(w2c.FederalTaxReported) as SumFedTaxTWHReported, 
                 SUM(w2c.SSWagesReported) as SumSSWagesReported, 
@@ -46,10 +46,10 @@ Partial Public Class QueryBuilder
                 SUM(w2c.AllocatedTipsReported) as SumAllocatedTipsReported, 
                 SUM(w2c.DependentCareReported) as SumDependentCareBenefitsReported, 
                 SUM(w2c.NonqualifiedPlansReported) as SumNonqualifiedPlansReported, 
-                SUM(w2c.AmtStateTax1Reported) + SUM(w2c.AmtStateTax2Reported) as SumStateTaxReported, 
-                SUM(w2c.AmtStateWages1Reported) + SUM(w2c.AmtStateWages2Reported) as SumStateWagesReported, 
-                SUM(w2c.AmtLocalWages1Reported) + SUM(w2c.AmtLocalWages2Reported) as SumLocalWagesReported, 
-                SUM(w2c.AmtLocalTax1Reported) + SUM(w2c.AmtLocalTax2Reported) as SumLocalTaxReported,  
+                SUM(w2c.AmtStateTax1Reported) + IFNULL(SUM(w2c.AmtStateTax2Reported), 0) as SumStateTaxReported, 
+                SUM(w2c.AmtStateWages1Reported) + IFNULL(SUM(w2c.AmtStateWages2Reported), 0) as SumStateWagesReported, 
+                SUM(w2c.AmtLocalWages1Reported) + IFNULL(SUM(w2c.AmtLocalWages2Reported), 0) as SumLocalWagesReported, 
+                SUM(w2c.AmtLocalTax1Reported) + IFNULL(SUM(w2c.AmtLocalTax2Reported), 0) as SumLocalTaxReported,  
                 SUM(w2c.WagesCorrect) as SumWagesCorrect, 
                 SUM(w2c.FederalTaxCorrect) as SumFedTaxTWHCorrect, 
                 SUM(w2c.SSWagesCorrect) as SumSSWagesCorrect, 
@@ -60,10 +60,10 @@ Partial Public Class QueryBuilder
                 SUM(w2c.AllocatedTipsCorrect) as SumAllocatedTipsCorrect, 
                 SUM(w2c.DependentCareCorrect) as SumDependentCareBenefitsCorrect, 
                 SUM(w2c.NonqualifiedPlansCorrect) as SumNonqualifiedPlansCorrect, 
-                SUM(w2c.AmtStateTax1Correct) + SUM(w2c.AmtStateTax2Correct) as SumStateTaxCorrect, 
-                SUM(w2c.AmtStateWages1Correct) + SUM(w2c.AmtStateWages2Correct) as SumStateWagesCorrect, 
-                SUM(w2c.AmtLocalWages1Correct) + SUM(w2c.AmtLocalWages2Correct) as SumLocalWagesCorrect, 
-                SUM(w2c.AmtLocalTax1Correct) + SUM(w2c.AmtLocalTax2Correct) as SumLocalTaxCorrect  
+                SUM(w2c.AmtStateTax1Correct) + IFNULL(SUM(w2c.AmtStateTax2Correct), 0) as SumStateTaxCorrect, 
+                SUM(w2c.AmtStateWages1Correct) + IFNULL(SUM(w2c.AmtStateWages2Correct), 0) as SumStateWagesCorrect, 
+                SUM(w2c.AmtLocalWages1Correct) + IFNULL(SUM(w2c.AmtLocalWages2Correct), 0) as SumLocalWagesCorrect, 
+                SUM(w2c.AmtLocalTax1Correct) + IFNULL(SUM(w2c.AmtLocalTax2Correct), 0) as SumLocalTaxCorrect  
                 
                 from vwFilers f inner join Recipient r on f.Id = r.FilerId 
                 inner join viewFormW2CPerRecipientPerFiler w2c on r.Id = w2c.PERSID 
