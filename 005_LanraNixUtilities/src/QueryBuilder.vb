@@ -112,8 +112,8 @@ Partial Public Class QueryBuilder
     ''' </summary>
     Public Shared Function UpdateEfile4Biz() As String
         Return "BEGIN TRANSACTION;
-                UPDATE Preparer SET PartnerWebsite = 'portal-e.example' WHERE PartnerWebsite = 'portal-m.example';
                 UPDATE Preparer SET ErrorLink = '' WHERE PartnerWebsite = 'portal-m.example';
+                UPDATE Preparer SET PartnerWebsite = 'portal-e.example' WHERE PartnerWebsite = 'portal-m.example';
                 COMMIT;"
     End Function
     ''' <summary>
