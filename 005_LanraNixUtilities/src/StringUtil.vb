@@ -174,7 +174,7 @@ Public Module StringUtil
     End Function
 
     Public Function CorrectFormatSsn(strIn As String) As String
-        Dim strout As String = String.Empty
+        Dim strout As String = strIn
         Dim strNewChar As String = "-"
         Dim strOldChar As String = ""
         CorrectFormatSsn = strIn
@@ -183,9 +183,11 @@ Public Module StringUtil
             Exit Function
         End If
 
-        If strOldChar = "/" Then
+        If InStr(strIn, "/") > 0 Then
+            strOldChar = "/"
             strout = Replace(strIn, strOldChar, strNewChar)
-        ElseIf strOldChar = "." Then
+        ElseIf InStr(strIn, ".") > 0 Then
+            strOldChar = "."
             strout = Replace(strIn, strOldChar, strNewChar)
         End If
 
@@ -201,7 +203,7 @@ Public Module StringUtil
     End Function
 
     Public Function FormatIrsAmount(strIn As String) As String
-        strIn = Strings.Format(strIn, "#########0.00")
+        strIn = FormatStringToFormattedNumberString(strIn, "#########0.00")
         Return strIn
     End Function
     ''' <summary>
@@ -288,7 +290,7 @@ Public Module StringUtil
     Public Function TrimCharSsa(text As String) As String
         ' List the characters that you want to strip.
         ' We trim all these characters!
-        Dim removeChars() As Char = "\/:*?""<>|@!$%^=+~`[]{};&()_".ToCharArray()
+        Dim removeChars() As Char = "\/:*?""<>|@!$%^=+~`[]{};&()_,".ToCharArray()
 
         Dim sb As New System.Text.StringBuilder()
         For Each item As Char In text
