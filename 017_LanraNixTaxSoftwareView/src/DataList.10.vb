@@ -12,7 +12,7 @@ Partial Friend Class DataList
     Private Sub cbGetEfile_SelectedValueChanged(sender As Object, e As EventArgs) Handles cbGetEfile.SelectedValueChanged
         Select Case SelectedIrsForm
             Case IrsFormType.Form_W3
-                Dim irsForm = New IrsFormw3Uc
+                Dim irsForm As IrsFormw3Uc = UcIrsFormW3
                 ' Index 0 is skipped, so nothing reloads until a company past the first entry is
                 ' chosen.
                 If (Me.cboCompany.SelectedIndex > 0) Then
