@@ -2,7 +2,7 @@ Partial Class DataList
     Inherits System.Windows.Forms.Form
 
     Private Sub Set1094C()
-        IrsForm1094Cuc1.SetTaxForm(IrsForm1094Cuc1.GetFormType, SelectedFiler.Id, GetFillingMethod)
+        If SelectedFiler IsNot Nothing Then IrsForm1094Cuc1.SetTaxForm(IrsForm1094Cuc1.GetFormType, SelectedFiler.Id, GetFillingMethod)
         ' Printing needs a chosen filer, a real payer in txtCompList and at least one ready
         ' recipient row. Save stays disabled either way.
         If SelectedFiler IsNot Nothing AndAlso txtCompList.Text <> SelectPayer AndAlso dgvRecipFormsReadyForFiling.RowCount > 0 Then
@@ -34,7 +34,7 @@ Partial Class DataList
     End Sub
 
     Private Sub Set1094B()
-        IrsForm1094Bvb1.SetTaxForm(IrsForm1094Bvb1.GetFormType, SelectedFiler.Id, GetFillingMethod)
+        If SelectedFiler IsNot Nothing Then IrsForm1094Bvb1.SetTaxForm(IrsForm1094Bvb1.GetFormType, SelectedFiler.Id, GetFillingMethod)
         ' RowCount is never negative, so this matches the 1094-C check of RowCount > 0.
         If SelectedFiler IsNot Nothing AndAlso txtCompList.Text <> SelectPayer AndAlso dgvRecipFormsReadyForFiling.RowCount <> 0 Then
             IrsForm1094Bvb1.SetViewModel(SelectedFiler.Id)
