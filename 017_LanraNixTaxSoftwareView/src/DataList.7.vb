@@ -73,7 +73,7 @@ Partial Friend Class DataList
         If Not SelectedFiler Is Nothing Then
             ' Same idea as CollectingRecipients, but every query is filtered by the search text.
             If SelectedIrsForm <> IrsFormType.FormW3 And SelectedIrsForm <> IrsFormType.Form1096 AndAlso SelectedIrsForm <> IrsFormType.FormW3C AndAlso
-               SelectedIrsForm <> IrsFormType.Form1094B Then
+               SelectedIrsForm <> IrsFormType.Form1094B AndAlso SelectedIrsForm <> IrsFormType.Form1094C Then
                 ' populate the top grid with data
                 _vm.PopulateNotFillRecipientsChange(SelectedFiler.Id, dgvRecipFormsNotReadyForFiling, hasText, TopColIndex)
             End If
