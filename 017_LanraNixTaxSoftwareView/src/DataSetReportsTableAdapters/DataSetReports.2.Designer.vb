@@ -204,13 +204,13 @@ Namespace DataSetReportsTableAdapters
                 "erEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, FilerEntity"& _ 
                 ".AddressStreetLine1 AS P_ADDRLN1,                          FilerEntity.AddressStree"& _ 
                 "tLine2 AS P_ADDRLN2, FilerEntity.AddressCity AS FilerCity, FilerEntity.AddressSt"& _ 
-                "ateOrProvince AS FilerState, FilerEntity.AddressCountryCode + ',  ' + Filer"& _ 
+                "ateOrProvince AS FilerState, FilerEntity.AddressCountryCode || ',  ' || Filer"& _ 
                 "Entity.AddressPostalCode AS FilerZip,                          FilerEntity.Phone, R"& _ 
                 "ecipientEntity.PersNameLast AS R_LNAME, Recipient.Id AS PERSID, RecipientEntity."& _ 
                 "AddressStreetLine1 AS RecAddress1, RecipientEntity.AddressStreetLine2 AS RecAddr"& _ 
                 "ess2,                          RecipientEntity.AddressCity AS RecCity, RecipientEn"& _ 
-                "tity.AddressStateOrProvince AS RecState, RecipientEntity.AddressCountryCode + ',  '"& _ 
-                " + RecipientEntity.AddressPostalCode AS RecZip,                       "& _ 
+                "tity.AddressStateOrProvince AS RecState, RecipientEntity.AddressCountryCode || ',  '"& _ 
+                " || RecipientEntity.AddressPostalCode AS RecZip,                       "& _ 
                 "   RecipientEntity.PersNameMiddle AS R_MNAME, RecipientEntity.PersNameSuffix AS R_S"& _ 
                 "UFFIX, Misc.ClientId AS ID_CLIENT, Misc.AccountNumber AS ACCT_NO, Misc.IsFATCA AS"& _ 
                 " FATCA, Misc.IsSecondTaxIdNoted AS TIN_2,                          Misc.AmtRent AS "& _ 
@@ -439,7 +439,7 @@ Namespace DataSetReportsTableAdapters
                 "dAttorney) AS ATTORNEYPAID, SUM(Misc.AmtSection409ADeferrals) AS Deferral409A, SU"& _ 
                 "M(Misc.AmtSection409AIncome) AS Income409A, SUM(Misc.AmtTaxWithheldState01) AS ST"& _ 
                 "ATETX1,  SUM(Misc.AmtTaxWithheldState02) AS STATETX2, SUM(Misc.AmtIncomeState01) "& _ 
-                "AS STATEINC1, SUM(Misc.AmtIncomeState02) AS STATEINC2, COUNT(FilerEntity.Phone) A"& _ 
+                "AS STATEINC1, SUM(Misc.AmtIncomeState02) AS STATEINC2, COUNT(Misc.RecipientId) A"& _ 
                 "S CountOfCOMPFEDID"&Global.Microsoft.VisualBasic.ChrW(13)&Global.Microsoft.VisualBasic.ChrW(10)&"FROM            Filer INNER JOIN"&Global.Microsoft.VisualBasic.ChrW(13)&Global.Microsoft.VisualBasic.ChrW(10)&"                     "& _ 
                 "    Recipient ON Filer.Id = Recipient.FilerId INNER JOIN"&Global.Microsoft.VisualBasic.ChrW(13)&Global.Microsoft.VisualBasic.ChrW(10)&"                    "& _ 
                 "     BusinessEntity FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER J"& _ 
