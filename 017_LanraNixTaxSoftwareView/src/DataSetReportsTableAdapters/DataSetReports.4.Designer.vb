@@ -162,7 +162,7 @@ Namespace DataSetReportsTableAdapters
                 "axWithheld) AS FEDTX_WH, SUM(Nec.AmtTaxWithheldState01)"& _ 
                 " AS STATETX1, SUM(Nec.AmtTaxWithheldState02) AS STATETX"& _ 
                 "2, SUM(Nec.AmtIncomeState01) AS STATEINC1, SUM(Nec.AmtI"& _ 
-                "ncomeState02) AS STATEINC2, COUNT(FilerEntity.Phone) AS"& _ 
+                "ncomeState02) AS STATEINC2, COUNT(*) AS"& _ 
                 " CountOfCOMPFEDID"&Global.Microsoft.VisualBasic.ChrW(13)&Global.Microsoft.VisualBasic.ChrW(10)&"FROM            Filer INNER JOIN"&Global.Microsoft.VisualBasic.ChrW(13)&Global.Microsoft.VisualBasic.ChrW(10)&"                         Recipient ON Filer.Id = Rec"& _ 
                 "ipient.FilerId INNER JOIN"&Global.Microsoft.VisualBasic.ChrW(13)&Global.Microsoft.VisualBasic.ChrW(10)&"                         BusinessEntity AS FilerEntity ON Filer.Filer"& _ 
                 "EntityId = FilerEntity.Id LEFT OUTER JOIN"&Global.Microsoft.VisualBasic.ChrW(13)&Global.Microsoft.VisualBasic.ChrW(10)&"                         IrsFormData1099Nec AS Nec ON Recipient"& _ 
@@ -393,13 +393,13 @@ Namespace DataSetReportsTableAdapters
                 "N1,                          FilerEntity.AddressStreetLine2 AS P_ADDRLN2, Fil"& _ 
                 "erEntity.AddressCity AS FilerCity, FilerEntity.Address"& _ 
                 "StateOrProvince AS FilerState, FilerEntity.AddressCount"& _ 
-                "ryCode + ',  ' + FilerEntity.AddressPostalCode AS Filer"& _ 
+                "ryCode || ',  ' || FilerEntity.AddressPostalCode AS Filer"& _ 
                 "Zip,                          FilerEntity.Phone, RecipientEntity.PersNameLa"& _ 
                 "st AS R_LNAME, Recipient.Id AS PERSID, RecipientEntity"& _ 
                 ".AddressStreetLine1 AS RecAddress1, RecipientEntity.Ad"& _ 
                 "dressStreetLine2 AS RecAddress2,                          RecipientEntity.AddressCity AS Re"& _ 
                 "cCity, RecipientEntity.AddressStateOrProvince AS RecSt"& _ 
-                "ate, RecipientEntity.AddressCountryCode + ',  ' + Rec"& _ 
+                "ate, RecipientEntity.AddressCountryCode || ',  ' || Rec"& _ 
                 "ipientEntity.AddressPostalCode AS RecZip,                          RecipientEntity.PersNameMid"& _ 
                 "dle AS R_MNAME, RecipientEntity.PersNameSuffix AS R_SUF"& _ 
                 "FIX, Nec.ClientId AS ID_CLIENT, Nec.AccountNumber AS A"& _ 
