@@ -31,7 +31,9 @@ Public Class Downloading
         Me.ProgressBar1.Minimum = 0
         Me.ProgressBar1.Maximum = 100
         ' Percent of bytes received, for example 512 of 2048 gives 25.
-        Me.ProgressBar1.Value = CInt(e.BytesReceived / e.TotalBytesToReceive * 100)
+        If e.TotalBytesToReceive > 0 Then
+            Me.ProgressBar1.Value = CInt(e.BytesReceived / e.TotalBytesToReceive * 100)
+        End If
         MdiHostVm.BUpdate = True
     End Sub
 
