@@ -128,7 +128,7 @@ Friend Class ExcelImport
                 End If
 
             Case EnumUtil.GetEnumDescription(IrsFormType.FormW2)
-                Dim payerState As String = _currFilerVm.StateOrProvince.StateOrProvince
+                Dim payerState As String = If(_currFilerVm Is Nothing, String.Empty, _currFilerVm.StateOrProvince.StateOrProvince)
                 If _currFilerVm IsNot Nothing Then
                     If _currFilerVm.IsTaxIdSsn Then
                         MsgBox("This Payer is set up with an SSN and Form W-2 cannot be filed with an SSN; a payer EIN is required to file Form W-2.", MsgBoxStyle.Information, "Reminder")
@@ -266,7 +266,7 @@ Friend Class ExcelImport
                 YearEnabled(False)
 
             Case EnumUtil.GetEnumDescription(IrsFormType.FormW2C)
-                Dim payerState As String = _currFilerVm.StateOrProvince.StateOrProvince
+                Dim payerState As String = If(_currFilerVm Is Nothing, String.Empty, _currFilerVm.StateOrProvince.StateOrProvince)
                 If _currFilerVm IsNot Nothing Then
                     If _currFilerVm.IsTaxIdSsn Then
                         MsgBox("This Payer is set up with an SSN and Form W-2C cannot be filed with an SSN; a payer EIN is required to file Form W-2C.", MsgBoxStyle.Information, "Reminder")
@@ -332,7 +332,7 @@ Friend Class ExcelImport
         End If
 
         ' payer check
-        If cboFiler.Text = String.Empty Or cboFiler.Text = _vm.SelectPayer Then
+        If cboFiler.Text = String.Empty OrElse (_vm IsNot Nothing AndAlso cboFiler.Text = _vm.SelectPayer) Then
             MsgBox("Please select a payer first.", MsgBoxStyle.Information, "Import Data")
             Exit Sub
         End If
@@ -341,6 +341,11 @@ Friend Class ExcelImport
         If txtExcelRecordCount.Text = String.Empty OrElse IsNumeric(txtExcelRecordCount.Text) = False OrElse Val(txtExcelRecordCount.Text) < 1 Then
             MsgBox("Please enter number of records to import.", MsgBoxStyle.Information, "Import Data")
             txtExcelRecordCount.Focus()
+            Exit Sub
+        End If
+
+        If _vm Is Nothing Then
+            MsgBox("This tax form will be available in an upcoming release.", MsgBoxStyle.Information, "Import Data")
             Exit Sub
         End If
 
@@ -536,7 +541,7 @@ Friend Class ExcelImport
             End If
 
             ' check payer
-            If cboFiler.Text = String.Empty Or cboFiler.Text = _vm.SelectPayer Then
+            If cboFiler.Text = String.Empty OrElse (_vm IsNot Nothing AndAlso cboFiler.Text = _vm.SelectPayer) Then
                 MsgBox("Please select a payer first.", MsgBoxStyle.Information, "Reset Data")
                 Exit Sub
             End If
