@@ -87,9 +87,13 @@ Public Class FilerUc
             ' Single quotes in the code are doubled so the value stays inside the SQL string
             ' literal.
             Dim locCountrySql As String = "Select Name FROM lkupCountry WHERE Code = '" & Replace(locCountryCode, "'", "''") & "'"
-            ' Rows(0) requires the lookup to return a row for the country code. An unknown code
-            ' throws here.
-            locCountry = CurrentMdiHostVm.GetDetails(locCountrySql).Rows(0).Item("Name").ToString()
+            ' A blank or unknown country code finds no row and leaves the country empty.
+            Dim locCountryTable As DataTable = CurrentMdiHostVm.GetDetails(locCountrySql)
+            If locCountryTable.Rows.Count > 0 Then
+                locCountry = locCountryTable.Rows(0).Item("Name").ToString()
+            Else
+                locCountry = String.Empty
+            End If
 
             locCity = .EntityAddress.CityProvincePostal & "  " & locCountry
             ' The whole city line is blanked, country included, when the parts are empty. For
@@ -102,9 +106,9 @@ Public Class FilerUc
             dgvRecipients.AutoGenerateColumns = False
             SetListOfRecipients(txtSearch.Text)
 
-            ' Search controls appear only when more than 8 rows are listed after filtering. For
-            ' example, 9 rows shows them and 8 hides them.
-            If dgvRecipients.RowCount > 8 Then
+            ' Search controls appear when more than 8 rows are listed after filtering, or while
+            ' search text is set. For example, with no search text 9 rows shows them and 8 hides them.
+            If dgvRecipients.RowCount > 8 OrElse txtSearch.Text <> String.Empty Then
                 lbSearch.Visible = True
                 txtSearch.Visible = True
             Else
