@@ -57,7 +57,7 @@ Partial Public Class IrsForm1094Cuc
 
     ''' <summary>
     ''' Lists one row per recipient of this filer that has a finished, non-voided 1095-C statement.
-    ''' On any failure the grid keeps its previous data source.
+    ''' On any failure the grid is cleared and a message is shown.
     ''' </summary>
     Sub PopulateFilledRecipientsChange(filerId As Integer, dgv As DataGridView)
         Dim sql As String
@@ -75,7 +75,8 @@ Partial Public Class IrsForm1094Cuc
             dgv.DataSource = Rval
             dgv.ClearSelection()
         Catch ex As Exception
-
+            dgv.DataSource = Nothing
+            MsgBox("Recipients could not be loaded: " & ex.Message, MsgBoxStyle.Exclamation, "1094-C")
         End Try
     End Sub
     ''' <summary>
