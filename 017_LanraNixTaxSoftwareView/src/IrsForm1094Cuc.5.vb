@@ -142,9 +142,8 @@ Partial Public Class IrsForm1094Cuc
                 Is4980h.Checked = True
             End If
             ' Unlike the flags above, this one goes through CBool, so the column must hold text
-            ' that converts to a Boolean; an empty value throws instead of leaving the box
-            ' unchecked.
-            If CBool(Vm.RetrieveTaxData(filerId).Rows(0)("Is98percent").ToString()) Then
+            ' that converts to a Boolean; an empty value leaves the box as it already was.
+            If Not String.IsNullOrEmpty(Vm.RetrieveTaxData(filerId).Rows(0)("Is98percent").ToString()) AndAlso CBool(Vm.RetrieveTaxData(filerId).Rows(0)("Is98percent").ToString()) Then
                 Is98percent.Checked = True
             End If
             ContactTitle.Text = Vm.RetrieveTaxData(filerId).Rows(0)("ContactTitle").ToString().Trim()
