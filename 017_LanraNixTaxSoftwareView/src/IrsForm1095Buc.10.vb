@@ -219,8 +219,8 @@ Partial Public Class IrsForm1095Buc
                 sYear = sDateArr(3)
             End If
 
-            If Trim(sDay) <> "" Or Trim(sDay) <> "" Or Trim(sYear) <> "" Then
-                If IsNumeric(sDay) Or IsNumeric(sDay) Or IsNumeric(sYear) Then
+            If Trim(sMonth) <> "" And Trim(sDay) <> "" And Trim(sYear) <> "" Then
+                If IsNumeric(sMonth) And IsNumeric(sDay) And IsNumeric(sYear) Then
                 Else
                     bRtn = False
                 End If
@@ -241,7 +241,7 @@ Partial Public Class IrsForm1095Buc
                     sRtn = sRtn & "Enter Days Between 1 to 30" & vbCrLf
                     bRtn = False
                 End If
-            ElseIf sMonth = 2 And sYear Mod 4 = 0 Then
+            ElseIf sMonth = 2 And sYear Mod 4 = 0 And (sYear Mod 100 <> 0 Or sYear Mod 400 = 0) Then
                 If sDay <= 0 Or sDay > 29 Then
                     sRtn = sRtn & "Enter Days Between 1 to 29" & vbCrLf
                     bRtn = False
