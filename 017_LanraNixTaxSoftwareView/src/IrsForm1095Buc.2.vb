@@ -114,7 +114,7 @@ Partial Public Class IrsForm1095Buc
         ' flagged.
         If validation.Count = 0 Then
             validation = Vm.UpdateTaxData()
-            BChange = False
+            If validation.Count = 0 Then BChange = False
         End If
 
         Return validation
