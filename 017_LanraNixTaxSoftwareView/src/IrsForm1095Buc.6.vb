@@ -56,11 +56,13 @@ Partial Public Class IrsForm1095Buc
             Me.Vm.CurrRecipientVm.ParentFilerVm.ContactPerson = Me.Vm.DtFiler.Rows(0)("CompContactName").ToString()
             Me.txtFederalNum.Text = Me.Vm.CurrRecipientVm.ParentFilerVm.TaxId
             Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode = Me.Vm.DtFiler.Rows(0)("AddressCountryCode").ToString()
-            ' If both names are empty, the box keeps whatever it showed before, because
+            ' If both names are empty, the box is cleared here, because
             ' SetNewViewModel does not clear filer fields first. With only EntityName2 set, the
             ' text begins with a space.
             If (Not String.IsNullOrEmpty(Me.Vm.CurrRecipientVm.ParentFilerVm.EntityName1)) Or (Not String.IsNullOrEmpty(Me.Vm.CurrRecipientVm.ParentFilerVm.EntityName2)) Then
                 Me.txtFilerName.Text = Me.Vm.CurrRecipientVm.ParentFilerVm.EntityName1 + " " + Me.Vm.CurrRecipientVm.ParentFilerVm.EntityName2
+            Else
+                Me.txtFilerName.Text = String.Empty
             End If
             Me.txtFilerAddressLine1.Text = Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.AddressLine1.ToString
             Me.txtFilerAddressLine2.Text = Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.AddressLine2.ToString
