@@ -64,6 +64,8 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
       If form.txtFirstName.Text = Vm.CurrRecipientVm.PersonNameFirst AndAlso form.txtLastName.Text = Vm.CurrRecipientVm.PersonNameLast Then
         If Not Vm.CurrRecipientVm.TaxId.Contains("0000") Then
           form.txtSSN.Text = Vm.CurrRecipientVm.TaxId
+        Else
+          form.txtSSN.Text = String.Empty
         End If
       Else
         form.txtSSN.Text = txtTin.Text
