@@ -100,8 +100,10 @@ Partial Public Class IrsForm1096Uc
             Return errors
         Else
             errors = Vm.UpdateTaxData(GetFormType)
-            ' Cleared once the update has run, whatever it returned.
-            BChange = False
+            ' Cleared only when the update reported no errors.
+            If errors Is Nothing OrElse errors.Count = 0 Then
+                BChange = False
+            End If
             Return errors
         End If
     End Function
@@ -150,13 +152,17 @@ Partial Public Class IrsForm1096Uc
             If BaseIrsFormVm.DtTax.Rows.Count > 0 Then
                 ' Save is enabled only when tax rows exist for the chosen form.
                 dataListForm.btnSave.Enabled = True
-                ' With two or more rows only the first two are added. CInt rounds the sum, e.g.
-                ' 150.40 + 10.25 withheld shows 161. A DBNull value throws and ends in the message
-                ' box below.
+                ' With two or more rows every row is added; amounts keep their cents. A DBNull
+                ' value throws and ends in the message box below.
                 If BaseIrsFormVm.DtTax.Rows.Count > 1 Then
-                    Dim dForm As Integer = CInt(BaseIrsFormVm.DtTax.Rows(0)("totalForms") + BaseIrsFormVm.DtTax.Rows(1)("totalForms"))
-                    Dim dFeder As Integer = CInt(BaseIrsFormVm.DtTax.Rows(0)("FederalIncomeTaxWithheld") + BaseIrsFormVm.DtTax.Rows(1)("FederalIncomeTaxWithheld"))
-                    Dim dTotal As Integer = CInt(BaseIrsFormVm.DtTax.Rows(0)("TotalAmount") + BaseIrsFormVm.DtTax.Rows(1)("TotalAmount"))
+                    Dim dForm As Integer = 0
+                    Dim dFeder As Decimal = 0D
+                    Dim dTotal As Decimal = 0D
+                    For i As Integer = 0 To BaseIrsFormVm.DtTax.Rows.Count - 1
+                        dForm += CInt(BaseIrsFormVm.DtTax.Rows(i)("totalForms"))
+                        dFeder += CDec(BaseIrsFormVm.DtTax.Rows(i)("FederalIncomeTaxWithheld"))
+                        dTotal += CDec(BaseIrsFormVm.DtTax.Rows(i)("TotalAmount"))
+                    Next
                     txtTotalForm.Text = CStr(dForm)
                     txtFederal.Text = CStr(dFeder)
                     txtTotalAmout.Text = CStr(dTotal)
