@@ -72,7 +72,11 @@ Partial Public Class IrsForm1098Uc
                     _fillNum = form.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex
                 End If
             Else
-                _readyFillNum = form.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+                If form.dgvRecipFormsReadyForFiling.CurrentCell Is Nothing Then
+                    _readyFillNum = 0
+                Else
+                    _readyFillNum = form.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+                End If
             End If
         Catch ex As Exception
 
