@@ -221,7 +221,9 @@ Partial Public Class IrsForm1099Buc
 		' text: "(125.00)" becomes "125.00" and then "-125.00".
 		Vm.AmtProceeds = Replace(Vm.AmtProceeds, ")", "")
 		Vm.AmtProceeds = Replace(Vm.AmtProceeds, "(", "-")
-		Vm.AmtCost = txtAmtCost.Text
+		Vm.AmtCost = ValidationList.CheckAmtField(txtAmtCost.Text)
+		Vm.AmtCost = Replace(Vm.AmtCost, ")", "")
+		Vm.AmtCost = Replace(Vm.AmtCost, "(", "-")
 		'	END BUC
 		Vm.AmtMarketDiscount = ValidationList.CheckAmtField(txtAmtMarketDiscount.Text)
 		Vm.AmtWashSales = ValidationList.CheckAmtField(txtAmtWashSales.Text)
