@@ -130,15 +130,17 @@ Partial Public Class IrsForm1099Buc
 
             Dim dtState As DataTable
             Dim objStateCodeVm As New StateCodeVm
-            ' The lookup is keyed by the recipient's trimmed state code and the filer row's
-            ' filerId, so the same code can give different state IDs for different filers.
-            dtState = objStateCodeVm.GetStateByStateCode(BaseIrsFormVm.DtTax.Rows(0).Item("AddressStateOrProvince").ToString().Trim(), BaseIrsFormVm.DtFiler.Rows(0).Item("filerId").ToString())
+            If BaseIrsFormVm.DtFiler.Rows.Count > 0 Then
+                ' The lookup is keyed by the recipient's trimmed state code and the filer row's
+                ' filerId, so the same code can give different state IDs for different filers.
+                dtState = objStateCodeVm.GetStateByStateCode(BaseIrsFormVm.DtTax.Rows(0).Item("AddressStateOrProvince").ToString().Trim(), BaseIrsFormVm.DtFiler.Rows(0).Item("filerId").ToString())
 
-            ' State 1 is filled only when the box is still blank, the code is found and the
-            ' recipient is in the US, so a state the user already typed is kept.
-            If txtState1.Text.Trim() = "" AndAlso dtState.Rows.Count > 0 AndAlso BaseIrsFormVm.DtTax.Rows(0).Item("AddressCountryCode").ToString().ToUpper.Trim = "US" Then
-                txtState1.Text = BaseIrsFormVm.DtTax.Rows(0).Item("AddressStateOrProvince").ToString().ToUpper().Trim()
-                txtStateIdNo1.Text = dtState.Rows(0)("StateID").ToString().Trim()
+                ' State 1 is filled only when the box is still blank, the code is found and the
+                ' recipient is in the US, so a state the user already typed is kept.
+                If txtState1.Text.Trim() = "" AndAlso dtState.Rows.Count > 0 AndAlso BaseIrsFormVm.DtTax.Rows(0).Item("AddressCountryCode").ToString().ToUpper.Trim = "US" Then
+                    txtState1.Text = BaseIrsFormVm.DtTax.Rows(0).Item("AddressStateOrProvince").ToString().ToUpper().Trim()
+                    txtStateIdNo1.Text = dtState.Rows(0)("StateID").ToString().Trim()
+                End If
             End If
 
             'Control Id
