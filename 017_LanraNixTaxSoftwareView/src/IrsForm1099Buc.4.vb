@@ -289,11 +289,11 @@ Partial Public Class IrsForm1099Buc
 	End Sub
 
 	''' <summary>
-	''' Backspace is not a letter, so it is refused here too, unlike in the amount and date filters.
+	''' Letters and backspace are accepted, as backspace is in the amount and date filters.
 	''' </summary>
 	Private Sub IrsForm1099BUC_KeyPressletter(sender As Object, e As KeyPressEventArgs) Handles txtState1.KeyPress, txtState2.KeyPress
 		' check is letter or not
-		If Char.IsLetter(e.KeyChar) = False Then
+		If Char.IsLetter(e.KeyChar) = False AndAlso e.KeyChar <> ControlChars.Back Then
 			e.Handled = True
 		End If
 
