@@ -110,14 +110,14 @@ Partial Public Class IrsForm1099DivUc
             Vm.RecipientId = DtTax.Rows(0)("RecipientId").ToString
             Vm.CurrRecipientVm.Id = DtTax.Rows(0)("Id").ToString
             Vm.CurrRecipientVm.Phone.Number = DtTax.Rows(0)("Phone").ToString
-            ' Takes the filer id from DtFiler, so this block also needs DtFiler to have at least
-            ' one row.
-            Dim dtState = (New StateCodeVm).GetStateByStateCode(DtTax.Rows(0)("AddressStateOrProvince").ToString.Trim, DtFiler.Rows(0)("filerId").ToString)
+            ' Takes the filer id from DtFiler, so the state lookup is skipped when DtFiler has no
+            ' rows.
+            Dim dtState = If(DtFiler.Rows.Count > 0, (New StateCodeVm).GetStateByStateCode(DtTax.Rows(0)("AddressStateOrProvince").ToString.Trim, DtFiler.Rows(0)("filerId").ToString), Nothing)
 
             ' State 1 is filled only when the user has left it blank, the lookup found the state,
             ' and the recipient is in the US. Entries already typed are kept.
             If txtState1.Text.Trim = "" Then
-                If dtState.Rows.Count > 0 Then
+                If dtState IsNot Nothing AndAlso dtState.Rows.Count > 0 Then
                     If DtTax.Rows(0)("AddressCountryCode").ToString.ToUpper.Trim = "US" Then
                         txtState1.Text = DtTax.Rows(0)("AddressStateOrProvince").ToString.ToUpper.Trim
                         txtStateIDNo1.Text = dtState.Rows(0)("StateID").ToString.Trim
