@@ -198,9 +198,9 @@ Partial Public Class IrsForm1099IntUc
 
 
     Private Sub txtTaxExemptAndCUSIPNo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtTaxExemptAndCUSIPNo.KeyPress
-        ' Only digits and backspace (ChrW(8)) get through. Char.IsNumber also accepts non-ASCII
-        ' numerals, and pasted text never passes through KeyPress.
-        If Not Char.IsNumber(e.KeyChar) AndAlso e.KeyChar <> ChrW(8) Then
+        ' Only letters, digits and backspace (ChrW(8)) get through. Char.IsLetterOrDigit also accepts
+        ' non-ASCII letters and digits, and pasted text never passes through KeyPress.
+        If Not Char.IsLetterOrDigit(e.KeyChar) AndAlso e.KeyChar <> ChrW(8) Then
             e.Handled = True
         End If
     End Sub
