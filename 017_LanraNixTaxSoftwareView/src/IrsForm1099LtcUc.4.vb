@@ -207,7 +207,7 @@ Partial Public Class IrsForm1099LtcUc
             Vm.CurrRecipientVm.ParentFilerVm.EntityName1 = BaseIrsFormVm.DtFiler.Rows(0)("EntityName1").ToString()
             Vm.CurrRecipientVm.ParentFilerVm.EntityName2 = BaseIrsFormVm.DtFiler.Rows(0)("EntityName2").ToString()
 
-            txtFederalNum.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
+            txtTaxpayerNo.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
             ' The two name parts are joined by a space, which leaves a trailing space when
             ' EntityName2 is blank.
             txtFilerName.Text = Vm.CurrRecipientVm.ParentFilerVm.EntityName1 + " " + Vm.CurrRecipientVm.ParentFilerVm.EntityName2
@@ -250,7 +250,7 @@ Partial Public Class IrsForm1099LtcUc
         txtRecipientNameLast.Text = String.Empty
         txtRecipientNameSuffix.Text = String.Empty
 
-        ' Payer fields other than txtFederalNum are left untouched.
+        ' Payer fields are left untouched.
         txtFederalNum.Text = String.Empty
         txtRecipientAddressLine1.Text = String.Empty
         txtRecipientAddressLine2.Text = String.Empty
