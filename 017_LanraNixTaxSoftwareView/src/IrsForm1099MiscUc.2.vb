@@ -143,11 +143,10 @@ Partial Public Class IrsForm1099MiscUc
             Vm.RecipientId = CInt(lbId.Text)
         End If
         Vm.AccountNumber = txtAccountNumber.Text.ToUpper
-        ' Rents, royalties and other income are copied as typed. The remaining amounts pass
-        ' through CheckAmtField.
-        Vm.Rents = txtRents.Text
-        Vm.Royalties = txtRoyalties.Text
-        Vm.OtherIncome = txtOtherIncome.Text
+        ' All amounts pass through CheckAmtField.
+        Vm.Rents = ValidationList.CheckAmtField(txtRents.Text)
+        Vm.Royalties = ValidationList.CheckAmtField(txtRoyalties.Text)
+        Vm.OtherIncome = ValidationList.CheckAmtField(txtOtherIncome.Text)
         Vm.CropInsuranceProceeds = ValidationList.CheckAmtField(txtCropInsuranceProceeds.Text)
         Vm.FederalTaxWithheld = ValidationList.CheckAmtField(txtFederalTaxWithheld.Text)
         Vm.FishingBoatProceeds = ValidationList.CheckAmtField(txtFishingBoatProceeds.Text)
