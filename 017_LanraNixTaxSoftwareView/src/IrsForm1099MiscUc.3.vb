@@ -214,7 +214,7 @@ Partial Class IrsForm1099MiscUc
                 addCityStateZip = ""
             End If
 
-            txtFilerAddressCityStateZip.Text = Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.City & ", " & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince & " " & addCityStateZip & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode
+            txtFilerAddressCityStateZip.Text = Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.City & ", " & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince & If(addCityStateZip = "", " ", addCityStateZip) & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode
             If Vm.CurrRecipientVm.ParentFilerVm.Phone Is Nothing Then
                 Vm.CurrRecipientVm.ParentFilerVm.Phone = New ViewModel.PhoneNumberVm
             End If
