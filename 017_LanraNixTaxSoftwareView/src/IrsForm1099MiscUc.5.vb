@@ -119,6 +119,7 @@ Partial Public Class IrsForm1099MiscUc
             ResetTaxDataForCorrection()
             Dim frm As New CorrectMessage
             frm.ShowDialog(Me)
+            frm.Dispose()
         Else
             If Not String.IsNullOrEmpty(Vm.TransId) Then
                 FillTaxData()
