@@ -103,14 +103,16 @@ Partial Public Class IrsForm1099NecUc
 			End If
 			' The state lookup is scoped by the payer's filerId, so it reads the payer row even
 			' though this is the recipient block.
-			Dim state = (New StateCodeVm).GetStateByStateCode(CStr(BaseIrsFormVm.DtTax.Rows(0).Item("AddressStateOrProvince").ToString.Trim), CInt(BaseIrsFormVm.DtFiler.Rows(0)("filerId").ToString))
-			' A state code is suggested only when the box is empty, the code matches a known
-			' state, and the address is in the US. A code the user entered is left alone.
-			If txtStateCode1.Text.Trim = "" AndAlso state.Rows.Count > 0 AndAlso BaseIrsFormVm.DtTax.Rows(0).Item("AddressCountryCode").ToString.ToUpper.Trim = "US" Then
-				' The code is stored trimmed and upper-cased, but the lookup above used it only
-				' trimmed.
-				txtStateCode1.Text = CStr(BaseIrsFormVm.DtTax.Rows(0).Item("AddressStateOrProvince").ToString.ToUpper.Trim)
-				txtStateId1.Text = state.Rows(0).Item("StateID").ToString.Trim
+			If BaseIrsFormVm.DtFiler.Rows.Count > 0 Then
+				Dim state = (New StateCodeVm).GetStateByStateCode(CStr(BaseIrsFormVm.DtTax.Rows(0).Item("AddressStateOrProvince").ToString.Trim), CInt(BaseIrsFormVm.DtFiler.Rows(0)("filerId").ToString))
+				' A state code is suggested only when the box is empty, the code matches a known
+				' state, and the address is in the US. A code the user entered is left alone.
+				If txtStateCode1.Text.Trim = "" AndAlso state.Rows.Count > 0 AndAlso BaseIrsFormVm.DtTax.Rows(0).Item("AddressCountryCode").ToString.ToUpper.Trim = "US" Then
+					' The code is stored trimmed and upper-cased, but the lookup above used it only
+					' trimmed.
+					txtStateCode1.Text = CStr(BaseIrsFormVm.DtTax.Rows(0).Item("AddressStateOrProvince").ToString.ToUpper.Trim)
+					txtStateId1.Text = state.Rows(0).Item("StateID").ToString.Trim
+				End If
 			End If
 		End If
 	End Sub
@@ -151,7 +153,7 @@ Partial Public Class IrsForm1099NecUc
 			Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince = BaseIrsFormVm.DtFiler.Rows(0)("AddressStateOrProvince").ToString	'USStateCd	'payer state
 			Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode = BaseIrsFormVm.DtFiler.Rows(0)("AddressPostalCode").ToString	 'payer postal code
 			Dim world As String
-			If Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode <> "US" Then
+			If UCase(Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) <> "US" Then
 				world = ", " & Vm.GetCountry(Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) & ", "
 			Else
 				world = ""
