@@ -212,9 +212,9 @@ Partial Public Class IrsForm1099OidUc
     End Sub
 
     Private Sub IrsForm1099OidUC_KeyPressletter(sender As Object, e As KeyPressEventArgs) Handles txtState2.KeyPress, txtState1.KeyPress, Me.KeyPress
-        ' Every character that is not a letter is discarded, control keys included, for both state
-        ' boxes and for the control itself.
-        If Not Char.IsLetter(e.KeyChar) Then
+        ' Every character that is not a letter is discarded, control keys other than Backspace
+        ' included, for both state boxes and for the control itself.
+        If Not Char.IsLetter(e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
