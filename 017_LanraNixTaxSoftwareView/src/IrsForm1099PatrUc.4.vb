@@ -86,7 +86,11 @@ Partial Public Class IrsForm1099PatrUc
                 _fillNum = host.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex
             End If
         Else
-            _readyFillNum = host.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            If host.dgvRecipFormsReadyForFiling.CurrentCell Is Nothing Then
+                _readyFillNum = 0
+            Else
+                _readyFillNum = host.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            End If
         End If
 
         ' A blank last name together with a blank city/state/zip line counts as no recipient, so
