@@ -155,15 +155,17 @@ Partial Public Class IrsForm1099Ruc
 
             ' The lookup is keyed by the recipient's trimmed state code and scoped by the
             ' payer's filerId, so it reads the first payer row as well as the recipient row.
-            dtState = (New StateCodeVm()).GetStateByStateCode(BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString().Trim(), CInt(BaseIrsFormVm.DtFiler.Rows(0)("filerId").ToString()))
+            If (BaseIrsFormVm.DtFiler.Rows.Count > 0) Then
+                dtState = (New StateCodeVm()).GetStateByStateCode(BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString().Trim(), CInt(BaseIrsFormVm.DtFiler.Rows(0)("filerId").ToString()))
 
-            ' A state ID already in the box is never overwritten. The default is filled only
-            ' when the lookup returned a row and the recipient's country code, trimmed and
-            ' uppercased, is "US".
-            If (txtStateIdNo1.Text = "" AndAlso dtState.Rows.Count > 0 AndAlso BaseIrsFormVm.DtTax.Rows(0)("AddressCountryCode").ToString().ToUpper().Trim() = "US") Then
-                'If state id is undefined then get default state id based on the recipient state
-                txtStateIdNo1.Text = dtState.Rows(0)("StateID").ToString().Trim()
-                txtState1.Text = BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString().ToUpper().Trim()
+                ' A state ID already in the box is never overwritten. The default is filled only
+                ' when the lookup returned a row and the recipient's country code, trimmed and
+                ' uppercased, is "US".
+                If (txtStateIdNo1.Text = "" AndAlso dtState.Rows.Count > 0 AndAlso BaseIrsFormVm.DtTax.Rows(0)("AddressCountryCode").ToString().ToUpper().Trim() = "US") Then
+                    'If state id is undefined then get default state id based on the recipient state
+                    txtStateIdNo1.Text = dtState.Rows(0)("StateID").ToString().Trim()
+                    txtState1.Text = BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString().ToUpper().Trim()
+                End If
             End If
             ' The account number falls back to the row's ControlId only when the box is empty,
             ' so a value the user typed is kept.
