@@ -179,7 +179,7 @@ Partial Public Class IrsForm5498Uc
     Private Sub txtCodePostponed_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtCodePostponed.KeyPress
         ' Accepts the listed code letters, the hyphen, digits and backspace. Only keystrokes are
         ' filtered here; text placed by other means is not checked.
-        Dim mask = "[cdeflpos-]|[CDEFPOS]|[0-9\b]"
+        Dim mask = "[cdeflpos-]|[CDEFLPOS]|[0-9\b]"
         e.Handled = Not Regex.IsMatch(e.KeyChar, mask)
     End Sub
 
