@@ -135,10 +135,11 @@ Partial Public Class IrsFormW2GUc
             ' its postal code follows a space.
             txtRecipientAddressCityStateZip.Text = Replace(txtRecipientAddressCityStateZip.Text, " ,", "")
 
-            Dim dtStateName As DataTable =
+            Dim dtStateName As DataTable = If(BaseIrsFormVm.DtFiler.Rows.Count > 0,
                    New StateCodeVm().GetStateByStateCode(
                             BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString().Trim(),
-                            BaseIrsFormVm.DtFiler.Rows(0)("filerId").ToString())
+                            BaseIrsFormVm.DtFiler.Rows(0)("filerId").ToString()),
+                   New DataTable())
             ' Only fills an empty state box, so a value already there is kept. Only US
             ' addresses are looked up. The box gets the upper-cased code, and StateID comes
             ' from the first matching row.
