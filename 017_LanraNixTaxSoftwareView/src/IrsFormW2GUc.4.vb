@@ -144,7 +144,12 @@ Partial Public Class IrsFormW2GUc
                 _fillNum = dataList.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex
             End If
         Else
-            _readyFillNum = dataList.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            If dataList.dgvRecipFormsReadyForFiling.CurrentCell Is Nothing Then
+                ' With no current cell, row 0 is used.
+                _readyFillNum = 0
+            Else
+                _readyFillNum = dataList.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            End If
         End If
 
         ' An empty last name and city/state/zip mean no recipient is loaded, so a new-recipient
