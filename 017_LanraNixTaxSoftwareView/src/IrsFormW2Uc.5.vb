@@ -173,7 +173,11 @@ Partial Public Class IrsFormw2Uc
             End If
 
         Else
-            _readyFillNum = frmMain.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            If frmMain.dgvRecipFormsReadyForFiling.CurrentCell Is Nothing Then
+                _readyFillNum = 0
+            Else
+                _readyFillNum = frmMain.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            End If
         End If
 
         ' A blank last name together with a blank city/state/zip line is taken to mean no
