@@ -197,7 +197,7 @@ Partial Public Class IrsFormW3CUc
         Vm.DependentCareCorrect = txtDependentCareCorrect.Text
         Vm.NonqualifiedPlansCorrect = txtNonqualifiedPlansCorrect.Text
 
-        Vm.StateIdCorrect = txtStateReported.SelectedText
+        Vm.StateIdCorrect = txtStateIdCorrect.Text
         Vm.AmtStateWagesCorrect = txtAmtStateWagesCorrect.Text
         Vm.AmtStateTaxCorrect = txtAmtStateTaxCorrect.Text
         Vm.AmtLocalWagesCorrect = txtAmtLocalWagesCorrect.Text
@@ -229,6 +229,7 @@ Partial Public Class IrsFormW3CUc
         txtSStipsReported.Text = String.Empty
         txtAllocatedTipsReported.Text = String.Empty
         txtDependentCareBenefits.Text = String.Empty
+        txtDependentCareReported.Text = String.Empty
         txtNonqualifiedPlansReported.Text = String.Empty
         txtDeferredCompReported.Text = String.Empty
         txtThirdPartyTaxReported.Text = String.Empty
@@ -250,6 +251,7 @@ Partial Public Class IrsFormW3CUc
         txtSStipsCorrect.Text = String.Empty
         txtAllocatedTipsCorrect.Text = String.Empty
         txtDependentCareBenefits.Text = String.Empty
+        txtDependentCareCorrect.Text = String.Empty
         txtNonqualifiedPlansCorrect.Text = String.Empty
         txtDeferredCompCorrect.Text = String.Empty
         txtThirdPartyTaxCorrect.Text = String.Empty
@@ -274,7 +276,7 @@ Partial Public Class IrsFormW3CUc
 
     Public Sub ResetKindOfPayer(Optional ByVal checkedCb As CheckBox = Nothing)
         For Each cbK As CheckBox In _kindOfPayers
-            If checkedCb Is Nothing OrElse cbK.Text = checkedCb.Text Then
+            If checkedCb Is Nothing OrElse cbK.Text <> checkedCb.Text Then
                 cbK.CheckState = CheckState.Unchecked
             End If
         Next
@@ -282,7 +284,7 @@ Partial Public Class IrsFormW3CUc
 
     Public Sub ResetKindOfEmployers(Optional ByVal checkedCb As CheckBox = Nothing)
         For Each cbE As CheckBox In Me._kindOfEmployers
-            If checkedCb Is Nothing OrElse cbE.Text = checkedCb.Text Then
+            If checkedCb Is Nothing OrElse cbE.Text <> checkedCb.Text Then
                 cbE.CheckState = CheckState.Unchecked
             End If
         Next
