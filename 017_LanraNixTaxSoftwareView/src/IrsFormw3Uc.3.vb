@@ -7,9 +7,9 @@ Partial Public Class IrsFormw3Uc
     Inherits System.Windows.Forms.UserControl
 
     ''' <summary>
-    ''' Kind-of-payer and kind-of-employer boxes run their exclusive-selection logic on MouseUp
+    ''' Kind-of-payer and kind-of-employer boxes run their exclusive-selection logic on Click
     ''' rather than CheckedChanged. Setting CheckState in code, as the reset methods do, raises no
-    ''' MouseUp, so those resets never re-enter that logic.
+    ''' Click, so those resets never re-enter that logic.
     ''' </summary>
     Private Sub SetEventHandlers()
 
@@ -35,21 +35,21 @@ Partial Public Class IrsFormw3Uc
         AddHandler txtIncomeBySickPay.TextChanged, AddressOf TextBox_TextChanged
 
 
-        AddHandler cbIs941.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler cbIsMilitary.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler cbIs943.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler cbIs944.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler cbIsCT1.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler cbIsHshld.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler cbIsMedicare.MouseUp, AddressOf cbKindOfPayers_MouseUp
+        AddHandler cbIs941.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler cbIsMilitary.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler cbIs943.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler cbIs944.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler cbIsCT1.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler cbIsHshld.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler cbIsMedicare.Click, AddressOf cbKindOfPayers_MouseUp
         ' "None apply" belongs to the kind-of-employer group, not the kind-of-payer group.
-        AddHandler cbIsNoneApply.MouseUp, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler cbIs501c.MouseUp, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler cbIsStateLocalNon501c.MouseUp, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler cbIsStateLocal501c.MouseUp, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler cbIsFederal.MouseUp, AddressOf cbKindOfEmployers_MouseUp
+        AddHandler cbIsNoneApply.Click, AddressOf cbKindOfEmployers_MouseUp
+        AddHandler cbIs501c.Click, AddressOf cbKindOfEmployers_MouseUp
+        AddHandler cbIsStateLocalNon501c.Click, AddressOf cbKindOfEmployers_MouseUp
+        AddHandler cbIsStateLocal501c.Click, AddressOf cbKindOfEmployers_MouseUp
+        AddHandler cbIsFederal.Click, AddressOf cbKindOfEmployers_MouseUp
         AddHandler txtIncomeBySickPay.Leave, AddressOf AmtBox_Leave
-        AddHandler cbIsThirdPartySickPay.MouseUp, AddressOf cbIsThirdPartySickPay_CheckedChanged
+        AddHandler cbIsThirdPartySickPay.Click, AddressOf cbIsThirdPartySickPay_CheckedChanged
         AddHandler txtContactPerson.Click, AddressOf ReadOnly_Click
         AddHandler txtPhoneNum.Click, AddressOf ReadOnly_Click
         AddHandler txtFaxNum.Click, AddressOf ReadOnly_Click
@@ -246,7 +246,7 @@ Partial Public Class IrsFormw3Uc
 
     Private Sub cbKindOfPayers_MouseUp(sender As System.Object, e As System.EventArgs)
         If (CType(Me.ParentForm, DataList)).cbGetEfile.Text.Contains("Paper") = False Then
-            ' By the time MouseUp is raised, the click has already toggled the box, so flipping it
+            ' By the time Click is raised, the click has already toggled the box, so flipping it
             ' back undoes the user's change. The late-bound "checked" member needs Option Strict
             ' Off. The parent form must be a DataList, or the cast throws.
             sender.checked = Not sender.checked
@@ -274,7 +274,7 @@ Partial Public Class IrsFormw3Uc
     End Sub
 
     Private Sub cbIsThirdPartySickPay_CheckedChanged(sender As Object, e As System.EventArgs)
-        ' This handler is wired to MouseUp. When Paper filing is not selected, the click's toggle
+        ' This handler is wired to Click. When Paper filing is not selected, the click's toggle
         ' is undone here.
         If (CType(Me.ParentForm, DataList)).cbGetEfile.Text.Contains("Paper") = False Then
             sender.checked = Not sender.checked
@@ -408,8 +408,8 @@ Partial Public Class IrsFormw3Uc
             BChange = False         'this line makes Changes to write protected fields not raise the savechanges message.
 
         Else
-            ' In Paper mode all eight fields are both unlocked and enabled, whichever field was
-            ' clicked.
+            ' In Paper mode all eight fields are enabled, whichever field was clicked. All are
+            ' unlocked, except the sick-pay amount, which needs third-party sick pay checked.
             txtContactPerson.ReadOnly = False
             txtPhoneNum.ReadOnly = False
             txtFaxNum.ReadOnly = False
@@ -418,7 +418,7 @@ Partial Public Class IrsFormw3Uc
             txtOtherEIN.ReadOnly = False
             txtEstablishmentNumber.ReadOnly = False
             txtControlNumber.ReadOnly = False
-            txtIncomeBySickPay.ReadOnly = False
+            txtIncomeBySickPay.ReadOnly = (cbIsThirdPartySickPay.CheckState = CheckState.Unchecked)
 
             txtContactPerson.Enabled = True
             txtPhoneNum.Enabled = True
