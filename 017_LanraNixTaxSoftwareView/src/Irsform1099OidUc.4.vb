@@ -227,7 +227,7 @@ Partial Public Class IrsForm1099OidUc
         If String.IsNullOrEmpty(Vm.TransId) Then
             If form.dgvRecipFormsNotReadyForFiling.CurrentCell Is Nothing Then _fillNum = 0 Else _fillNum = form.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex
         Else
-            _readyFillNum = form.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            If form.dgvRecipFormsReadyForFiling.CurrentCell Is Nothing Then _readyFillNum = 0 Else _readyFillNum = form.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
         End If
         ' A recipient with no last name and no city/state/zip is treated as absent, so a
         ' new-recipient editor opens instead of the edit dialog.
