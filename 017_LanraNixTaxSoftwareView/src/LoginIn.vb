@@ -170,19 +170,19 @@ Public Class LoginIn
                     Catch
                     End Try
 
+                    ' A "bad request" error reply, matched in any letter case, is retried once
+                    ' with the same token before the reply is tested. The retry is not inside the
+                    ' inner Try, so its exceptions reach the outer Catch.
+                    If Not String.IsNullOrEmpty(LoginMessage) AndAlso LoginMessage.Contains("Error:") AndAlso LoginMessage.ToLower().Contains("bad request") Then
+                        LoginProcess(clientSite, apiSite, token, txtEmail.Text, txtPassword.Text, ProductKey)
+                    End If
+
                     ' An empty LoginMessage does nothing. Text containing "Error:" is a failure,
                     ' and any other text counts as success.
                     If Not String.IsNullOrEmpty(LoginMessage) Then
                         If LoginMessage.Contains("Error:") Then
-                            ' A "bad request" reply, matched in any letter case, is retried once
-                            ' with the same token. The retry is not inside the inner Try, so its
-                            ' exceptions reach the outer Catch.
-                            If LoginMessage.ToLower().Contains("bad request") Then
-                                LoginProcess(clientSite, apiSite, token, txtEmail.Text, txtPassword.Text, ProductKey)
-                            Else
-                                MsgBox(LoginMessage, vbCritical, "E-file Log In")
-                                txtError.Text = LoginMessage
-                            End If
+                            MsgBox(LoginMessage, vbCritical, "E-file Log In")
+                            txtError.Text = LoginMessage
 
                         Else ' "VALID!!" 
                             ' Runs before the dialog is hidden and before any destination opens.
@@ -421,6 +421,7 @@ Public Class LoginIn
 
 
         Catch ex As Exception
+            MsgBox("Unknown Efile Error." & vbNewLine & ex.Message, vbCritical, "E-file Log In")
         End Try
 
     End Sub
