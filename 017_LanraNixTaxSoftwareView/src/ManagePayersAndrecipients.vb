@@ -244,6 +244,7 @@ Friend Class ManagePayersAndRecipients
 
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message, , "Manage Payers/Recipients")
         End Try
     End Sub
