@@ -204,13 +204,18 @@ Partial Friend Class MdiHost
             CurrMdiHostVm.BackupDatabasePriorUpdate()
             Me.Cursor = Cursors.Default
             Dim proc As Process = New Process()
-            proc.StartInfo.FileName = "msiexec"
-            proc.StartInfo.Arguments = " /i """ + updateFile.FullName + """"
+            If updateFile.Extension.ToLower() = ".exe" Then
+                proc.StartInfo.FileName = updateFile.FullName
+            Else
+                proc.StartInfo.FileName = "msiexec"
+                proc.StartInfo.Arguments = " /i """ + updateFile.FullName + """"
+            End If
             proc.Start()
             Dim currentProcess As Process = Process.GetCurrentProcess()
             currentProcess.Kill()
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(Me, ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
