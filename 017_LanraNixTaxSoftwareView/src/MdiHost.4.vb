@@ -280,7 +280,7 @@ Partial Class MdiHost
         If Me.MdiChildren.Where(Function(child) child.Name.ToLower().Contains("datalist")).Select(Function(child) 1).Count <= 0 Then
 
             Try
-                Dim frm As Form = MdiChildren.FirstOrDefault(Function(f) f Is ManagePayersAndRecipients.GetType())
+                Dim frm As Form = MdiChildren.FirstOrDefault(Function(f) TypeOf f Is ManagePayersAndRecipients)
                 If frm IsNot Nothing Then
                     frm.Show()
 
