@@ -241,7 +241,7 @@ Partial Friend Class MdiHost
     Private Sub mnuTutorial_Click(sender As Object, e As EventArgs) Handles mnuTutorial.Click
         CloseForms()
         If (From child In Me.MdiChildren Where child.Name.ToLower.Contains("datalist") Select 1).Count <= 0 Then
-            Dim form = MdiChildren.FirstOrDefault(Function(f) f Is My.Forms.TutorialOnScreen.GetType())
+            Dim form = MdiChildren.FirstOrDefault(Function(f) TypeOf f Is TutorialOnScreen)
             If form IsNot Nothing Then
                 form.Show()
                 Return
@@ -339,7 +339,7 @@ Partial Friend Class MdiHost
         Cursor = Cursors.Default
 
         If (From child In Me.MdiChildren Where child.Name.ToLower.Contains("datalist") Select 1).Count <= 0 Then
-            Dim form = MdiChildren.FirstOrDefault(Function(f) f Is My.Forms.TaxPrint.GetType())
+            Dim form = MdiChildren.FirstOrDefault(Function(f) TypeOf f Is TaxPrint)
             If form IsNot Nothing Then
                 form.Show()
             Else
