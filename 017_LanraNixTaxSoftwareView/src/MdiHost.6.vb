@@ -188,30 +188,33 @@ Partial Friend Class MdiHost
     ''' Quiet (/q) uninstall (/x) of one earlier updater package by its product code.
     ''' </summary>
     Private Sub UninstallOldUpdater()
-        Dim myProcess = New Process
-        With myProcess.StartInfo
-            .FileName = "msiexec"
-            .Arguments = " /x {CC195AF7-D864-4814-AE37-98E4473E0BA0} /q"
-        End With
-        myProcess.Start()
+        Using myProcess = New Process
+            With myProcess.StartInfo
+                .FileName = "msiexec"
+                .Arguments = " /x {CC195AF7-D864-4814-AE37-98E4473E0BA0} /q"
+            End With
+            myProcess.Start()
+        End Using
     End Sub
 
     Private Sub UninstallOldTFPUpdater()
-        Dim myProcess = New Process
-        With myProcess.StartInfo
-            .FileName = "msiexec"
-            .Arguments = " /x {4662CF35-785D-4577-A834-4263FF084007} /q"
-        End With
-        myProcess.Start()
+        Using myProcess = New Process
+            With myProcess.StartInfo
+                .FileName = "msiexec"
+                .Arguments = " /x {4662CF35-785D-4577-A834-4263FF084007} /q"
+            End With
+            myProcess.Start()
+        End Using
     End Sub
 
     Private Sub UninstallOldACAUpdater()
-        Dim myProcess = New Process
-        With myProcess.StartInfo
-            .FileName = "msiexec"
-            .Arguments = " /x {8CA5E163-C2A0-44F1-BB2A-2824370EDF92} /q"
-        End With
-        myProcess.Start()
+        Using myProcess = New Process
+            With myProcess.StartInfo
+                .FileName = "msiexec"
+                .Arguments = " /x {8CA5E163-C2A0-44F1-BB2A-2824370EDF92} /q"
+            End With
+            myProcess.Start()
+        End Using
     End Sub
 
     Private Sub mnuVideo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuVideo.Click
