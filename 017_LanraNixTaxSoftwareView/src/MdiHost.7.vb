@@ -56,30 +56,29 @@ Partial Friend Class MdiHost
                     MsgBox("Unable to connect to the Internet." & vbCrLf & "Please check your Internet connection and try again.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Reminder")
                     Exit Sub
                 End If
-            Else
-                Dim connectionStr = ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ToString()
-                Dim ds = DbUtils.ExecuteSqLiteDataset(connectionStr, QueryBuilder.GetPreparer)
-                CurrMdiHostVm.CreateExportPayerTable()
-
-                ' The same preparer row decides the path: an existing account must log in,
-                ' otherwise the account creation dialog opens instead.
-                If ds.Tables(0).Rows(0)("IsUsed").ToString = "True" Then
-                    If Not String.IsNullOrEmpty(ds.Tables(0).Rows(0)("IsUsed").ToString) Then
-                        Dim Login As New LoginIn(CurrMdiHostVm, Me, "ExportPayerList")
-                        Login.lblLogin.Text = CurrMdiHostVm.LoginToExport
-                        Login.StartPosition = FormStartPosition.CenterScreen
-                        Login.ShowDialog()
-                        Exit Sub
-                    End If
-                End If
-                Dim Account As New CreateAcount(CurrMdiHostVm)
-                ' The "getexport" value goes to the account dialog so it knows the request
-                ' came from the export menu.
-                Account.GetLoginin = "getexport"
-                Account.StartPosition = FormStartPosition.CenterParent
-                Account.ShowDialog()
-                Exit Sub
             End If
+            Dim connectionStr = ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ToString()
+            Dim ds = DbUtils.ExecuteSqLiteDataset(connectionStr, QueryBuilder.GetPreparer)
+            CurrMdiHostVm.CreateExportPayerTable()
+
+            ' The same preparer row decides the path: an existing account must log in,
+            ' otherwise the account creation dialog opens instead.
+            If ds.Tables(0).Rows(0)("IsUsed").ToString = "True" Then
+                If Not String.IsNullOrEmpty(ds.Tables(0).Rows(0)("IsUsed").ToString) Then
+                    Dim Login As New LoginIn(CurrMdiHostVm, Me, "ExportPayerList")
+                    Login.lblLogin.Text = CurrMdiHostVm.LoginToExport
+                    Login.StartPosition = FormStartPosition.CenterScreen
+                    Login.ShowDialog()
+                    Exit Sub
+                End If
+            End If
+            Dim Account As New CreateAcount(CurrMdiHostVm)
+            ' The "getexport" value goes to the account dialog so it knows the request
+            ' came from the export menu.
+            Account.GetLoginin = "getexport"
+            Account.StartPosition = FormStartPosition.CenterParent
+            Account.ShowDialog()
+            Exit Sub
         End If
     End Sub
 
