@@ -92,12 +92,13 @@ Partial Friend Class PayeesErr
                 End If
                 .StrSort = ""
                 If .LoadReport Then
-                    Dim f As New ReportContainer
-                    f.Form = String.Empty
-                    f.Report = "Error"
-                    f.Copy = String.Empty
-                    f.Text = "Error List"
-                    f.ShowDialog()
+                    Using f As New ReportContainer
+                        f.Form = String.Empty
+                        f.Report = "Error"
+                        f.Copy = String.Empty
+                        f.Text = "Error List"
+                        f.ShowDialog()
+                    End Using
                 End If
             End With
 
