@@ -79,7 +79,7 @@ Friend Class Print1094Cmsg
         CurrMdiHostVm.GetData()
         CurrMdiHostVm.GetFilers()
 
-        frmDataList1 = DirectCast(Me.MdiChildren.FirstOrDefault(Function(f) f.GetType() Is DataList.GetType()), DataList)
+        frmDataList1 = DirectCast(My.Forms.MdiHost.MdiChildren.FirstOrDefault(Function(f) f.GetType() Is GetType(DataList)), DataList)
 
         ' An existing list for W2G only gets focus. A list for any other form type is detached
         ' from this form's owned forms, then resized and shown below rather than recreated.
