@@ -69,9 +69,10 @@ Public Class ReportContainer
             If Not ReportContainerVm.Dt2 Is Nothing Then
                 If _dt2.Rows.Count > 0 Then
                     ' AndAlso binds tighter than OrElse, so this is (button visible and labelled
-                    ' "View Payer List") or a continuation form. After a click to the payee list
+                    ' "View Payer List"), a continuation form, or the Part IV continuation page
+                    ' (label "View Main 1095-B"). After a click to the payee list
                     ' the label reads "View Payer List", so Table2 is bound to PayeeList.rdlc.
-                    If btReport.Visible = True AndAlso btReport.Text.Contains("View Payer List") OrElse Form = "1095-B2" OrElse Form = "1095-C2" Then
+                    If btReport.Visible = True AndAlso btReport.Text.Contains("View Payer List") OrElse Form = "1095-B2" OrElse Form = "1095-C2" OrElse btReport.Text.Contains("View Main 1095-B") Then
                         ReportBindingSource.DataMember = "Table2"
                     Else
                         ReportBindingSource.DataMember = "Table1"
