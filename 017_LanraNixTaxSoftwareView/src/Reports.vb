@@ -230,7 +230,7 @@ Friend Class Reports
                         strSort = "R_SSN "
                 End Select
 
-                Dim displayDialog As New ReportContainer() With {
+                Using displayDialog As New ReportContainer() With {
                     .Form = cboTaxForms.Text,
                     .Report = cboReports.Text,
                     .Copy = String.Empty,
@@ -239,6 +239,7 @@ Friend Class Reports
 
                 ' Modal, so this dialog stays blocked until the report window closes.
                 displayDialog.ShowDialog()
+                End Using
 
             End If
 
