@@ -58,6 +58,8 @@ Partial Friend Class RollOverData
 
 L0:
         Dim ex As Integer = Err.Number
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "Import Prior Year Data")
+        ClearCompanyList()
     End Sub
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
@@ -287,7 +289,7 @@ L0:
                 dgvRecipients.Refresh()
 
                 'remove from combobox, refresh it and display count
-                lstCompany.SelectedItems.Remove(lstCompany.SelectedItem)
+                DirectCast(lstCompany.SelectedItem, DataRowView).Delete()
                 lstCompany.Refresh()
                 lstCompany.SelectedIndex = -1
                 lblMessage.Text = (_strFilers & CStr(lstCompany.Items.Count))
