@@ -3,6 +3,8 @@ Imports LanraNix.TaxSoftware.ViewModel
 Partial Friend Class RollOverMsg
     Inherits System.Windows.Forms.Form
 
+    Private testPrintLoaded As Boolean
+
     Private Sub chkCorrNotice_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkCorrNotice.CheckStateChanged
         If chkCorrNotice.CheckState = CheckState.Checked Then
             chkCorrNotice.Font = New Font(chkCorrNotice.Font, FontStyle.Bold)
@@ -74,6 +76,7 @@ Partial Friend Class RollOverMsg
             ' True means the alignment message should still show, so the "do not show" box starts
             ' unchecked.
             Dim ShowTestPrint As Boolean = objPopupMsg.CheckTestPrint()
+            testPrintLoaded = True
             If (ShowTestPrint = True) Then
                 Me.chkDoNotShow.CheckState = CheckState.Unchecked
             Else
@@ -86,7 +89,7 @@ Partial Friend Class RollOverMsg
                 Me.chkCorrNotice.CheckState = CheckState.Unchecked
             Else
                 Me.chkCorrNotice.CheckState = CheckState.Checked
-                chkCorrNotice.Font = New Font(chkDoNotShow.Font, FontStyle.Bold)
+                chkCorrNotice.Font = New Font(chkCorrNotice.Font, FontStyle.Bold)
                 chkCorrNotice.ForeColor = Color.Red
             End If
             DisplayMessageCorrection()
@@ -137,14 +140,14 @@ Partial Friend Class RollOverMsg
         Dim DoNotShowMsg As String
         If (Me.chkDoNotShow.CheckState = CheckState.Unchecked) Then
             ' Same inverted flag as the correction notice: "1" keeps the alignment message, "0"
-            ' hides it. This runs on every close, so the test-print choice is written whichever
-            ' panel was shown.
+            ' hides it. The test-print choice is written only when the box was loaded from the
+            ' saved setting.
             DoNotShowMsg = "1"
         Else
             DoNotShowMsg = "0"
         End If
         Dim objPopupMsg As New PopupMessageVm
-        objPopupMsg.UpdateTestPrintMsg(DoNotShowMsg)
+        If testPrintLoaded Then objPopupMsg.UpdateTestPrintMsg(DoNotShowMsg)
     End Sub
 
     Private Sub cmdAcaClose_Click(sender As System.Object, e As System.EventArgs) Handles cmdAcaClose.Click
