@@ -103,20 +103,24 @@ Public Class StateId
             MsgBox("No State ID found for the state of " & cboState.Text.Trim() & ".", MsgBoxStyle.Exclamation, "State ID")
         Else
             If _vm.GetStateCode().Rows.Count > 0 Then
-                ' Delete the grid row whose state code matches the combo; the current row is used
-                ' only when none matches.
-                Dim deleteRow As DataGridViewRow = GrideList.CurrentRow
+                ' Delete the grid row whose state code matches the combo; nothing is deleted
+                ' when none matches.
+                Dim deleteRow As DataGridViewRow = Nothing
                 For Each row As DataGridViewRow In GrideList.Rows
                     If row.Cells(1).Value.ToString().Equals(cboState.Text) Then
                         deleteRow = row
                         Exit For
                     End If
                 Next
-                ' The hidden first column holds the row id that Delete uses.
-                _vm.SId = Integer.Parse(deleteRow.Cells(0).Value.ToString())
-                _vm.Delete()
-                txtStateId.Clear()
-                BtSave.Text = "Save"
+                If deleteRow Is Nothing Then
+                    MsgBox("No State ID found for the state of " & cboState.Text.Trim() & ".", MsgBoxStyle.Exclamation, "State ID")
+                Else
+                    ' The hidden first column holds the row id that Delete uses.
+                    _vm.SId = Integer.Parse(deleteRow.Cells(0).Value.ToString())
+                    _vm.Delete()
+                    txtStateId.Clear()
+                    BtSave.Text = "Save"
+                End If
             End If
             Call StateList()
         End If
