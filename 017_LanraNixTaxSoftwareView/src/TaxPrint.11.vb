@@ -83,11 +83,13 @@ Partial Friend Class TaxPrint
                 _vm1095B.Print1095B(output, sOrient, sForm, sClass, sCont, Me.txtTwipUpDown1.Text, Me.txtTwipLeftRight.Text)
 
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                Return
 			End Try
 			'if form printed as VIEW ,, Avoid checking of checkbox .'
 			If output <> "View" Then
-				' This loop follows the Try block, so records are marked as printed whenever
-				' output is not "View", whether or not Print1095B raised an exception.
+				' This loop follows the Try block, so records are marked as printed only when
+				' output is not "View" and Print1095B raised no exception.
 				For k = 0 To Me.lstSSN.Items.Count - 1
 
                     'Update DB
@@ -156,11 +158,13 @@ Partial Friend Class TaxPrint
 
 
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                Return
 			End Try
 			'if form printed as VIEW ,, Avoid checking of checkbox .'
 			If output <> "View" Then
-                ' This loop follows the Try block, so records are marked as printed whenever
-                ' output is not "View", whether or not Print1095C raised an exception.
+                ' This loop follows the Try block, so records are marked as printed only when
+                ' output is not "View" and Print1095C raised no exception.
                 For k = 0 To Me.lstSSN.Items.Count - 1
 
                     'Update DB
