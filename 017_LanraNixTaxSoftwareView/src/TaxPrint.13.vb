@@ -231,7 +231,7 @@ Partial Friend Class TaxPrint
                 Me.cmdPrint.Enabled = True
             End If
         ElseIf Me.opt1096.CheckState = CheckState.Unchecked AndAlso Me.fra96Info.Visible = False OrElse (Me.optW3.Checked = False OrElse Me.optW3C.Checked = False) Then
-            Me.cmdPrint.Enabled = True
+            Me.cmdPrint.Enabled = Me.cmdPreview.Enabled
         End If
 
         ' The 1094 transmittals take no 1096 summary. Nothing in this handler enables the box
