@@ -10,6 +10,8 @@ Partial Friend Class TaxPrint
 
             'Change the form link
             ResetTaxBoolean()
+            opt1096.CheckState = CheckState.Unchecked
+            opt1096.Enabled = False
             cboState.Visible = False
             fraYearW2C.Visible = False
 
@@ -33,8 +35,6 @@ Partial Friend Class TaxPrint
             opt3Up.Enabled = False
             opt4Horiz.Enabled = False
             opt4Vert.Enabled = False
-            opt1096.CheckState = CheckState.Unchecked
-            opt1096.Enabled = False
 
             'Set the default options for 1095C
             opt1095C.Checked = True
