@@ -532,6 +532,7 @@ Partial Friend Class TaxPrint
             opt1096.CheckState = 0
             optW2C.Checked = True
             optPreprinted.Enabled = True
+            optPreprinted.Checked = True
             ' Laser is disabled and cleared, so W-2c prints only on preprinted forms. Clearing a
             ' checked laser button also runs its Else branch, which turns the bonus layout off and
             ' shows chkD.
