@@ -286,7 +286,9 @@ Partial Friend Class TaxPrint
         Me.Left = 0
 
         ' Bindings are cleared before the loaders below run, so each list binds again from
-        ' scratch.
+        ' scratch. Binding the payers selects the placeholder, which clears _currFilerVm, so the
+        ' filer the screen was opened for is kept here.
+        Dim openedFiler As FilerVm = _currFilerVm
         cboPayer.DataSource = Nothing
         lstPayees.DataSource = Nothing
         lstPrinted.DataSource = Nothing
@@ -301,8 +303,8 @@ Partial Friend Class TaxPrint
         ' must then be set. FindString returns -1 when nothing matches, which clears the
         ' selection; the Text is then set directly.
         If _formType IsNot Nothing Then
-            cboPayer.SelectedIndex = cboPayer.FindString(_currFilerVm.EntityName1)
-            cboPayer.Text = _currFilerVm.EntityName1
+            cboPayer.SelectedIndex = cboPayer.FindString(openedFiler.EntityName1)
+            cboPayer.Text = openedFiler.EntityName1
             cboTaxForm.SelectedIndex = cboTaxForm.FindString(_formType)
             cboTaxForm.Text = _formType
         End If

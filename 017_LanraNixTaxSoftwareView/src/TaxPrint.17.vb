@@ -158,9 +158,9 @@ Partial Friend Class TaxPrint
             _vm1099Int.Print1099IntInstructions("View", "B")
             Exit Sub
         End If
-        ' This is entered only when chkB is checked. Otherwise the ElseIf chain below is tested
-        ' instead.
-        If opt99LTC.Checked And chkB.CheckState = CheckState.Checked Then
+        ' For 1099-LTC, the copy checks below choose which instructions are shown. Otherwise the
+        ' ElseIf chain below is tested instead.
+        If opt99LTC.Checked Then
             If chkB.CheckState = CheckState.Checked AndAlso chkC.CheckState = CheckState.Checked Then
                 _vm1099Ltc.Print1099LtcInstructions("View", "B")
                 _vm1099Ltc.Print1099LtcInstructions("View", "C")
@@ -529,9 +529,11 @@ Partial Friend Class TaxPrint
     End Sub
     Private Sub cboPayer_SelectedValueChanged(sender As Object, e As EventArgs) Handles cboPayer.SelectedValueChanged
         If cboPayer.SelectedIndex <> 0 Then
-            ' Index 0 leaves _currFilerVm unchanged, so an earlier payer still counts. TryCast
-            ' gives Nothing when the item is not a FilerVm, and that counts as no payer.
+            ' Index 0 is the placeholder and clears _currFilerVm. TryCast gives Nothing when the
+            ' item is not a FilerVm, and that counts as no payer.
             _currFilerVm = TryCast(cboPayer.SelectedItem, FilerVm)
+        Else
+            _currFilerVm = Nothing
         End If
         Dim hasPayer As Boolean = _currFilerVm IsNot Nothing
         Dim printForms As New PrintTaxForms()
