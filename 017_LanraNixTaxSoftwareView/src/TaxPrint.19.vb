@@ -97,7 +97,8 @@ Partial Class TaxPrint
                 ' A manual start position lets the Left and Top set here take effect on Show.
                 .StartPosition = FormStartPosition.Manual
                 .Left = (Me.Width + 1)
-                .Top = (RollOverMsg.Height + 1)
+                Dim shownMsg As RollOverMsg = Application.OpenForms().OfType(Of RollOverMsg).FirstOrDefault()
+                .Top = (If(shownMsg IsNot Nothing, shownMsg.Height, RollOverMsg.Height) + 1)
                 .MdiParent = Me.MdiParent
             End With
 
