@@ -178,14 +178,14 @@ Partial Friend Class TaxPrint
 
         If PrintTax1096.DtTax.Rows.Count > 0 Then
             If PrintTax1096.DtTax.Rows.Count > 1 Then
-                intCount = CType(PrintTax1096.DtTax.Rows(0).Item("TotalFormCount") +
-                        PrintTax1096.DtTax.Rows(1).Item("TotalFormCount"), Integer)
-                intPrinted = CType(PrintTax1096.DtTax.Rows(0).Item("TotalPrinted") +
-                        PrintTax1096.DtTax.Rows(1).Item("TotalPrinted"), Integer)
-                decFedTax = CType(PrintTax1096.DtTax.Rows(0).Item("FederalTaxWithheld") +
-                        PrintTax1096.DtTax.Rows(1).Item("FederalTaxWithheld"), Decimal)
-                decAmount = CType(PrintTax1096.DtTax.Rows(0).Item("TotalReportedAmount") +
-                        PrintTax1096.DtTax.Rows(1).Item("TotalReportedAmount"), Decimal)
+                intCount = CType(NullToZero(PrintTax1096.DtTax.Rows(0).Item("TotalFormCount")) +
+                        NullToZero(PrintTax1096.DtTax.Rows(1).Item("TotalFormCount")), Integer)
+                intPrinted = CType(NullToZero(PrintTax1096.DtTax.Rows(0).Item("TotalPrinted")) +
+                        NullToZero(PrintTax1096.DtTax.Rows(1).Item("TotalPrinted")), Integer)
+                decFedTax = CType(NullToZero(PrintTax1096.DtTax.Rows(0).Item("FederalTaxWithheld")) +
+                        NullToZero(PrintTax1096.DtTax.Rows(1).Item("FederalTaxWithheld")), Decimal)
+                decAmount = CType(NullToZero(PrintTax1096.DtTax.Rows(0).Item("TotalReportedAmount")) +
+                        NullToZero(PrintTax1096.DtTax.Rows(1).Item("TotalReportedAmount")), Decimal)
             End If
 
             If PrintTax1096.DtTax.Rows.Count = 1 Then
@@ -323,6 +323,13 @@ Partial Friend Class TaxPrint
 
     End Function
 
+    Private Shared Function NullToZero(ByVal value As Object) As Object
+        If IsDBNull(value) Then
+            Return 0
+        End If
+        Return value
+    End Function
+
     ''' <summary>
     ''' The e-file prompt is considered only when copy A is ticked. ACA always qualifies; other
     ''' editions qualify only for the forms listed below. Substring(0, 3) throws if TaxSoftware is
@@ -388,6 +395,7 @@ Partial Friend Class TaxPrint
                     objEfileMsg = New EfileEncourage()
                     objEfileMsg.Left = Me.Width + 1
                     resultEfile = objEfileMsg.ShowDialog()
+                    objEfileMsg.Dispose()
                 End If
             End If
         End If
