@@ -313,11 +313,12 @@ Partial Friend Class TaxPrint
             iCorrected = 0
             ' iCorrected is 1 for a correction and 0 otherwise, and it goes to every
             ' Prepare1096ByMethod call below.
-            If chkCorrected.CheckState = CheckState.Checked Then
+            If chkCorrected.CheckState = CheckState.Checked AndAlso lstSSN.Items.Count = 0 Then
+                MsgBox("Please select payee(s) to preview their 1096 correction.", MsgBoxStyle.Information, "Print Tax Form")
+                Exit Sub
+            ElseIf chkCorrected.CheckState = CheckState.Checked Then
                 iCorrected = 1
                 MsgBox("You are about to preview 1096 tax form correction.", MsgBoxStyle.Information, "Print Tax Form")
-            ElseIf chkCorrected.CheckState = CheckState.Checked AndAlso lstSSN.Items.Count = 0 Then
-                MsgBox("Please select payee(s) to preview their 1096 correction.", MsgBoxStyle.Information, "Print Tax Form")
             End If
             ' The list is cleared in this case, which also keeps the recipient prompt below from
             ' showing, so the 1096 covers the whole payer.
