@@ -24,6 +24,7 @@ Partial Friend Class TaxPrint
         Dim strTrans As String
 
         Dim DR1 As DialogResult
+        Dim printerChanged As Boolean = False
 
         Try
             ' Removes the temporary PDF left by an earlier run before anything new is produced.
@@ -236,6 +237,7 @@ Partial Friend Class TaxPrint
                             localprinterSettings = Config.PrinterSettings
                             printerName = localprinterSettings.PrinterName
                             SetDefaultPrinter(printerName)
+                            printerChanged = True
                             localprinterSettings.PrinterName = printerName
                         End If
                     Else
@@ -347,7 +349,7 @@ Partial Friend Class TaxPrint
                             Exit Sub
                         Else
                             If chkCorrected.CheckState = CheckState.Unchecked Then
-                                If _bList1 And lstSSN.Items.Count > 0 Then
+                                If lstSSN.Items.Count > 0 Then
                                     sAns = "Would you like to print 1094-B form for " & lstSSN.Items.Count & " policy holder(s) only?" & vbNewLine
                                     sAns = sAns & "Click YES to print 1094-B form for those policy holders." & vbNewLine
                                     sAns = sAns & "Click NO to terminate this process."
@@ -665,6 +667,10 @@ Partial Friend Class TaxPrint
                 MsgBox(e.Message, vbCritical + vbOKOnly, "Printing Issue")
             End If
 
+        Finally
+            If printerChanged Then
+                SetDefaultPrinter(_currMdiHostVm.DefaultPrinter)
+            End If
         End Try
     End Sub
 #End Region
