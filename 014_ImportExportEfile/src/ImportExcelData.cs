@@ -327,7 +327,7 @@ namespace ImportExport.Efile
                     break;
                 case "System.Decimal":
                     decimal decimalValue;
-                    if (decimal.TryParse(columnValue, out decimalValue))
+                    if (decimal.TryParse(columnValue, NumberStyles.Number, CultureInfo.InvariantCulture, out decimalValue))
                     {
                         // Amounts are rounded to two places with halves away from zero, e.g. 2.345
                         // becomes 2.35.

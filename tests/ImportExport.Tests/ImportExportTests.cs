@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Globalization;
 using System.IO;
 using System.Linq;
 using DocumentFormat.OpenXml.Packaging;
@@ -76,6 +77,31 @@ namespace ImportExport.Tests
                 {
                     Assert.Equal(property.GetValue(original), property.GetValue(imported[i]));
                 }
+            }
+        }
+
+        [Fact]
+        public void ExportThenImport_OnACommaDecimalMachine_WritesDotNumbersAndReadsThemBack()
+        {
+            string path = Path.Combine(folder, "comma.xlsx");
+            CultureInfo machineCulture = CultureInfo.CurrentCulture;
+            CultureInfo.CurrentCulture = new CultureInfo("de-DE");
+            try
+            {
+                new ExportExcelData().Export(new List<object> { Form("Jane Roe", 1200.50m, null) }, path, null, null);
+                string tabName = TypeToTabData.Extract(typeof(I_1099_MISC)).DisplayName;
+                using (var document = SpreadsheetDocument.Open(path, false))
+                {
+                    Assert.Contains("1200.50", RowTexts(document, tabName, ImportConstants.DataStartRow));
+                }
+
+                var imported = (_1099_MISC)new ImportExcelData().Import(path, new Dictionary<Type, Type> { { typeof(I_1099_MISC), typeof(_1099_MISC) } }).Single();
+
+                Assert.Equal(1200.50m, imported.Rents_);
+            }
+            finally
+            {
+                CultureInfo.CurrentCulture = machineCulture;
             }
         }
 
