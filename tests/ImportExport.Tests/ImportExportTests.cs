@@ -106,6 +106,28 @@ namespace ImportExport.Tests
         }
 
         [Fact]
+        public void Import_EmptyRowBetweenDataRows_KeepsTheRowsAfterIt()
+        {
+            string path = Path.Combine(folder, "gap.xlsx");
+            new ExportExcelData().Export(new List<object> { Form("Jane Roe", 1m, null), Form("John Doe", 2m, null) }, path, null, null);
+            string tabName = TypeToTabData.Extract(typeof(I_1099_MISC)).DisplayName;
+            using (var document = SpreadsheetDocument.Open(path, true))
+            {
+                // Spreadsheets leave empty rows out of the file, so the second record moves down one row.
+                Row second = ExportExcelData.GetNamedWorksheets(document.WorkbookPart)[tabName].GetFirstChild<SheetData>().Elements<Row>().First(r => r.RowIndex == ImportConstants.DataStartRow + 1);
+                second.RowIndex = ImportConstants.DataStartRow + 2;
+                foreach (Cell cell in second.Elements<Cell>())
+                {
+                    cell.CellReference = new string(cell.CellReference.Value.Where(char.IsLetter).ToArray()) + second.RowIndex;
+                }
+            }
+
+            var imported = new ImportExcelData().Import(path, new Dictionary<Type, Type> { { typeof(I_1099_MISC), typeof(_1099_MISC) } }).Cast<_1099_MISC>();
+
+            Assert.Equal(new[] { "Jane Roe", "John Doe" }, imported.Select(f => f.RECIPIENTS_name_1_));
+        }
+
+        [Fact]
         public void Import_TooLongText_IsCutAndReported()
         {
             string path = Path.Combine(folder, "long.xlsx");
