@@ -106,8 +106,7 @@ Partial Public Class QueryBuilder
         ' IsFinished) and unfinished forms therefore never reach the output, which has one row
         ' per filer with at least one finished 1098. NumberMortgage counts a form with a NULL
         ' mortgage count as one: counts of 2, NULL and 1 sum to 4. CountOfCOMPFEDID counts
-        ' non-NULL filer phones. Every row in a group carries the same filer's phone, so it
-        ' equals the number of finished forms when the phone is set and 0 when it is NULL.
+        ' the finished forms.
         Return "BEGIN TRANSACTION;
 			DROP VIEW IrsForm1098Totals;
             CREATE VIEW IrsForm1098Totals AS
@@ -119,7 +118,7 @@ Partial Public Class QueryBuilder
                Printf(" & DecimalString & ", SUM(t1098.AmtInsurance)) AS INSURANCE,
                Printf(" & DecimalString & ", SUM(t1098.AmtPointPaid)) AS POINTPAID,
                SUM(IfNull(t1098.NumberOfMortgage, 1)) AS NumberMortgage,
-               COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+               COUNT(*) AS CountOfCOMPFEDID
             FROM Filer
                INNER JOIN
                Recipient ON Filer.Id = Recipient.FilerId

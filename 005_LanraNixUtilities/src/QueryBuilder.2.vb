@@ -266,9 +266,8 @@ End Function
     ''' <summary>
     ''' DROP VIEW has no IF EXISTS, so this needs the view to exist. The LEFT JOIN keeps
     ''' recipients without a 1098-E form, but their IsFinished is NULL and the HAVING drops
-    ''' them. Only groups of finished forms remain, one per filer. COUNT(FilerEntity.Phone)
-    ''' counts joined form rows where the filer has a non-NULL phone, so it is 0 for a filer
-    ''' without a phone.
+    ''' them. Only groups of finished forms remain, one per filer. COUNT(*) counts the
+    ''' finished form rows.
     ''' </summary>
     Public Shared Function ModifyView1098ETotals() As String
         Dim queryString As String
@@ -277,7 +276,7 @@ End Function
             CREATE VIEW IrsForm1098eTotals AS
             SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, t1098e.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
                         FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, 
-                        Printf(" & DecimalString & ", SUM(t1098e.AmtLoanInterest)) AS INTEREST, COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                        Printf(" & DecimalString & ", SUM(t1098e.AmtLoanInterest)) AS INTEREST, COUNT(*) AS CountOfCOMPFEDID
             FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -358,7 +357,7 @@ End Function
     End Function
     ''' <summary>
     ''' Same shape as the 1098-E view: needs the existing view, keeps only finished forms, and
-    ''' counts rows with a non-NULL filer phone.
+    ''' counts the finished form rows.
     ''' </summary>
     Public Shared Function ModifyView1099aTotals() As String
         Dim queryString As String
@@ -368,7 +367,7 @@ End Function
             SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, a99.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
                          FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, 
                          Printf(" & DecimalString & ", SUM(a99.AmtBalance)) AS Balance, Printf(" & DecimalString & ", SUM(a99.AmtFairMarket)) AS FairMarket, 
-                         COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                         COUNT(*) AS CountOfCOMPFEDID
             FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN

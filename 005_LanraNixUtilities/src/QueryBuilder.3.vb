@@ -13,8 +13,7 @@ Partial Public Class QueryBuilder
         ' separate groups and HAVING keeps only the finished one. Recipients with no 1099-B
         ' row form a NULL IsFinished group, which HAVING also drops, so the LEFT JOIN adds no
         ' rows. Example: 3 finished and 2 unfinished forms give one row summing the 3. Printf
-        ' returns text, so the amount columns are strings. COUNT(FilerEntity.Phone) counts
-        ' only the group's rows where the filer phone is not NULL.
+        ' returns text, so the amount columns are strings. COUNT(*) counts the group's rows.
         Dim sRetVal As String = ("BEGIN TRANSACTION;
 			DROP VIEW IrsForm1099bTotals;
             CREATE VIEW IrsForm1099bTotals AS
@@ -29,7 +28,7 @@ Partial Public Class QueryBuilder
                          Printf(" + DecimalString + ", SUM(b99.AmtAggregateProfit)) AS AggregateProfit, 
                          Printf(" + DecimalString + ", SUM(b99.AmtBartering)) AS Bartering, 
                          Printf(" + DecimalString + ", SUM(b99.StateTaxWithheld1)) AS StateTax1, Printf(" + DecimalString + ", SUM(b99.StateTaxWithheld2)) AS StateTax2, 
-                         COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                         COUNT(*) AS CountOfCOMPFEDID
             FROM            Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -78,7 +77,7 @@ Partial Public Class QueryBuilder
                     FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, 
                     Printf(" + DecimalString + ", SUM(c99.AmtDebt)) AS Debt, Printf(" + DecimalString + ", SUM(c99.AmtInterest)) AS Interest, 
                     Printf(" + DecimalString + ", SUM(c99.AmtFairMarket)) AS FairMarket, 
-                    COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                    COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -125,7 +124,7 @@ Partial Public Class QueryBuilder
                 SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, Cap99.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
                         FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, 
                         Printf(" + DecimalString + ", SUM(Cap99.AmtAggregate)) AS AmtAggregate, SUM(Cap99.NumberOfShares) AS NumberOfShares, 
-                        COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                        COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -187,7 +186,7 @@ Partial Public Class QueryBuilder
                 Printf(" + DecimalString + ", SUM(div.AmtNonCashLiquidation)) AS NonCash, Printf(" + DecimalString + ", SUM(div.AmtExemptInterest)) AS ExemptInterest, 
                 Printf(" + DecimalString + ", SUM(div.AmtBondInterest)) AS BondInterest, Printf(" + DecimalString + ", SUM(div.StateTaxWithheld1)) AS StateTax1, 
                 Printf(" + DecimalString + ", SUM(div.StateTaxWithheld2)) AS StateTax2, 
-                COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID 
+                COUNT(*) AS CountOfCOMPFEDID 
             FROM Filer INNER JOIN Recipient ON Filer.Id = Recipient.FilerId 
             INNER JOIN BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id 
             LEFT OUTER JOIN IrsFormData1099Div AS div ON Recipient.Id = div.RecipientId 
@@ -254,7 +253,7 @@ Partial Public Class QueryBuilder
                         Printf(" + DecimalString + ", SUM(g99.AmtGrants)) AS Grants, Printf(" + DecimalString + ", SUM(g99.AmtAgriculture)) AS Agriculture, 
                         Printf(" + DecimalString + ", SUM(g99.AmtMarketGain)) AS MarketGain, Printf(" + DecimalString + ", SUM(g99.StateTaxWithheld1)) AS StateTaxWithheld1, 
                         Printf(" + DecimalString + ", SUM(g99.StateTaxWithheld2)) AS StateTaxWithheld2, 
-                        COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                        COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -311,7 +310,7 @@ Partial Public Class QueryBuilder
                          Printf(" + DecimalString + ", SUM(int99.MarketDiscount)) AS Market, Printf(" + DecimalString + ", SUM(int99.BondPremium)) AS BondPremium, 
                          Printf(" + DecimalString + ", SUM(int99.BondPremiumOnTreasury)) AS Treasury, Printf(" + DecimalString + ", SUM(int99.BondPremiumOnTaxExempt)) AS TaxExemptBond, 
                          Printf(" + DecimalString + ", SUM(int99.StateTaxWithheld1)) AS StateTax1, Printf(" + DecimalString + ", SUM(int99.StateTaxWithheld2)) AS StateTax2, 
-                         COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                         COUNT(*) AS CountOfCOMPFEDID
             FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -469,7 +468,7 @@ Partial Public Class QueryBuilder
                     FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, 
                     Printf(" + DecimalString + ", SUM(ltc99.AmtGrossBenefits)) AS GrossBenefits, 
                     Printf(" + DecimalString + ", SUM(ltc99.AmtDeathBenefits)) AS DeathBenefits, 
-                    COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                    COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN

@@ -27,7 +27,7 @@ Partial Public Class QueryBuilder
                         Printf(" & DecimalString & ", SUM(Misc.AmtSection409AIncome)) AS Income409A, 
                         Printf(" & DecimalString & ", SUM(Misc.AmtTaxWithheldState01)) AS STATETX1, Printf(" & DecimalString & ", SUM(Misc.AmtTaxWithheldState02)) AS STATETX2, 
                         Printf(" & DecimalString & ", SUM(Misc.AmtIncomeState01)) AS STATEINC1, Printf(" & DecimalString & ", SUM(Misc.AmtIncomeState02)) AS STATEINC2, 
-                         COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                         COUNT(*) AS CountOfCOMPFEDID
             FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -80,7 +80,7 @@ Partial Public Class QueryBuilder
                          Printf(" & DecimalString & ", SUM(Nec.AmtTaxWithheldState02)) AS STATETX2, 
                          Printf(" & DecimalString & ", SUM(Nec.AmtIncomeState01)) AS STATEINC1, 
                          Printf(" & DecimalString & ", SUM(Nec.AmtIncomeState02)) AS STATEINC2, 
-                         COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                         COUNT(*) AS CountOfCOMPFEDID
             FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -137,7 +137,7 @@ Partial Public Class QueryBuilder
                         Printf(" & DecimalString & ", SUM(Oid.AmtUsTreasury)) AS UsTreasury, Printf(" & DecimalString & ", SUM(Oid.AmtExpenses)) AS Expenses, 
                         Printf(" & DecimalString & ", SUM(Oid.AmtBondPremium)) AS BondPremium, Printf(" & DecimalString & ", SUM(Oid.AmtExemptOID)) AS ExemptOID, 
                         Printf(" & DecimalString & ", SUM(Oid.StateTaxWithheld1)) AS StateTaxWithheld1, Printf(" & DecimalString & ", SUM(Oid.StateTaxWithheld2)) AS StateTaxWithheld2,
-                        COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                        COUNT(*) AS CountOfCOMPFEDID
             FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -229,7 +229,7 @@ Partial Public Class QueryBuilder
                          FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, 
                          Printf(" & DecimalString & ", SUM(q99.AmtGrossDistribution)) AS GrossDistribution, Printf(" & DecimalString & ", SUM(q99.AmtEarnings)) AS Earnings, 
                          Printf(" & DecimalString & ", SUM(q99.AmtBasis)) AS Basis, Printf(" & DecimalString & ", SUM(q99.AmtFair)) AS market, 
-                         COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                         COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -348,7 +348,7 @@ Partial Public Class QueryBuilder
 	End Function
 
 	''' <summary>
-	''' The view must already exist. Here the phone count is exposed as FormCount rather than
+	''' The view must already exist. Here the form count is exposed as FormCount rather than
 	''' CountOfCOMPFEDID, so readers of this view use that name.
 	''' </summary>
 	Public Shared Function ModifyView1099rTotals() As String
@@ -370,7 +370,7 @@ Partial Public Class QueryBuilder
                         Printf(" & DecimalString & ", SUM(r99.LocalTaxWithheld2)) AS LocalTax2, 
                         Printf(" & DecimalString & ", SUM(r99.LocalDistribution1)) AS LocalDistrib1, 
                         Printf(" & DecimalString & ", SUM(r99.LocalDistribution2)) AS LocalDistrib2, 
-                        COUNT(FilerEntity.Phone) AS FormCount
+                        COUNT(*) AS FormCount
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -418,7 +418,7 @@ Partial Public Class QueryBuilder
                 SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, s99.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
                          FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, 
                         Printf(" & DecimalString & ", SUM(s99.AmtGrossProceeds)) AS Proceeds, Printf(" & DecimalString & ", SUM(s99.AmtRealEstateTax)) AS RealEstate, 
-                         COUNT(FilerEntity.Phone) AS FormCount
+                         COUNT(*) AS FormCount
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -463,7 +463,7 @@ Partial Public Class QueryBuilder
                          FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, 
                         Printf(" & DecimalString & ", SUM(sa99.AmtGrossDistribution)) AS GrossDistribution, 
                         Printf(" & DecimalString & ", SUM(sa99.AmtEarnings)) AS Earnings, Printf(" & DecimalString & ", SUM(sa99.AmtFairMaket)) AS FairMaket, 
-                        COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                        COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN

@@ -11,15 +11,14 @@ Partial Public Class QueryBuilder ' Partial allows code for the class to be spli
     Public Shared Function ModifyView3921Totals() As String
         ' DROP VIEW has no IF EXISTS, so the view must already exist. The string holds several
         ' statements and must run as one batch so the drop and the create share the transaction.
-        ' COUNT(FilerEntity.Phone) counts the joined form rows only where the filer's Phone is not
-        ' NULL. So three finished forms give 3, or 0 when Phone is NULL.
+        ' COUNT(*) counts the joined form rows, so three finished forms give 3.
         Return "BEGIN TRANSACTION;
 				DROP VIEW IrsForm3921Totals;
                 CREATE VIEW IrsForm3921Totals AS
                 SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, f21.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
                          FilerEntity.CompOfficeCode AS Location, FilerEntity.TaxId AS FEDERALID, 
                          Printf(" + DecimalString + ", SUM(f21.AmtExercisePrice)) AS ExercisePrice, Printf(" + DecimalString + ", SUM(f21.AmtFairMarket)) AS FairMaket, 
-                         SUM(f21.NumberOfShares) AS Shares, COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                         SUM(f21.NumberOfShares) AS Shares, COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -72,7 +71,7 @@ Partial Public Class QueryBuilder ' Partial allows code for the class to be spli
                         Printf(" + DecimalString + ", SUM(f22.AmtExercisePrice)) AS ExercisePrice, 
                         SUM(f22.NumberOfShares) AS Shares, 
                         Printf(" + DecimalString + ", SUM(f22.AmtDeterminedOption)) AS DeterminedOption, 
-                        COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                        COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -132,7 +131,7 @@ Partial Public Class QueryBuilder ' Partial allows code for the class to be spli
                         Printf(" + DecimalString + ", SUM(f5498.AmtSIMPLE)) AS AmtSIMPLE, Printf(" + DecimalString + ", SUM(f5498.AmtRothIRA)) AS RothIRA, 
                         Printf(" + DecimalString + ", SUM(f5498.AmtRMD)) AS AmtRMD, Printf(" + DecimalString + ", SUM(f5498.AmtPostponed)) AS Postponed, 
                         Printf(" + DecimalString + ", SUM(f5498.AmtRepayments)) AS Repayments, 
-                        Printf(" + DecimalString + ", SUM(f5498.AmtAssetFairMarket)) AS AssetFairMarket, COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                        Printf(" + DecimalString + ", SUM(f5498.AmtAssetFairMarket)) AS AssetFairMarket, COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -256,7 +255,7 @@ Partial Public Class QueryBuilder ' Partial allows code for the class to be spli
                         Printf(" + DecimalString + ", SUM(sa98.AmtContributionCurrentYear)) AS ContributionCurrentYear, 
                         Printf(" + DecimalString + ", SUM(sa98.AmtContributionNextYear)) AS ContributionNextYear, 
                         Printf(" + DecimalString + ", SUM(sa98.AmtRollover)) AS Rollover, Printf(" + DecimalString + ", SUM(sa98.AmtFairMarket)) AS FairMarket, 
-                        COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                        COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
@@ -308,7 +307,7 @@ Partial Public Class QueryBuilder ' Partial allows code for the class to be spli
                         Printf(" + DecimalString + ", SUM(w2g.StateTaxWithheld)) AS StateTaxWithheld, 
                         Printf(" + DecimalString + ", SUM(w2g.LocalWinnings)) AS LocalWinnings, 
                         Printf(" + DecimalString + ", SUM(w2g.LocalTaxWithheld)) AS LocalTaxWithheld, 
-                        COUNT(FilerEntity.Phone) AS CountOfCOMPFEDID
+                        COUNT(*) AS CountOfCOMPFEDID
                 FROM Filer INNER JOIN
                          Recipient ON Filer.Id = Recipient.FilerId INNER JOIN
                          BusinessEntity AS FilerEntity ON Filer.FilerEntityId = FilerEntity.Id LEFT OUTER JOIN
