@@ -7,8 +7,9 @@ Imports LanraNix.TaxSoftware.ViewModel
 Imports LanraNix.Utilities
 
 ''' <summary>
-''' The data of the Reports job on a copy of the shipped database with the update's 1099-MISC and
-''' payer views: three payers, two of them with 1099-MISC and W-2 forms saved, TINs stored encrypted.
+''' The data of the Reports job on a copy of the shipped database with the update's 1099-MISC,
+''' 1099-PATR totals and payer views: three payers with no phone, two of them with 1099-MISC and W-2
+''' forms saved (the second also 1099-PATR), TINs stored encrypted.
 ''' </summary>
 Public Class ReportsTests
 
@@ -20,7 +21,7 @@ Public Class ReportsTests
         ' TaxSoftwareConnection reads |DataDirectory|/Database/DataFile/TaxSoftware_2020.db.
         AppDomain.CurrentDomain.SetData("DataDirectory", folder)
         Dim connection = "data source=" & db
-        For Each script In {QueryBuilder.CreateViewFilers, QueryBuilder.CreateView1099Misc, QueryBuilder.ModifyView1099MiscTotals}
+        For Each script In {QueryBuilder.CreateViewFilers, QueryBuilder.CreateView1099Misc, QueryBuilder.ModifyView1099MiscTotals, QueryBuilder.ModifiedTable1099Patr, QueryBuilder.ModifyView1099PatrTotals}
             DbUtils.ExecuteSqLiteNonQuery(connection, script)
         Next
         Dim tins = {"11-1111111", "22-2222222", "33-3333333", "111-11-1111", "222-22-2222", "333-33-3333", "444-44-4444"}
@@ -31,6 +32,7 @@ Public Class ReportsTests
              INSERT INTO Filer (Id, FilerEntityId) VALUES (1, 1), (2, 2), (3, 3);
              INSERT INTO Recipient (Id, RecipientEntityId, FilerId) VALUES (1, 4, 1), (2, 5, 1), (3, 6, 2), (4, 7, 3);
              INSERT INTO IrsFormData1099Misc (RecipientId, AmtRent, IsFinished) VALUES (1, 100, 1), (2, 50, 1), (2, 999, 0), (3, 70, 1);
+             INSERT INTO IrsFormData1099Patr (RecipientId, AmtPatronage, IsFinished) VALUES (3, 40, 1), (3, 2, 1), (3, 9, 0);
              INSERT INTO IrsFormDataW2 (RecipientId, AmtWages, AmtFedIncomeTWH, AmtLocalIncome1, IsFinished) VALUES (1, 1000, 100, 0, 1), (2, 500, 20, 0, 1), (2, 9999, 99, 0, 0), (3, 700.5, 70.25, 7.26, 1);
              INSERT INTO ErrorExcel (FilerId, TaxId, FileType) VALUES (1, @T3, '1099-MISC'), (1, @T4, '1099-MISC'), (1, @T5, 'W-2'), (2, @T6, '1099-MISC');",
             tins.Select(Function(t, i) New SQLiteParameter("@T" & i, DataEncryption.Encrypt(t))).ToArray())
@@ -59,7 +61,8 @@ Public Class ReportsTests
                      Shown(Load("Payer/Recipient Report", "", "0"), "R_SSN", "FEDERALID", "P_NAME"))
         Dim totals = Load("Totals Report", "1099-MISC", "0")
         Assert.Equal("Table1", totals.TableName)
-        Assert.Equal({"11-1111111|150.00", "22-2222222|70.00"}, Shown(totals, "FEDERALID", "RENTS"))
+        Assert.Equal({"11-1111111|150.00|2", "22-2222222|70.00|1"}, Shown(totals, "FEDERALID", "RENTS", "CountOfCOMPFEDID"))
+        Assert.Equal({"22-2222222|2"}, Shown(Load("Totals Report", "1099-PATR", "0"), "FEDERALID", "CountOfCOMPFEDID"))
     End Sub
 
     <Fact>
