@@ -252,9 +252,9 @@ Partial Public Class QueryBuilder
 		' references by Id stay valid. The index is recreated afterwards because dropping the
 		' table drops its index. Every column named in the INSERT and SELECT must exist in the
 		' old table, or the script fails and the copy is not restored.
-		Return "BEGIN TRANSACTION;
+		Return "PRAGMA foreign_keys = 0;
+				BEGIN TRANSACTION;
 				DROP TABLE IF EXISTS sqlitestudio_temp_table;
-				PRAGMA foreign_keys = 0;
 				CREATE TABLE sqlitestudio_temp_table AS SELECT * FROM IrsFormData1099R;
 				DROP TABLE IrsFormData1099R;
 				CREATE TABLE IrsFormData1099R (
@@ -321,8 +321,8 @@ Partial Public Class QueryBuilder
                 FROM sqlitestudio_temp_table;
 				DROP TABLE sqlitestudio_temp_table;
 				CREATE INDEX IX_FK_IrsFormData1099RRecipient ON IrsFormData1099R (RecipientId);
-				PRAGMA foreign_keys = 1;
-				COMMIT;"
+				COMMIT;
+				PRAGMA foreign_keys = 1;"
 	End Function
 
 	''' <summary>

@@ -152,9 +152,9 @@ Partial Public Class QueryBuilder ' Partial allows code for the class to be spli
         ' names Id, so existing form Ids are kept and AUTOINCREMENT continues past the largest
         ' one. The old table must contain all fourteen listed columns, and any other column is
         ' lost. Foreign key enforcement is set off before the rebuild and back on after the copy.
-        Return "BEGIN TRANSACTION;
+        Return "PRAGMA foreign_keys = 0;
+				BEGIN TRANSACTION;
 				DROP TABLE IF EXISTS sqlitestudio_temp_table;
-				PRAGMA foreign_keys = 0;
                 CREATE TABLE sqlitestudio_temp_table AS SELECT * FROM IrsFormData5498Esa;
 
                 DROP TABLE IrsFormData5498Esa;
@@ -187,8 +187,8 @@ Partial Public Class QueryBuilder ' Partial allows code for the class to be spli
                                  FROM sqlitestudio_temp_table;
 
                     DROP TABLE sqlitestudio_temp_table;
-                    PRAGMA foreign_keys = 1;
-		            COMMIT;"
+		            COMMIT;
+                    PRAGMA foreign_keys = 1;"
     End Function
 
     ''' <summary>
