@@ -27,15 +27,20 @@ Partial Public Class QueryBuilder
             sw2ccodes.HasCodeCorrect from (select f.Id, f.TaxId, f.name1, f.name2, f.address1, f.address2, f.city, 
             f.CountryCode, f.state, f.zip, f.Type, f.Kind, f.Phone, f.contactname, f.CompContactEmail,	f.EmployerFaxNum, "
 
+        ' When filtering by state, a slot's state and local amounts count only if that slot matches.
+        Dim slot1 As String = "1 = 1"
+        Dim slot2 As String = "1 = 1"
         ' These literal state columns exist only when filtering by state. Unfiltered, sw2c carries
         ' no state columns and state values come only from the w3c columns.
         If statecodeCorrected.Length > 0 Then
             returnValue &= "'" & sqlStateCodeCorrected & "' as StateCodeCorrect, '" & sqlStateIdCorrected & "' as StateIdCorrect, "
             returnValue &= "'" & sqlStateCode & "' as StateCodeReported, '" & sqlStateId & "' as StateIdReported, "
+            slot1 = $"w2c.StateCode1Correct = '{sqlStateCodeCorrected}' and w2c.StateCode1Reported = '{sqlStateCode}'"
+            slot2 = $"w2c.StateCode2Correct = '{sqlStateCodeCorrected}' and w2c.StateCode2Reported = '{sqlStateCode}'"
         End If
         ' Each state and local total adds two separate SUMs. In SQLite, SUM over only NULLs is
         ' NULL, and NULL plus a number is NULL. Example: slot 1 sums to 500 and slot 2 is NULL on
-        ' every row, so the second SUM of each pair is wrapped in IFNULL to keep the total at 500.
+        ' every row, so each SUM of a pair is wrapped in IFNULL to keep the total at 500.
         returnValue &= $"SUM(w2c.WagesReported) as SumWagesReported, 
                 SUM(w2c.FederalTaxReported) as SumFedTaxTWHReported, 
                 SUM(w2c.SSWagesReported) as SumSSWagesReported, 
@@ -46,10 +51,10 @@ Partial Public Class QueryBuilder
                 SUM(w2c.AllocatedTipsReported) as SumAllocatedTipsReported, 
                 SUM(w2c.DependentCareReported) as SumDependentCareBenefitsReported, 
                 SUM(w2c.NonqualifiedPlansReported) as SumNonqualifiedPlansReported, 
-                SUM(w2c.AmtStateTax1Reported) + IFNULL(SUM(w2c.AmtStateTax2Reported), 0) as SumStateTaxReported, 
-                SUM(w2c.AmtStateWages1Reported) + IFNULL(SUM(w2c.AmtStateWages2Reported), 0) as SumStateWagesReported, 
-                SUM(w2c.AmtLocalWages1Reported) + IFNULL(SUM(w2c.AmtLocalWages2Reported), 0) as SumLocalWagesReported, 
-                SUM(w2c.AmtLocalTax1Reported) + IFNULL(SUM(w2c.AmtLocalTax2Reported), 0) as SumLocalTaxReported,  
+                IFNULL(SUM(case when {slot1} then w2c.AmtStateTax1Reported end), 0) + IFNULL(SUM(case when {slot2} then w2c.AmtStateTax2Reported end), 0) as SumStateTaxReported, 
+                IFNULL(SUM(case when {slot1} then w2c.AmtStateWages1Reported end), 0) + IFNULL(SUM(case when {slot2} then w2c.AmtStateWages2Reported end), 0) as SumStateWagesReported, 
+                IFNULL(SUM(case when {slot1} then w2c.AmtLocalWages1Reported end), 0) + IFNULL(SUM(case when {slot2} then w2c.AmtLocalWages2Reported end), 0) as SumLocalWagesReported, 
+                IFNULL(SUM(case when {slot1} then w2c.AmtLocalTax1Reported end), 0) + IFNULL(SUM(case when {slot2} then w2c.AmtLocalTax2Reported end), 0) as SumLocalTaxReported,  
                 SUM(w2c.WagesCorrect) as SumWagesCorrect, 
                 SUM(w2c.FederalTaxCorrect) as SumFedTaxTWHCorrect, 
                 SUM(w2c.SSWagesCorrect) as SumSSWagesCorrect, 
@@ -60,10 +65,10 @@ Partial Public Class QueryBuilder
                 SUM(w2c.AllocatedTipsCorrect) as SumAllocatedTipsCorrect, 
                 SUM(w2c.DependentCareCorrect) as SumDependentCareBenefitsCorrect, 
                 SUM(w2c.NonqualifiedPlansCorrect) as SumNonqualifiedPlansCorrect, 
-                SUM(w2c.AmtStateTax1Correct) + IFNULL(SUM(w2c.AmtStateTax2Correct), 0) as SumStateTaxCorrect, 
-                SUM(w2c.AmtStateWages1Correct) + IFNULL(SUM(w2c.AmtStateWages2Correct), 0) as SumStateWagesCorrect, 
-                SUM(w2c.AmtLocalWages1Correct) + IFNULL(SUM(w2c.AmtLocalWages2Correct), 0) as SumLocalWagesCorrect, 
-                SUM(w2c.AmtLocalTax1Correct) + IFNULL(SUM(w2c.AmtLocalTax2Correct), 0) as SumLocalTaxCorrect  
+                IFNULL(SUM(case when {slot1} then w2c.AmtStateTax1Correct end), 0) + IFNULL(SUM(case when {slot2} then w2c.AmtStateTax2Correct end), 0) as SumStateTaxCorrect, 
+                IFNULL(SUM(case when {slot1} then w2c.AmtStateWages1Correct end), 0) + IFNULL(SUM(case when {slot2} then w2c.AmtStateWages2Correct end), 0) as SumStateWagesCorrect, 
+                IFNULL(SUM(case when {slot1} then w2c.AmtLocalWages1Correct end), 0) + IFNULL(SUM(case when {slot2} then w2c.AmtLocalWages2Correct end), 0) as SumLocalWagesCorrect, 
+                IFNULL(SUM(case when {slot1} then w2c.AmtLocalTax1Correct end), 0) + IFNULL(SUM(case when {slot2} then w2c.AmtLocalTax2Correct end), 0) as SumLocalTaxCorrect  
                 
                 from vwFilers f inner join Recipient r on f.Id = r.FilerId 
                 inner join viewFormW2CPerRecipientPerFiler w2c on r.Id = w2c.PERSID 
