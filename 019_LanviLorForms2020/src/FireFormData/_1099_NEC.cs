@@ -113,7 +113,7 @@ namespace FireFormData.Forms2020
             _formErrors.Add(Validators.IsRequired(PAYERS_postal_code_, nameof(PAYERS_postal_code_)));
             _formErrors.Add(Validators.IsRequired(RECIPIENTS_TIN_, nameof(RECIPIENTS_TIN_)));
             _formErrors.Add(Validators.Recipient_Name(RECIPIENTS_name_1_, nameof(RECIPIENTS_name_1_)));
-            _formErrors.Add(Validators.IsRequired(RECIPIENTS_name_2_, nameof(RECIPIENTS_name_2_)));
+            _formErrors.Add(Validators.IsRequired(RECIPIENTS_name_1_, nameof(RECIPIENTS_name_1_)));
             _formErrors.Add(Validators.Recipient_Name(RECIPIENTS_name_2_, nameof(RECIPIENTS_name_2_)));
             _formErrors.Add(Validators.IsRequired(RECIPIENTS_street_address_1_, nameof(RECIPIENTS_street_address_1_)));
             _formErrors.Add(Validators.IsRequired(RECIPIENTS_city_, nameof(RECIPIENTS_city_)));

@@ -448,12 +448,10 @@ namespace FireFormData.Forms2020
             _formErrors.Add(IsRequired(RECIPIENTS_TIN_, nameof(RECIPIENTS_TIN_)));
 			_recipientFields.Add(nameof(RECIPIENTS_TIN_));
 
-            // Only the name rule runs for the first name line. IsRequired is applied to
-            // RECIPIENTS_name_2_ but not here.
+            _formErrors.Add(IsRequired(RECIPIENTS_name_1_, nameof(RECIPIENTS_name_1_)));
             _formErrors.Add(Recipient_Name(RECIPIENTS_name_1_, nameof(RECIPIENTS_name_1_)));
             _recipientFields.Add(nameof(RECIPIENTS_name_1_));
 
-            _formErrors.Add(IsRequired(RECIPIENTS_name_2_, nameof(RECIPIENTS_name_2_)));
             _formErrors.Add(Recipient_Name(RECIPIENTS_name_2_, nameof(RECIPIENTS_name_2_)));
             _recipientFields.Add(nameof(RECIPIENTS_name_2_));
 
