@@ -125,5 +125,54 @@ namespace Forms2020.Tests
             Assert.Contains("\"PAYERS_TIN_\":\"This field is required.\"", result.Message);
             Assert.Contains("\"isPayerValid\":\"false\"", result.Message);
         }
+
+        [Fact]
+        public void Validate_RequiresTheRecipientsTinAndFirstNameLine()
+        {
+            var misc = Misc("Ann", 1m);
+            misc.RECIPIENTS_name_2_ = null;
+            Assert.True(misc.Validate().IsValid, misc.Validate().Message);
+
+            var student = new _1098_T
+            {
+                FILERS_employer_ID_no_ = "12-3456789", FILERS_Name1_ = "State College", FILERS_state_ = "TX",
+                STUDENTS_TIN_ = "123-45-6789", STUDENTS_Name1_ = "Ann", STUDENTS_address_1_ = "2 Elm St",
+                STUDENTS_city_ = "Austin", STUDENTS_state_ = "TX", STUDENTS_country_ = "US", Payments_received_ = 5000m
+            };
+            Assert.True(student.Validate().IsValid, student.Validate().Message);
+            student.STUDENTS_Name1_ = null;
+            Assert.Contains("\"STUDENTS_Name1_\":\"This field is required.\"", student.Validate().Message);
+
+            var sale = new _1099_B { PAYERS_TIN_ = "12-3456789", PAYERS_name1_ = "Acme Corp", PAYERS_state_ = "DE", Proceeds_ = 100m };
+            var result = sale.Validate();
+            Assert.Contains("\"RECIPIENTS_TIN_\":\"This field is required.\"", result.Message);
+            Assert.Contains("\"RECIPIENTS_name1_\":\"This field is required.\"", result.Message);
+            Assert.Contains("\"isRecipientValid\":\"false\"", result.Message);
+        }
+
+        [Fact]
+        public void Validate_AmountRulesFollowTheirMessages()
+        {
+            var interest = new _1099_INT
+            {
+                PAYERS_TIN_ = "12-3456789", PAYERS_name_1_ = "Acme Corp", PAYERS_state_ = "DE",
+                RECIPIENTS_TIN_ = "123-45-6789", RECIPIENTS_first_name_ = "Ann", Interest_income_ = 100m, Foreign_tax_paid_ = 0m
+            };
+            Assert.True(interest.Validate().IsValid, interest.Validate().Message);
+
+            var wages = new W_2
+            {
+                Employer_ID_number_ = "12-3456789", Employers_Name_ = "Acme Corp", Employers_address_1_ = "1 Main St",
+                Employers_city_ = "Dover", Employers_state_ = "DE", Employers_ZIP_code_ = "19901", Employers_country_code_ = "US",
+                Employee_social_number_ = "123-45-6789", Employees_first_name_ = "Ann", Employees_last_name_ = "Lee",
+                Kind_of_Payer_ = "R", Wages_tips_other_ = 1000m, Medicare_tax_withheld_ = 0m
+            };
+            Assert.True(wages.Validate().IsValid, wages.Validate().Message);
+
+            wages.Social_security_wages_ = 50000m;
+            wages.Social_security_tips_ = 0m;
+            wages.Medicare_wages_tips_ = 0m;
+            Assert.Contains("Box 5 must be greater than or equal to the sum of Box 3 and Box 7", wages.Validate().Message);
+        }
     }
 }
