@@ -159,10 +159,10 @@ Partial Public Class IrsForm1099Ruc
     End Sub
 
     ''' <summary>
-    ''' Only letters pass. They are uppercased on Leave by StateBox_Leave, not while typing.
+    ''' Only letters and backspace pass. Letters are uppercased on Leave by StateBox_Leave, not while typing.
     ''' </summary>
     Private Sub IrsForm1099RUC_KeyPressletter(ByVal sender As Object, ByVal e As Windows.Forms.KeyPressEventArgs) Handles txtState1.KeyPress, txtState2.KeyPress
-        If Not Char.IsLetter(e.KeyChar) Then
+        If Not Char.IsLetter(e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
