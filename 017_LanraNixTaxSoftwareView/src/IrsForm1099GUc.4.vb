@@ -261,8 +261,6 @@ Partial Public Class IrsForm1099GUc
         ' This runs before FillPayerData, which reads BaseIrsFormVm.DtFiler row 0.
         Vm.RetrievePayerData(filer)
         FillPayerData()
-        ' This runs after FillPayerData, so txtTaxpayerNo, which FillPayerData has just set, ends
-        ' up empty along with the other recipient boxes.
         ResetOnlyRecipientData()
         ResetTaxData()
         _payerId = filer
@@ -283,7 +281,7 @@ Partial Public Class IrsForm1099GUc
             Vm.CurrRecipientVm.ParentFilerVm.TaxId = CStr(DataEncryption.Decrypt(BaseIrsFormVm.DtFiler.Rows(0)("TaxId").ToString()))
             Vm.CurrRecipientVm.ParentFilerVm.EntityName1 = BaseIrsFormVm.DtFiler.Rows(0)("EntityName1").ToString()
             Vm.CurrRecipientVm.ParentFilerVm.EntityName2 = BaseIrsFormVm.DtFiler.Rows(0)("EntityName2").ToString()
-            txtTaxpayerNo.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
+            txtFederalNum.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
             ' When EntityName2 is empty, the shown name ends with a trailing space.
             txtFilerName.Text = Vm.CurrRecipientVm.ParentFilerVm.EntityName1 + " " + Vm.CurrRecipientVm.ParentFilerVm.EntityName2
             If Vm.CurrRecipientVm.ParentFilerVm.EntityAddress Is Nothing Then
