@@ -122,6 +122,38 @@ Public Class DialogTests
         Assert.Null(state)
     End Sub
 
+    ''' <summary>
+    ''' Delete with a state chosen that has no State ID, after one was saved for another state,
+    ''' deletes nothing and says so (J2).
+    ''' </summary>
+    <Fact>
+    Public Sub DeletingAStateWithNoStateIdKeepsTheOtherStatesId()
+        Dim payer = SavedPayer(New MdiHostVm)
+        Dim dialog As New StateId(payer.Id)
+        dialog.Show()
+        Dim stateId = dialog.Controls.Find("txtStateId", True).First()
+        dialog.cboState.SelectedValue = "TX"
+        stateId.Text = "TX-1"
+        CType(dialog.Controls.Find("BtSave", True).First(), Button).PerformClick()
+        dialog.cboState.SelectedValue = "CA"
+        stateId.Text = "CA-1"
+        Dim answered As New List(Of String)
+        Using answer As New Timer With {.Interval = 300, .Enabled = True}
+            AddHandler answer.Tick,
+                Sub()
+                    Dim top = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                    If top Is Nothing Then Return
+                    answered.Add(top.Text)
+                    top.BeginInvoke(New MethodInvoker(AddressOf top.Close))
+                End Sub
+            CType(dialog.Controls.Find("btDelete", True).First(), Button).PerformClick()
+        End Using
+        dialog.Dispose()
+
+        Assert.Equal({"TX"}, New StateCodeVm With {.Filerld = payer.Id}.GetStateTaxData().Rows.Cast(Of DataRow)().Select(Function(r) r("StateCode").ToString()))
+        Assert.Equal({"State ID"}, answered)
+    End Sub
+
     <Fact>
     Public Sub MainMenuDialogsAreDisposedOnceClosed()
         Dim view As Assembly = GetType(MenuBuilder).Assembly
