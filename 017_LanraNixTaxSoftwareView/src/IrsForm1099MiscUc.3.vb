@@ -206,9 +206,7 @@ Partial Class IrsForm1099MiscUc
             Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince = ViewModel.BaseIrsFormVm.DtFiler.Rows(0)("AddressStateOrProvince").ToString()
             Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode = ViewModel.BaseIrsFormVm.DtFiler.Rows(0)("AddressPostalCode").ToString()
             Dim addCityStateZip As String
-            ' This comparison is case-sensitive, unlike FillData, so only "US" exactly gets the
-            ' domestic format "Austin, TX 78701".
-            If Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode <> "US" Then
+            If UCase(Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) <> "US" Then
                 addCityStateZip = ", " & Vm.GetCountry(Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) & ", "
             Else
                 addCityStateZip = ""
