@@ -348,10 +348,14 @@ Partial Public Class IrsForm1099MiscUc
         ' without a check.
         Dim dl As DataList = TryCast(Me.ParentForm, DataList)
         ' The current row index is saved here because CollectingRecipients rebuilds the grids
-        ' and the row is reselected by index afterwards. The ready grid must have a current
-        ' cell; the not-ready grid falls back to row 0.
+        ' and the row is reselected by index afterwards. Either grid falls back to row 0 when it
+        ' has no current cell.
         If Not String.IsNullOrEmpty(Vm.TransId) Then
-            _readyFillNum = dl.DgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            If dl.DgvRecipFormsReadyForFiling.CurrentCell Is Nothing Then
+                _readyFillNum = 0
+            Else
+                _readyFillNum = dl.DgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            End If
         Else
             If dl.DgvRecipFormsNotReadyForFiling.CurrentCell Is Nothing Then
                 _fillNum = 0

@@ -292,7 +292,11 @@ Partial Public Class IrsForm1099NecUc
         ' in the ready grid; otherwise the not-ready grid is used. The row index is kept because
         ' the grid is rebuilt further down.
         If Not String.IsNullOrEmpty(Vm.TransId) Then
-            _readyFillNum = localvm.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex()
+            If localvm.dgvRecipFormsReadyForFiling.CurrentCell Is Nothing Then
+                _readyFillNum = 0
+            Else
+                _readyFillNum = localvm.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex()
+            End If
         ElseIf localvm.dgvRecipFormsNotReadyForFiling.CurrentCell Is Nothing Then
             _fillNum = 0
         Else

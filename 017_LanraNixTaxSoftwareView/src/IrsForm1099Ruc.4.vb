@@ -193,8 +193,11 @@ Partial Public Class IrsForm1099Ruc
                 _fillNum = mainList.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex
             End If
         Else
-            ' The ready grid must have a current cell here, or RowIndex is read from Nothing.
-            _readyFillNum = mainList.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            If mainList.dgvRecipFormsReadyForFiling.CurrentCell Is Nothing Then
+                _readyFillNum = 0
+            Else
+                _readyFillNum = mainList.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            End If
         End If
 
 

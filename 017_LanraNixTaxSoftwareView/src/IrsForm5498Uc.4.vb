@@ -151,8 +151,8 @@ Partial Public Class IrsForm5498Uc
     Private Sub Recipient_Click(sender As Object, e As EventArgs) Handles txtRecipientNameSuffix.Click, txtRecipientNameFirst.Click, txtRecipientNameLast.Click, txtRecipientNameMiddleInitial.Click, txtRecipientAddressLine1.Click, txtRecipientAddressLine2.Click, txtRecipientAddressCityStateZip.Click, txtFederalNum.Click, txtCompanyName.Click
         Dim datalistFormObj As DataList = TryCast(Me.ParentForm, DataList)
         ' A form with no TransId is in the not-ready grid, otherwise in the ready grid. The row is
-        ' remembered so it can be reselected after the dialog. The parent form must be a DataList,
-        ' and a ready form needs a current cell in the ready grid.
+        ' remembered so it can be reselected after the dialog (row 0 when the grid has no current
+        ' cell). The parent form must be a DataList.
         If String.IsNullOrEmpty(Vm.TransId) Then
             If datalistFormObj.dgvRecipFormsNotReadyForFiling.CurrentCell Is Nothing Then
                 _fillNum = 0
@@ -160,7 +160,11 @@ Partial Public Class IrsForm5498Uc
                 _fillNum = datalistFormObj.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex
             End If
         Else
-            _readyFillNum = datalistFormObj.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            If datalistFormObj.dgvRecipFormsReadyForFiling.CurrentCell Is Nothing Then
+                _readyFillNum = 0
+            Else
+                _readyFillNum = datalistFormObj.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex
+            End If
         End If
 
         ' No last name and no city/state/zip is taken as no recipient yet, so the dialog opens to
