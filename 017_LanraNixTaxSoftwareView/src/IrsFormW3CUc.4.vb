@@ -46,19 +46,19 @@ Partial Public Class IrsFormW3CUc
         AddHandler Me.txtOfficeOnly.TextChanged, AddressOf TextBox_TextChanged
         AddHandler Me.txtThirdPartyTaxReported.TextChanged, AddressOf TextBox_TextChanged
 
-        'added for adding mouse up event handlers
-        AddHandler Me.cbIs941.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIsMilitary.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIs943.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIs944.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIsCT1.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIsHshld.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIsMedicare.MouseUp, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIsNoneApply.MouseUp, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler Me.cbIs501c.MouseUp, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler Me.cbIsStateLocalNon501c.MouseUp, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler Me.cbIsStateLocal501c.MouseUp, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler Me.cbIsFederal.MouseUp, AddressOf cbKindOfEmployers_MouseUp
+        ' Click, unlike MouseUp, is raised for a toggle by the space bar too.
+        AddHandler Me.cbIs941.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler Me.cbIsMilitary.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler Me.cbIs943.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler Me.cbIs944.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler Me.cbIsCT1.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler Me.cbIsHshld.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler Me.cbIsMedicare.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler Me.cbIsNoneApply.Click, AddressOf cbKindOfEmployers_MouseUp
+        AddHandler Me.cbIs501c.Click, AddressOf cbKindOfEmployers_MouseUp
+        AddHandler Me.cbIsStateLocalNon501c.Click, AddressOf cbKindOfEmployers_MouseUp
+        AddHandler Me.cbIsStateLocal501c.Click, AddressOf cbKindOfEmployers_MouseUp
+        AddHandler Me.cbIsFederal.Click, AddressOf cbKindOfEmployers_MouseUp
 
         'Added as this clicking of check resets the state & local cbs as well
         AddHandler Me.cbIsYes.CheckedChanged, AddressOf CheckYesNo_Checked
