@@ -156,11 +156,11 @@ Partial Public Class IrsForm1099NecUc
 			If UCase(Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) <> "US" Then
 				world = ", " & Vm.GetCountry(Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) & ", "
 			Else
-				world = ""
+				world = " "
 			End If
 			' Worked example: a US address gives "City, ST 12345", and a foreign one gives "City,
-			' ST , <country>, 12345".
-			txtFilerAddressCityStateZip.Text = Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.City & ", " & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince & " " & world & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode
+			' ST, <country>, 12345", as in FillData.
+			txtFilerAddressCityStateZip.Text = Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.City & ", " & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince & world & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode
 			If Vm.CurrRecipientVm.ParentFilerVm.Phone Is Nothing Then Vm.CurrRecipientVm.ParentFilerVm.Phone = New PhoneNumberVm
 			Vm.CurrRecipientVm.ParentFilerVm.Phone.Number = BaseIrsFormVm.DtFiler.Rows(0)("Phone").ToString	'payer ph num
 			txtFilerPhone.Text = BaseIrsFormVm.DtFiler.Rows(0)("Phone").ToString
