@@ -56,4 +56,47 @@ Public Class TaxPrintHelpTests
         Assert.Null(failure)
         Assert.True(finished)
     End Sub
+
+    ''' <summary>
+    ''' Opened for a payer and form as the data list's Print opens it, then set back to the blank
+    ''' first entry and another form chosen: no payer is chosen any more, so the search box stays off.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintTaxFormsOpenedForAPayer_ChoosingTheBlankEntry_LeavesNoPayer()
+        Dim failure As Exception = Nothing
+        Dim searchEnabled As Boolean = True
+        Dim screens As New Thread(
+            Sub()
+                Try
+                    Dim view As Assembly = GetType(MenuBuilder).Assembly
+                    Dim forms As Object = view.GetType("LanraNix.TaxSoftware.View.My.MyProject").
+                        GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+                    Dim host As Form = CType(forms.GetType().GetProperty("MdiHost").GetValue(forms), Form)
+                    host.GetType().GetEvent("Load").RemoveEventHandler(host, [Delegate].CreateDelegate(GetType(EventHandler), host, "frmMain_Load"))
+                    Dim settings As New MdiHostVm()
+                    settings.GetApplicationSettings()
+                    Dim payer As New FilerVm(settings, 0) With {.EntityName1 = "Print Payer", .TaxId = "98-7654321"}
+                    payer.EntityAddress = New AddressInfo With {.AddressLine1 = "1 Main St", .City = "Austin", .StateOrProvince = "TX", .PostalCode = "78701", .CountryCode = "US"}
+                    Assert.Empty(payer.Update())
+                    settings.GetFilers()
+                    host.Show()
+                    Dim printing = CType(Activator.CreateInstance(view.GetType("LanraNix.TaxSoftware.View.TaxPrint"), New Object() {settings, payer, "1098"}), Form)
+                    printing.Show()
+                    Dim search = printing.Controls.Find("txtSearch", True)(0)
+                    Assert.True(search.Enabled)
+                    CType(printing.Controls.Find("cboPayer", True)(0), ComboBox).SelectedIndex = 0
+                    CType(printing.Controls.Find("opt99MISC", True)(0), RadioButton).Checked = True
+                    searchEnabled = search.Enabled
+                    printing.Dispose()
+                    host.Hide()
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            End Sub) With {.IsBackground = True}
+        screens.SetApartmentState(ApartmentState.STA)
+        screens.Start()
+        Assert.True(screens.Join(TimeSpan.FromSeconds(30)))
+        Assert.Null(failure)
+        Assert.False(searchEnabled)
+    End Sub
 End Class
