@@ -225,13 +225,13 @@ Namespace DataSetReportsTableAdapters
                 "erEntity.TaxId AS FEDERALID, FilerEntity.AddressStreetLine1 AS P_ADDRLN1, Filer"& _ 
                 "Entity.AddressStreetLine2 AS P_ADDRLN2, FilerEntity.AddressCity AS FilerCity, F"& _ 
                 "ilerEntity.AddressStateOrProvince AS FilerState, FilerEntity.AddressCountryCode"& _ 
-                " + ',  ' + FilerEntity.AddressPostalCode AS FilerZip, FilerEntity.Phone, Recipien"& _ 
+                " || ',  ' || FilerEntity.AddressPostalCode AS FilerZip, FilerEntity.Phone, Recipien"& _ 
                 "tEntity.TaxId AS R_SSN, RecipientEntity.PersNameFirst AS R_FNAME, RecipientEnti"& _ 
                 "ty.PersNameLast AS R_LNAME, RecipientEntity.PersNameMiddle AS R_MNAME, Recipien"& _ 
                 "tEntity.PersNameSuffix AS R_SUFFIX, Recipient.Id AS PERSID, RecipientEntity.Add"& _ 
                 "ressStreetLine1 AS RecAddress1, RecipientEntity.AddressStreetLine2 AS RecAddres"& _ 
                 "s2, RecipientEntity.AddressCity AS RecCity, RecipientEntity.AddressStateOrProvi"& _ 
-                "nce AS RecState, RecipientEntity.AddressCountryCode + ',  ' + RecipientEntity.Ad"& _ 
+                "nce AS RecState, RecipientEntity.AddressCountryCode || ',  ' || RecipientEntity.Ad"& _ 
                 "dressPostalCode AS RecZip, W2.IsFinished AS FINISHED, W2.ClientId AS ID_CLIENT, "& _ 
                 "W2.ControlNo AS ACCT_NO, W2.AmtWages AS Wages, W2.AmtFedIncomeTWH AS FEDTX_WH, "& _ 
                 "W2.AmtSSWages AS SS_WAGES, W2.AmtSSTWH AS SSTX_WH, W2.AmtMedicareWagesTips AS ME"& _ 
