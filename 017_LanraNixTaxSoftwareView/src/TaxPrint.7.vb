@@ -583,11 +583,12 @@ Partial Friend Class TaxPrint
                         Dim isCorrectedNum As Integer = 0
                         ' isCorrectedNum is 1 for a correction and 0 otherwise, and it is passed
                         ' to every Prepare1096ByMethod call below.
-                        If chkCorrected.CheckState = CheckState.Checked Then
+                        If chkCorrected.CheckState = CheckState.Checked AndAlso lstSSN.Items.Count = 0 Then
+                            MsgBox("Please select payee(s) to print their 1096 correction.", vbOKOnly + vbInformation, "Print Tax Form")
+                            Exit Sub
+                        ElseIf chkCorrected.CheckState = CheckState.Checked Then
                             isCorrectedNum = 1
                             MsgBox("You are about to print 1096 tax form correction.", vbOKOnly + vbInformation, "Print Tax Form")
-                        ElseIf chkCorrected.CheckState = CheckState.Checked AndAlso lstSSN.Items.Count = 0 Then
-                            MsgBox("Please select payee(s) to print their 1096 correction.", vbOKOnly + vbInformation, "Print Tax Form")
                         End If
                         ' The list is cleared before a payer-wide 1096 so it no longer holds
                         ' recipient entries.
