@@ -72,6 +72,7 @@ Public Class EfileReport
             End If
             .Copy = String.Empty        ' set empty to hide rptCopies control
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 

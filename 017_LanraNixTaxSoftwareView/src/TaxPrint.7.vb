@@ -35,6 +35,7 @@ Partial Friend Class TaxPrint
                 Dim dlg As New EfileEncourage
                 dlg.Left = Me.Width + 1
                 DR1 = dlg.ShowDialog()
+                dlg.Dispose()
             End If
 
 
