@@ -15,7 +15,7 @@ namespace ImportExport.Efile {
             // Record types are sorted by the DisplayOrder value of an attribute found by its type
             // name, so any attribute class with that name works. Types without it sort as 0, and
             // OrderBy keeps input order among ties.
-            foreach (var i in interfaces.Select(q => new { Interface = q, DisplayOrderAttrbibute = q.GetCustomAttributes().FirstOrDefault(a => a.GetType().Name.Equals("DisplayOrderAttribute")) }).OrderBy(o => o.DisplayOrderAttrbibute == null ? 0 : (int)o.DisplayOrderAttrbibute.GetType().GetProperty("DisplayOrder").GetValue(o.DisplayOrderAttrbibute)).Select(q => q.Interface).ToList()) {
+            foreach (var i in interfaces.Select(q => new { Interface = q, DisplayOrderAttribute = q.GetCustomAttributes().FirstOrDefault(a => a.GetType().Name.Equals("DisplayOrderAttribute")) }).OrderBy(o => o.DisplayOrderAttribute == null ? 0 : (int)o.DisplayOrderAttribute.GetType().GetProperty("DisplayOrder").GetValue(o.DisplayOrderAttribute)).Select(q => q.Interface).ToList()) {
                 var tab = TypeToTabData.Extract(i);
                 // Exclusion matches field names exactly and case-sensitively. A null list excludes
                 // nothing.

@@ -130,7 +130,7 @@ namespace ImportExport.Efile
                     // Attributes are read from the interface type's properties, so MaxLength,
                     // ForceUppercase and DefaultValue must be declared on the interface, and every
                     // concrete property with a header must exist there.
-                    Dictionary<string, PropertyInfo> GetMaxLength = type.GetProperties().ToDictionary((PropertyInfo q) => { return q.Name;}, (PropertyInfo q) => { return q; });
+                    Dictionary<string, PropertyInfo> interfaceProperties = type.GetProperties().ToDictionary((PropertyInfo q) => { return q.Name;}, (PropertyInfo q) => { return q; });
 
                     int Counter = 0;
                     foreach (Row dataRow in dataRows)
@@ -146,30 +146,30 @@ namespace ImportExport.Efile
                             {
                                 if (headerDictionary.ContainsKey(info.Name))
                                 {
-                                    Cell columnVal1 = headerDictionary[info.Name];
-                                    string rowChar = GetColumnFromReference(columnVal1.CellReference);
+                                    Cell headerCell = headerDictionary[info.Name];
+                                    string columnLetters = GetColumnFromReference(headerCell.CellReference);
                                     // Cells are matched by reference built from the header's
                                     // column letters and the data row's own number.
-                                    Cell dataCell = dataRow.Elements<Cell>().Where(q => q.CellReference.Equals(string.Concat(rowChar, rowIndex))).FirstOrDefault();
+                                    Cell dataCell = dataRow.Elements<Cell>().Where(q => q.CellReference.Equals(string.Concat(columnLetters, rowIndex))).FirstOrDefault();
 
-                                    PropertyInfo prop = GetMaxLength[info.Name];
+                                    PropertyInfo prop = interfaceProperties[info.Name];
                                     int MaxLength = 0;
                                     string DefaultValue = "";
 
                                     // Attributes are matched by type name only, so any attribute
                                     // with these names is honoured regardless of namespace.
-                                    CustomAttributeData attr = prop.CustomAttributes.FirstOrDefault((CustomAttributeData q) => q.AttributeType.Name.Equals("MaxLengthAttribute"));
-                                    if (attr != null)
+                                    CustomAttributeData maxLengthAttr = prop.CustomAttributes.FirstOrDefault((CustomAttributeData q) => q.AttributeType.Name.Equals("MaxLengthAttribute"));
+                                    if (maxLengthAttr != null)
                                     {
-                                        MaxLength = (int)attr.ConstructorArguments[0].Value;
+                                        MaxLength = (int)maxLengthAttr.ConstructorArguments[0].Value;
                                     }
 
                                     bool ForceUppercase = (prop.CustomAttributes.FirstOrDefault((CustomAttributeData q) => q.AttributeType.Name.Equals("ForceUppercaseAttribute")) != null);
 
-                                    CustomAttributeData attr2 = prop.CustomAttributes.FirstOrDefault((CustomAttributeData q) => q.AttributeType.Name.Equals("DefaultValueAttribute"));
-                                    if (attr2 != null)
+                                    CustomAttributeData defaultValueAttr = prop.CustomAttributes.FirstOrDefault((CustomAttributeData q) => q.AttributeType.Name.Equals("DefaultValueAttribute"));
+                                    if (defaultValueAttr != null)
                                     {
-                                        DefaultValue = (string)attr2.ConstructorArguments[0].Value;
+                                        DefaultValue = (string)defaultValueAttr.ConstructorArguments[0].Value;
                                     }
 
                                     
@@ -191,9 +191,9 @@ namespace ImportExport.Efile
 
                                 if (columnsToExamine.Count > 0)
                                 {
-                                    List<string> columnVal2 = columnsToExamine.Select((Cell q) => { return string.Concat(GetColumnFromReference(q.CellReference), rowIndex); }).ToList();
+                                    List<string> optionCellReferences = columnsToExamine.Select((Cell q) => { return string.Concat(GetColumnFromReference(q.CellReference), rowIndex); }).ToList();
 
-                                    List<Cell> optionsToConsider = dataRow.Elements<Cell>().Where(q => columnVal2.Contains(q.CellReference)).Where(q => GetCellValue(q, shareStringPart).Equals("TRUE")).ToList();
+                                    List<Cell> optionsToConsider = dataRow.Elements<Cell>().Where(q => optionCellReferences.Contains(q.CellReference)).Where(q => GetCellValue(q, shareStringPart).Equals("TRUE")).ToList();
                                     // Exactly one TRUE option selects the value; none or several
                                     // TRUE options leave the enum at its zero value.
                                     if (optionsToConsider.Count == 1)
