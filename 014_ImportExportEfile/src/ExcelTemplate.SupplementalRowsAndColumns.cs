@@ -24,16 +24,16 @@ namespace ImportExport.Efile {
                     var cell = new Cell() {
                         DataType = CellValues.String,
                         CellValue = new CellValue(val),
-                        CellReference = new StringValue(GetExcelColumnName(colIndex).ToString() + row.RowIndex)
+                        CellReference = new StringValue(GetExcelColumnName(colIndex) + row.RowIndex)
                         , StyleIndex = SuppDataRowStyleId
                     };
 
                     row.AppendChild(cell);
-                    colIndex = (uint)(colIndex + 1);
+                    colIndex = colIndex + 1;
                 }
 
                 // add in any missing cells - custom to each schedule/row and the lengths of the columns/values
-                if(rowIndex == (uint) 1) {
+                if(rowIndex == 1) {
                     colIndex++; // get the first "blank" column
                     row.AppendChild(AddSuppNotesCell(colIndex, rowIndex)); // empty cell
                     colIndex++;
@@ -55,7 +55,7 @@ namespace ImportExport.Efile {
                 // one blank column between the data and the notes. For example, with 3 values in
                 // columns A–C, colIndex is 4 after the loop, and the notes start at E. Rows with
                 // different value counts will misalign the block.
-                if(rowIndex == (uint) 2) {
+                if(rowIndex == 2) {
                     colIndex++; // get the first "blank" column
                     // Only row 2 carries the notes text. The other seven cells in this row, and
                     // all cells in rows 3–11, are value-less cells that hold only a style.
@@ -83,7 +83,7 @@ namespace ImportExport.Efile {
                 }
                 // Rows 3 through 10 are the middle of the block. Each uses 34 on the left edge, 35
                 // across the inside, and 36 on the right edge.
-                if(rowIndex > (uint) 2 && rowIndex < (uint) 11) { 
+                if(rowIndex > 2 && rowIndex < 11) { 
                     colIndex++; // get the first "blank" column
                     row.AppendChild(AddSuppNotesCell(colIndex, rowIndex, 34));
                     colIndex++;
@@ -102,7 +102,7 @@ namespace ImportExport.Efile {
                     row.AppendChild(AddSuppNotesCell(colIndex, rowIndex, 36));
                 }
                 // Row 11 closes the block. Data rows past 11 get no notes cells.
-                if(rowIndex == (uint) 11) {
+                if(rowIndex == 11) {
                     colIndex++; // get the first "blank" column
                     row.AppendChild(AddSuppNotesCell(colIndex, rowIndex, 37));
                     colIndex++;

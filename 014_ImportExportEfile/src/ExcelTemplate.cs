@@ -60,12 +60,11 @@ namespace ImportExport.Efile {
                 foreach (var col in tab.Columns) {
                     if (!col.ReadOnly) {
                         if (!col.IsEnum) {
-                            columns.Append(AddColumn(col, (uint)columnIndex));
+                            columns.Append(AddColumn(col, columnIndex));
                             ++columnIndex;
                         } else {
-                            var columnWidth = GetColumnWidth(col);
                             foreach (var value in col.EnumerationValues.Where(q => !q.Equals("NoSelection"))) {
-                                columns.Append(AddColumn(col, (uint)columnIndex));
+                                columns.Append(AddColumn(col, columnIndex));
                                 ++columnIndex;
                             }
                         }
@@ -80,7 +79,7 @@ namespace ImportExport.Efile {
 
                 // SheetId stays 1-based and unique because sheetIndex carries on into the
                 // supplemental loop. Sheet names must also be unique within the workbook.
-                Sheet sheet = new Sheet() { Id = sd.WorkbookPart.GetIdOfPart(worksheetPart), SheetId = (uint)sheetIndex, Name = tab.DisplayName };
+                Sheet sheet = new Sheet() { Id = sd.WorkbookPart.GetIdOfPart(worksheetPart), SheetId = sheetIndex, Name = tab.DisplayName };
                 sheets.Append(sheet);
                 sheetIndex++;
 
@@ -131,7 +130,7 @@ namespace ImportExport.Efile {
                     // mergeCells must follow sheetData in the worksheet.
                     worksheet.Append(mergeCells);
 
-                    Sheet sheet = new Sheet() { Id = sd.WorkbookPart.GetIdOfPart(worksheetPart), SheetId = (uint)sheetIndex, Name = stab.TabName };
+                    Sheet sheet = new Sheet() { Id = sd.WorkbookPart.GetIdOfPart(worksheetPart), SheetId = sheetIndex, Name = stab.TabName };
                     sheets.Append(sheet);
                     sheetIndex++;
 

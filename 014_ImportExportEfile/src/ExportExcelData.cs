@@ -282,7 +282,7 @@ namespace ImportExport.Efile
                 columnName = Convert.ToChar(65 + modulo).ToString() + columnName;
                 // Subtracting the remainder keeps 26 from carrying: (26 - 25) / 26 = 0, so 26 ends
                 // at "Z".
-                dividend = (uint)((dividend - modulo) / 26);
+                dividend = (dividend - modulo) / 26;
             }
 
             return columnName;

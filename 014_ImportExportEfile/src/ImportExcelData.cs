@@ -210,7 +210,7 @@ namespace ImportExport.Efile
                                     }
                                     else
                                     {
-                                        info.SetValue(item, (int)0);
+                                        info.SetValue(item, 0);
                                     }
                                 }
 
