@@ -63,7 +63,7 @@ namespace ImportExport.Efile {
                         DataType = CellValues.String,
                         CellValue = new CellValue(tab.Notes),
                         CellReference = new StringValue(GetExcelColumnName(colIndex) + rowIndex),
-                        StyleIndex = 31
+                        StyleIndex = SuppNotesStyleId
                     });
 
                     colIndex++;
