@@ -201,11 +201,11 @@ namespace ImportExport.Efile
                                         // Looks up the header cell in the same column on row 1 to
                                         // recover the enum member name from its "Property.Member"
                                         // header text.
-                                        string firstCell = string.Concat(GetColumnFromReference(optionsToConsider[0].CellReference), ImportConstants.ColumnNameRow);
+                                        string headerReference = string.Concat(GetColumnFromReference(optionsToConsider[0].CellReference), ImportConstants.ColumnNameRow);
                                         // The header name is split on '.' and the part after the
                                         // first dot is parsed as the enum member name, so
                                         // "Status.Active" yields Active.
-                                        string selectionValue = headerRowCells.Where((Cell q) => { return q.CellReference.Equals(firstCell); }).Select((Cell q) => { return GetCellValue(q, shareStringPart); }).FirstOrDefault().Split('.')[1];
+                                        string selectionValue = headerRowCells.Where((Cell q) => { return q.CellReference.Equals(headerReference); }).Select((Cell q) => { return GetCellValue(q, shareStringPart); }).FirstOrDefault().Split('.')[1];
                                         info.SetValue(item, Enum.Parse(info.PropertyType, selectionValue));
                                     }
                                     else
