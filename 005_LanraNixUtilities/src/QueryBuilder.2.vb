@@ -20,10 +20,9 @@ Partial Public Class QueryBuilder
     ''' longer matches the old name.
     ''' </summary>
     Public Shared Function UpdateCountryList() As String
-Dim queryString As String = $"UPDATE lkupCountry SET IsDelete = '' WHERE IsDelete is null;
+Return $"UPDATE lkupCountry SET IsDelete = '' WHERE IsDelete is null;
                 Delete From lkupCountry where IsDelete = '1';
                 UPDATE lkupCountry SET Name = 'CHRISTMAS ISLAND' WHERE Name = 'CHRISTMAS ISLAND (INDIAN OCEAN)';"
-Return queryString
 End Function
 
 #End Region
@@ -34,12 +33,10 @@ End Function
     ''' table exists), which lets it serve as a schema check.
     ''' </summary>
     Public Shared Function CheckStateIdStatus() As String
-        Dim queryString As String
-        queryString = "Select Status from StateCode;"
-        Return queryString
+        Return "Select Status from StateCode;"
     End Function
     Public Shared Function CreateNewStateIdTable() As String
-        Dim queryString As String = $"PRAGMA foreign_keys = 0;
+        Return $"PRAGMA foreign_keys = 0;
 				DROP TABLE IF EXISTS StateCode;
 				CREATE TABLE StateCode (
 					Id        INTEGER    PRIMARY KEY AUTOINCREMENT NOT NULL,
@@ -49,7 +46,6 @@ End Function
 					Status   NCHAR (10) COLLATE NOCASE);
 				DROP TABLE IF EXISTS sqlitestudio_temp_table;
 				PRAGMA foreign_keys = 1;"
-        Return queryString
     End Function
     ''' <summary>
     ''' Each pair of statements fills one state ID slot per form table. A StateCode row matches
@@ -63,7 +59,7 @@ End Function
     ''' StateName.
     ''' </summary>
     Public Shared Function UpdateTaxTableWithStateId() As String
-        Dim queryString As String = "UPDATE IrsFormData1099b SET StateIdNo1 = (SELECT StateCode.StateId FROM StateCode WHERE StateCode.FilerId = IrsFormData1099b.RecipientIrsFormDataId 
+        Return "UPDATE IrsFormData1099b SET StateIdNo1 = (SELECT StateCode.StateId FROM StateCode WHERE StateCode.FilerId = IrsFormData1099b.RecipientIrsFormDataId 
 				AND StateCode.StateCode = IrsFormData1099b.State1)
 				WHERE EXISTS (SELECT * FROM StateCode
 					WHERE StateCode.FilerId = IrsFormData1099b.RecipientIrsFormDataId AND StateCode.StateCode = IrsFormData1099b.State1);
@@ -166,7 +162,6 @@ End Function
 				AND StateCode.StateCode = IrsFormDataW2g.StateName)
 				WHERE EXISTS (SELECT * FROM StateCode
 					WHERE StateCode.FilerId = IrsFormDataW2g.RecipientIrsFormDataId AND StateCode.StateCode = IrsFormDataW2g.StateName);"
-        Return queryString
     End Function
 
 #End Region
@@ -195,8 +190,7 @@ End Function
             Case "1095-C"
                 tableName = "IrsFormData1095C"
         End Select
-        Dim queryString As String = "select * FROM " & tableName & " WHERE RecipientId = " & recipientId
-        Return queryString
+        Return "select * FROM " & tableName & " WHERE RecipientId = " & recipientId
     End Function
 
 #End Region
@@ -207,20 +201,16 @@ End Function
     ''' schema.
     ''' </summary>
     Public Shared Function Check1098Table() As String
-        Dim queryString As String
-        queryString = "Select AcquisitionDate from IrsFormData1098;"
-        Return queryString
+        Return "Select AcquisitionDate from IrsFormData1098;"
     End Function
     ''' <summary>
     ''' ADD COLUMN fails if the column already exists, so run this only after the check has
     ''' failed. Existing rows get NULL in the new column.
     ''' </summary>
     Public Shared Function CreateTable1098() As String
-        Dim queryString As String
-        queryString = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
                 ALTER TABLE IrsFormData1098 ADD COLUMN AcquisitionDate DATE;
                 COMMIT;"
-        Return queryString
     End Function
     Public Shared Function Get1098DataForAll(ByRef filingMethod As String) As String
         Dim condition As String = String.Empty
@@ -270,8 +260,7 @@ End Function
     ''' finished form rows.
     ''' </summary>
     Public Shared Function ModifyView1098ETotals() As String
-        Dim queryString As String
-        queryString = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
 		    DROP VIEW IrsForm1098eTotals;
             CREATE VIEW IrsForm1098eTotals AS
             SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, t1098e.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
@@ -284,7 +273,6 @@ End Function
             GROUP BY FilerEntity.EntityName1, FilerEntity.EntityName2, FilerEntity.CompOfficeCode, FilerEntity.TaxId, t1098e.IsFinished, Filer.Id
             HAVING t1098e.IsFinished = 1;
             COMMIT;"
-        Return queryString
     End Function
     ''' <summary>
     ''' Same filter and binding as the other totals queries. Both amount columns are constant,
@@ -314,8 +302,7 @@ End Function
     ''' COUNT uses EntityName1, so a filer with a NULL EntityName1 counts 0.
     ''' </summary>
     Public Shared Function ModifyView1098TTotals() As String
-        Dim queryString As String
-        queryString = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
 		    DROP VIEW IrsForm1098tTotals;
             CREATE VIEW IrsForm1098tTotals AS
             SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, t1098t.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
@@ -331,7 +318,6 @@ End Function
             GROUP BY FilerEntity.EntityName1, FilerEntity.EntityName2, FilerEntity.CompOfficeCode, FilerEntity.TaxId, t1098t.IsFinished, Filer.Id
             HAVING t1098t.IsFinished = 1;
             COMMIT;"
-        Return queryString
     End Function
     ''' <summary>
     ''' Same filter and binding as the other totals queries. Only totalForms carries data for
@@ -360,8 +346,7 @@ End Function
     ''' counts the finished form rows.
     ''' </summary>
     Public Shared Function ModifyView1099aTotals() As String
-        Dim queryString As String
-        queryString = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
 			DROP VIEW IrsForm1099aTotals;
             CREATE VIEW IrsForm1099aTotals AS
             SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, a99.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
@@ -375,7 +360,6 @@ End Function
             GROUP BY FilerEntity.EntityName1, FilerEntity.EntityName2, FilerEntity.CompOfficeCode, FilerEntity.TaxId, a99.IsFinished, Filer.Id
             HAVING a99.IsFinished = 1;
             COMMIT;"
-        Return queryString
     End Function
 
 #End Region
@@ -391,8 +375,7 @@ End Function
         Return queryString
     End Function
     Public Shared Function CreateTable1099B() As String
-        Dim queryString As String
-        queryString = "PRAGMA foreign_keys=off;
+        Return "PRAGMA foreign_keys=off;
                 BEGIN TRANSACTION;
                 ALTER TABLE IrsFormData1099b RENAME TO IrsFormData1099b_old;
 				CREATE TABLE IrsFormData1099b (
@@ -463,7 +446,6 @@ End Function
 				DROP TABLE IrsFormData1099b_old;
 				COMMIT;
 				PRAGMA foreign_keys=on;"
-        Return queryString
     End Function
 
     ''' <summary>

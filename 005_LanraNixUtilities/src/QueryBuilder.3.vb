@@ -14,7 +14,7 @@ Partial Public Class QueryBuilder
         ' row form a NULL IsFinished group, which HAVING also drops, so the LEFT JOIN adds no
         ' rows. Example: 3 finished and 2 unfinished forms give one row summing the 3. Printf
         ' returns text, so the amount columns are strings. COUNT(*) counts the group's rows.
-        Dim sRetVal As String = ("BEGIN TRANSACTION;
+        Return ("BEGIN TRANSACTION;
 			DROP VIEW IrsForm1099bTotals;
             CREATE VIEW IrsForm1099bTotals AS
             SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, b99.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
@@ -37,7 +37,6 @@ Partial Public Class QueryBuilder
             HAVING b99.IsFinished = 1;
             COMMIT;")
 
-        Return sRetVal
 
     End Function
 
@@ -70,7 +69,7 @@ Partial Public Class QueryBuilder
     ''' Same existence, grouping and finished-only rules as ModifyView1099bTotals.
     ''' </summary>
     Shared Function ModifyView1099CTotals() As String
-        Dim sRetVal As String = ("BEGIN TRANSACTION;
+        Return ("BEGIN TRANSACTION;
 				DROP VIEW IrsForm1099cTotals;
                 CREATE VIEW IrsForm1099cTotals AS
                 SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, c99.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
@@ -86,7 +85,6 @@ Partial Public Class QueryBuilder
                 HAVING c99.IsFinished = 1;
                 COMMIT;")
 
-        Return sRetVal
 
     End Function
 
@@ -118,7 +116,7 @@ Partial Public Class QueryBuilder
     ''' Same existence, grouping and finished-only rules as ModifyView1099bTotals.
     ''' </summary>
     Shared Function ModifyView1099CapTotals() As String
-        Dim sRetVal As String = ("BEGIN TRANSACTION;
+        Return ("BEGIN TRANSACTION;
 				DROP VIEW IrsForm1099CapTotals;
                 CREATE VIEW IrsForm1099CapTotals AS
                 SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, Cap99.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
@@ -133,7 +131,6 @@ Partial Public Class QueryBuilder
                 HAVING Cap99.IsFinished = 1;
                 COMMIT;")
 
-        Return sRetVal
 
     End Function
 
@@ -172,7 +169,7 @@ Partial Public Class QueryBuilder
     Shared Function ModifyView1099DivTotals() As String
         ' Same existence, grouping and finished-only rules as ModifyView1099bTotals. All
         ' seventeen amount columns take their format from DecimalString.
-        Dim sRetVal As String = ("BEGIN TRANSACTION;
+        Return ("BEGIN TRANSACTION;
 				DROP VIEW IrsForm1099DivTotals;
                 CREATE VIEW IrsForm1099DivTotals AS
                 SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, div.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
@@ -195,25 +192,22 @@ Partial Public Class QueryBuilder
             COMMIT;")
 
 
-        Return sRetVal
 
     End Function
 
     Shared Function Check1099Gtable() As String
         ' Fails with a no-such-column error on a database that lacks IsSecondTaxIdNoted, so a
         ' successful run shows the column exists.
-        Dim sql As String = "Select IsSecondTaxIdNoted from IrsFormData1099G;"
+        Return "Select IsSecondTaxIdNoted from IrsFormData1099G;"
 
-        Return sql
     End Function
 
     Shared Function CreateTable1099G() As String
         ' ADD COLUMN errors if the column is already present, so run this only after
         ' Check1099Gtable fails. Existing rows read the default 0.
-        Dim sql As String = "BEGIN TRANSACTION;
+        Return "BEGIN TRANSACTION;
                 ALTER TABLE IrsFormData1099G ADD COLUMN IsSecondTaxIdNoted BIT DEFAULT 0;
                 COMMIT;"
-        Return sql
     End Function
 
     ''' <summary>
@@ -243,7 +237,7 @@ Partial Public Class QueryBuilder
     ''' Same existence, grouping and finished-only rules as ModifyView1099bTotals.
     ''' </summary>
     Shared Function ModifyView1099gTotals() As String
-        Dim sRetVal As String = ("BEGIN TRANSACTION;
+        Return ("BEGIN TRANSACTION;
 				DROP VIEW IrsForm1099GTotals;
                 CREATE VIEW IrsForm1099GTotals AS
                 SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, g99.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
@@ -262,7 +256,6 @@ Partial Public Class QueryBuilder
                 HAVING g99.IsFinished = 1;
                 COMMIT;")
 
-        Return sRetVal
 
     End Function
 
@@ -298,7 +291,7 @@ Partial Public Class QueryBuilder
     ''' Same existence, grouping and finished-only rules as ModifyView1099bTotals.
     ''' </summary>
     Shared Function ModifyView1099IntTotals() As String
-        Dim sRetVal As String = ("BEGIN TRANSACTION;
+        Return ("BEGIN TRANSACTION;
 			DROP VIEW IrsForm1099IntTotals;
             CREATE VIEW IrsForm1099IntTotals AS
             SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, int99.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
@@ -319,16 +312,14 @@ Partial Public Class QueryBuilder
             HAVING int99.IsFinished = 1;
             COMMIT;")
 
-        Return sRetVal
 
     End Function
 
     Shared Function Check1099Ltctable() As String
         ' Probes for InsuredProvince the same way Check1099Gtable probes its column. Failure
         ' means the table predates the rebuild in CreateTable1099Ltc.
-        Dim sql As String = "Select InsuredProvince from IrsFormData1099Ltc;"
+        Return "Select InsuredProvince from IrsFormData1099Ltc;"
 
-        Return sql
     End Function
 
     ''' <summary>
@@ -336,7 +327,7 @@ Partial Public Class QueryBuilder
     ''' Run it only when Check1099Ltctable fails.
     ''' </summary>
     Shared Function CreateTable1099Ltc() As String
-        Dim sql As String = "PRAGMA foreign_keys = 0;
+        Return "PRAGMA foreign_keys = 0;
                 CREATE TABLE sqlitestudio_temp_table AS SELECT * FROM IrsFormData1099Ltc;
                 DROP TABLE IrsFormData1099Ltc;
                 CREATE TABLE IrsFormData1099Ltc (
@@ -389,7 +380,6 @@ Partial Public Class QueryBuilder
 
                 DROP TABLE sqlitestudio_temp_table;
                 PRAGMA foreign_keys = 1;"
-        Return sql
     End Function
 
     Shared Function CreateView1099Ltc() As String
@@ -398,7 +388,7 @@ Partial Public Class QueryBuilder
         ' lookup. A missing DateCertified comes back as ''. The zip columns join country code,
         ' a comma, two spaces and the postal code, so 'US' and '12345' give 'US,  12345'. If
         ' either part is NULL, the whole value is NULL.
-        Dim sql As String = "DROP VIEW viewForm1099LtcPerRecipientPerFiler;
+        Return "DROP VIEW viewForm1099LtcPerRecipientPerFiler;
                 CREATE VIEW viewForm1099LtcPerRecipientPerFiler AS
                 SELECT Filer.Id AS COMPFEDID,
                        FilerEntity.EntityName1 AS P_NAME, FilerEntity.EntityName2 AS P_NAME2,        
@@ -432,7 +422,6 @@ Partial Public Class QueryBuilder
                        IrsFormData1099Ltc AS L99 ON Recipient.Id = L99.RecipientId
                  WHERE (L99.IsFinished = 1) 
                  ORDER BY P_NAME, R_SSN, R_NAME2, R_FNAME;"
-        Return sql
 
     End Function
 
@@ -461,7 +450,7 @@ Partial Public Class QueryBuilder
 
     Shared Function ModifyView1099LtcTotals() As String
         ' Same existence, grouping and finished-only rules as ModifyView1099bTotals.
-        Dim sRetVal As String = ("BEGIN TRANSACTION;
+        Return ("BEGIN TRANSACTION;
 				DROP VIEW IrsForm1099LtcTotals;
                 CREATE VIEW IrsForm1099LtcTotals AS
                 SELECT Filer.Id, FilerEntity.EntityName1 AS P_NAME, ltc99.IsFinished AS FINISHED, FilerEntity.EntityName2 AS P_NAME2, 
@@ -477,7 +466,6 @@ Partial Public Class QueryBuilder
                 HAVING ltc99.IsFinished = 1;
                 COMMIT;")
 
-        Return sRetVal
 
     End Function
 

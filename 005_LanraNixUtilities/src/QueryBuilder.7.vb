@@ -244,22 +244,19 @@ Partial Public Class QueryBuilder
     ''' 0. Nothing here skips filers that already have a row.
     ''' </summary>
     Public Shared Function Create1096(ByRef taxForm As String) As String
-        Dim Query As String = String.Empty
-        Query = "INSERT INTO IrsFormData1096 (TotalFormCount, FederalTaxWithheld, 
+        Return "INSERT INTO IrsFormData1096 (TotalFormCount, FederalTaxWithheld, 
                 TotalReportedAmount, IsNonEeCompensationOn1099Misc, 
                 FilerId, """ + Replace(taxForm, """", """""") + """, FILING) 
                 SELECT totalForms, FederalIncomeTaxWithheld, 
                 TotalAmount, 0, FilerId, 1, 'P' FROM TEMP1096;"
-        Return Query
     End Function
 
     Public Shared Function Update1096(ByRef taxForm As String) As String
-        Dim Query As String = String.Empty
         ' SQLite table names ignore case, so Temp1096 here is the same table that Create1096 reads
         ' as TEMP1096. Each column is refreshed by its own correlated subquery on FilerId. Only
         ' rows with FILING 'P', this form's flag column at 1, and a filer present in Temp1096
         ' change. Rows for other forms or other FILING values are left as they are.
-        Query = "UPDATE IrsFormData1096 SET TotalFormCount = (SELECT t2.totalForms FROM Temp1096 t2 
+        Return "UPDATE IrsFormData1096 SET TotalFormCount = (SELECT t2.totalForms FROM Temp1096 t2 
                 WHERE t2.filerid = IrsFormData1096.filerid),
                 TotalReportedAmount = (SELECT t2.TotalAmount FROM Temp1096 t2 
                 WHERE t2.filerid = IrsFormData1096.filerid),
@@ -268,15 +265,12 @@ Partial Public Class QueryBuilder
                 WHERE FilerId IN (SELECT filerId FROM Temp1096 t2 
                 WHERE t2.filerid= IrsFormData1096.Filerid 
                 AND irsformdata1096.""" + Replace(taxForm, """", """""") + """ = 1 and IrsFormData1096.FILING='P');"
-        Return Query
     End Function
 
     Public Shared Function DeleteTax1096(ByRef filerId As Integer, ByRef taxForm As String) As String
-        Dim Query As String = String.Empty
         ' Removes only this filer's 'P' rows whose flag column for taxForm is 1. Summaries for
         ' other forms of the same filer remain.
-        Query = "DELETE From IrsFormData1096 WHERE FilerId = " + CType(filerId, String) + " AND FILING = 'P' AND """ + Replace(taxForm, """", """""") + """ = 1;"
-        Return Query
+        Return "DELETE From IrsFormData1096 WHERE FilerId = " + CType(filerId, String) + " AND FILING = 'P' AND """ + Replace(taxForm, """", """""") + """ = 1;"
     End Function
 #End Region
 

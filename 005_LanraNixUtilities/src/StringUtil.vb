@@ -78,8 +78,7 @@ Public Module StringUtil
             length = value.Length
         End If
 
-        Dim result As String = value.Substring(0, length)
-        Return result
+        Return value.Substring(0, length)
     End Function
 
     ''' <summary>
@@ -216,9 +215,8 @@ Public Module StringUtil
     Public Function AlphaNumericOnly(strIn As String) As String
 
         Dim strp As String = "[^0-9a-zA-Z]"
-        Dim tFormatString = System.Text.RegularExpressions.Regex.Replace(strIn, strp, "")
+        Return System.Text.RegularExpressions.Regex.Replace(strIn, strp, "")
 
-        Return tFormatString
     End Function
 
     ''' <summary>
@@ -247,16 +245,14 @@ Public Module StringUtil
     ''' "12-3456789". Input shorter than 7 characters throws.
     ''' </summary>
     Public Function ShowFedId(strIn As String) As String
-        Dim shFedId = strIn.Substring(0, 2) & "-" & strIn.Substring(strIn.Length - 7, 7)
-        Return shFedId
+        Return strIn.Substring(0, 2) & "-" & strIn.Substring(strIn.Length - 7, 7)
     End Function
 
     ''' <summary>
     ''' "123456789" gives "123-45-6789".
     ''' </summary>
     Public Function ShowSsn(strIn As String) As String
-        Dim shFullSsn = strIn.Substring(0, 3) & "-" & strIn.Substring(3, 2) & "-" & strIn.Substring(strIn.Length - 4, 4)
-        Return shFullSsn
+        Return strIn.Substring(0, 3) & "-" & strIn.Substring(3, 2) & "-" & strIn.Substring(strIn.Length - 4, 4)
     End Function
 
     ''' <summary>
@@ -341,8 +337,7 @@ Public Module StringUtil
 
     Public Function TrimComma(text As String) As String
         Dim CommaChar As String = ","
-        Dim strOut As String = Replace(text, CommaChar, "")
-        Return strOut
+        Return Replace(text, CommaChar, "")
     End Function
 
     ''' <summary>
@@ -547,8 +542,7 @@ Public Module StringUtil
     Public Function RemoveDupSpaces(text As String) As String
         ' \s also matches tabs and newlines, so any run of two or more becomes one space. A single
         ' tab is left as it is.
-        Dim tretVar As String = Regex.Replace(text, "\s{2,}", " ")
-        Return tretVar
+        Return Regex.Replace(text, "\s{2,}", " ")
     End Function
 
     Public RetVar As MsgBoxResult
