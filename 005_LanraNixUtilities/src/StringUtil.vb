@@ -18,7 +18,7 @@ Public Module StringUtil
         Dim strTin As String = StringUtil.GetLeft((If(taxId, String.Empty)).Replace("-", ""), 9)
         Dim num As Integer
 
-        If Int32.TryParse(strTin.ToString(), num) = True Then
+        If Int32.TryParse(strTin, num) = True Then
             If strTin.Length < 9 Then 'less than 9 digits of whatever type we throw it back as is
                 strResult = strTin
             Else
@@ -136,9 +136,9 @@ Public Module StringUtil
 	Public Function FormatPhone(strIn As String) As String
 
         If strIn.Length = 3 Then
-            strIn = strIn.ToString() & "-"
+            strIn = strIn & "-"
         ElseIf strIn.Length = 7 Then
-            strIn = strIn.ToString() & "-"
+            strIn = strIn & "-"
         End If
 
         Return strIn
@@ -146,7 +146,7 @@ Public Module StringUtil
 
     Public Function FormatZipCode(strIn As String) As String
         If strIn.Length = 5 Then
-            strIn = strIn.ToString() & "-"
+            strIn = strIn & "-"
         End If
 
         Return strIn
@@ -154,9 +154,9 @@ Public Module StringUtil
 
     Public Function FormatDate(strIn As String) As String
         If strIn.Length = 2 Then
-            strIn = strIn.ToString() & "/"
+            strIn = strIn & "/"
         ElseIf strIn.Length = 5 Then
-            strIn = strIn.ToString() & "/"
+            strIn = strIn & "/"
         End If
 
         Return strIn
@@ -164,9 +164,9 @@ Public Module StringUtil
 
     Public Function FormatSsn(strIn As String) As String
         If strIn.Length = 3 Then
-            strIn = strIn.ToString() & "-"
+            strIn = strIn & "-"
         ElseIf strIn.Length = 6 Then
-            strIn = strIn.ToString() & "-"
+            strIn = strIn & "-"
         End If
 
         Return strIn
@@ -195,7 +195,7 @@ Public Module StringUtil
 
     Public Function FormatFedId(strIn As String) As String
         If strIn.Length = 2 Then
-            strIn = strIn.ToString() & "-"
+            strIn = strIn & "-"
         End If
 
         Return strIn
