@@ -400,27 +400,27 @@ Public Module StringUtil
     ''' empty input are returned unchanged.
     ''' </summary>
     Public Function DoubleQuote(text As String) As String
-        Dim strNewChar As String = "'"
-        Dim strOldChar As String = "" + Chr(34) + ""
+        Dim strOldChar As String = "'"
+        Dim strNewChar As String = "" + Chr(34) + ""
         Dim strReplace As String = text
 
         If Len(text) = 0 Then
             DoubleQuote = text
         Else
-            strReplace = Replace(text, strNewChar, strOldChar)
+            strReplace = Replace(text, strOldChar, strNewChar)
             DoubleQuote = strReplace
         End If
     End Function
 
     Public Function SingleQuote(text As String) As String
-        Dim strNewChar As String = "" + Chr(34) + ""
-        Dim strOldChar As String = "'"
+        Dim strOldChar As String = "" + Chr(34) + ""
+        Dim strNewChar As String = "'"
         Dim strReplace As String = text
 
         If Len(text) = 0 Then
             SingleQuote = text
         Else
-            strReplace = Replace(text, strNewChar, strOldChar)
+            strReplace = Replace(text, strOldChar, strNewChar)
             SingleQuote = strReplace
         End If
     End Function
