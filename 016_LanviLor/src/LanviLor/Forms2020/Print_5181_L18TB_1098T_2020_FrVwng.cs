@@ -28,7 +28,7 @@ namespace LanviLor.Forms2020
         /// <summary>
         /// Number of forms sent to the template to be filled in.
         /// </summary>
-        public const int FORMS_PER_PAGE = (int)1;
+        public const int FORMS_PER_PAGE = 1;
         
         /// <summary>
         /// Keeps only the objects that implement I_1098_T, in their input order, and drops the rest
