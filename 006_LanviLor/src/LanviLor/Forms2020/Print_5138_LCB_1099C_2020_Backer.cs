@@ -44,7 +44,7 @@ namespace LanviLor.Forms2020
 			}
             // With 0 per page, Single form kind gives one empty field list per record. Any other
             // kind puts each record alone on a page, with every '#' name suffixed 1.
-            var finalData = FillFormsData(datas, 0, parameters.FormKind == PrintParameters.FormKindEnum.Single);
+            var finalData = FillFormsData(datas, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Single);
             var assembly = System.Reflection.Assembly.GetExecutingAssembly();
             // GetManifestResourceStream returns null when no embedded resource has exactly this
             // name.
@@ -76,7 +76,7 @@ namespace LanviLor.Forms2020
 				var fieldData1 = data1.ToFieldData();
 				datas.Add(fieldData1);
 			}
-            var finalData = FillFormsData(datas, 0, parameters.FormKind == PrintParameters.FormKindEnum.Single);
+            var finalData = FillFormsData(datas, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Single);
             var assembly = System.Reflection.Assembly.GetExecutingAssembly();
             Stream resourceStream = assembly.GetManifestResourceStream(RESOURCE_NAME);
 			// create the Generate object, load/create the form

@@ -43,7 +43,7 @@ namespace LanviLor.Forms2020
 			}
             // With 1 per page, both form kinds give one page per record, and every '#' name ends
             // in 1. For example, "Amount#" becomes "Amount#1".
-            var finalData = FillFormsData(datas, 1, parameters.FormKind == PrintParameters.FormKindEnum.Single);
+            var finalData = FillFormsData(datas, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Single);
             var assembly = System.Reflection.Assembly.GetExecutingAssembly();
             // GetManifestResourceStream returns null when no embedded resource has exactly this
             // name.
@@ -75,7 +75,7 @@ namespace LanviLor.Forms2020
 				var fieldData1 = data1.ToFieldData();
 				datas.Add(fieldData1);
 			}
-            var finalData = FillFormsData(datas, 1, parameters.FormKind == PrintParameters.FormKindEnum.Single);
+            var finalData = FillFormsData(datas, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Single);
             var assembly = System.Reflection.Assembly.GetExecutingAssembly();
             Stream resourceStream = assembly.GetManifestResourceStream(RESOURCE_NAME);
 			// create the Generate object, load/create the form

@@ -44,7 +44,7 @@ namespace LanviLor.Forms2020
 			}
             // Single form kind repeats each record three times on its own page. Any other kind
             // packs different records three to a page.
-            var finalData = FillFormsData(datas, 3, parameters.FormKind == PrintParameters.FormKindEnum.Single);
+            var finalData = FillFormsData(datas, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Single);
             var assembly = System.Reflection.Assembly.GetExecutingAssembly();
             // GetManifestResourceStream returns null when no embedded resource has exactly this
             // name.
@@ -78,7 +78,7 @@ namespace LanviLor.Forms2020
 				var fieldData1 = data1.ToFieldData();
 				datas.Add(fieldData1);
 			}
-            var finalData = FillFormsData(datas, 3, parameters.FormKind == PrintParameters.FormKindEnum.Single);
+            var finalData = FillFormsData(datas, FORMS_PER_PAGE, parameters.FormKind == PrintParameters.FormKindEnum.Single);
             var assembly = System.Reflection.Assembly.GetExecutingAssembly();
             Stream resourceStream = assembly.GetManifestResourceStream(RESOURCE_NAME);
 			// create the Generate object, load/create the form
