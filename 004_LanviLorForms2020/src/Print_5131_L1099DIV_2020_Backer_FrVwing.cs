@@ -60,16 +60,16 @@ namespace LanviLor.Forms2020
            
             var assembly = Assembly.GetExecutingAssembly();
             var stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
-            var pdfTKFactory = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.PrinterShop ? true : false);
+            var generator = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.PrinterShop ? true : false);
             foreach(var pageData in pagesFullData)
             {
-                pdfTKFactory.ApplyDataToPage(pageData);
+                generator.ApplyDataToPage(pageData);
             }
 
             // The generator saves to a path, so the PDF goes through a temp file. The file is read
             // into memory and deleted before returning.
             var tmpfn = Path.GetTempFileName();
-            pdfTKFactory.Save(tmpfn);
+            generator.Save(tmpfn);
             MemoryStream output = new MemoryStream(File.ReadAllBytes(tmpfn));
             output.Position = 0;
             File.Delete(tmpfn);
@@ -97,13 +97,13 @@ namespace LanviLor.Forms2020
 
             var assembly = Assembly.GetExecutingAssembly();
             var stream = assembly.GetManifestResourceStream(RESOURCE_NAME);
-            var pdfTKFactory = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.PrinterShop ? true : false);
+            var generator = new Generate(stream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.PrinterShop ? true : false);
             foreach(var pageData in pagesFullData)
             {
-                pdfTKFactory.ApplyDataToPage(pageData);
+                generator.ApplyDataToPage(pageData);
             }
 			// The renderer prints the saved files and gets the pre-printed offsets unchanged.
-			var printablePdfs = pdfTKFactory.SaveToFiles();
+			var printablePdfs = generator.SaveToFiles();
 			
 			var printer = new Render(printablePdfs,parameters.PrePrintedOffset,parameters.PrePrintedSizeOffset);
             printer.PrintPdf();

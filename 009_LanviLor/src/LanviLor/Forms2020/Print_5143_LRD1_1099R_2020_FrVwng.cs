@@ -30,11 +30,11 @@ namespace LanviLor.Forms2020
         public const int FORMS_PER_PAGE = 1;
         public List<I_1099_R> ExtractOperableItems(List<object> objects)
         {
-            Type iI181099RType = typeof(I_1099_R);
+            Type wantedType = typeof(I_1099_R);
 
             // Keeps only entries that implement I_1099_R, in input order. A null entry throws here
             // because GetType is called on it.
-            List<I_1099_R> _1099RObjects = objects.Where(q => iI181099RType.IsAssignableFrom(q.GetType())).Select(q => ((I_1099_R)q)).ToList();
+            List<I_1099_R> _1099RObjects = objects.Where(q => wantedType.IsAssignableFrom(q.GetType())).Select(q => ((I_1099_R)q)).ToList();
 
             return _1099RObjects;
         }

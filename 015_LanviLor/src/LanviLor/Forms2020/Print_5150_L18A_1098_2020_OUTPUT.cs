@@ -54,9 +54,9 @@ namespace LanviLor.Forms2020
                 FillFormsData(fieldDataContainer, FORMS_PER_PAGE, PrintParameters.FormKindEnum.Copy == parameters.FormKind);
 
             var assembly = System.Reflection.Assembly.GetExecutingAssembly();
-            var ffpdfPath = assembly.GetManifestResourceStream(RESOURCE_NAME);
+            var resourceStream = assembly.GetManifestResourceStream(RESOURCE_NAME);
 
-            var generator = new Generate(ffpdfPath, parameters.IsDraft, PrintParameters.PrintTypeEnum.Direct == parameters.PrintType);
+            var generator = new Generate(resourceStream, parameters.IsDraft, PrintParameters.PrintTypeEnum.Direct == parameters.PrintType);
 
             foreach (var fieldData in fieldDataForFormsPerPages)
                 generator.ApplyDataToPage(fieldData);
@@ -90,9 +90,9 @@ namespace LanviLor.Forms2020
                 FillFormsData(fieldDataContainer, FORMS_PER_PAGE, PrintParameters.FormKindEnum.Copy == parameters.FormKind);
 
             var assembly = System.Reflection.Assembly.GetExecutingAssembly();
-            var ffpdfPath = assembly.GetManifestResourceStream(RESOURCE_NAME);
+            var resourceStream = assembly.GetManifestResourceStream(RESOURCE_NAME);
 
-            var generator = new Generate(ffpdfPath, parameters.IsDraft, PrintParameters.PrintTypeEnum.Direct == parameters.PrintType);
+            var generator = new Generate(resourceStream, parameters.IsDraft, PrintParameters.PrintTypeEnum.Direct == parameters.PrintType);
 
             foreach (var fieldData in fieldDataForFormsPerPages)
                 generator.ApplyDataToPage(fieldData);

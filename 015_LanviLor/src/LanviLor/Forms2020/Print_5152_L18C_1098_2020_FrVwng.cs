@@ -70,15 +70,15 @@ namespace LanviLor.Forms2020 {
             Assembly asm = Assembly.GetExecutingAssembly();
             Stream pdfStream = asm.GetManifestResourceStream(RESOURCE_NAME);
 
-            Generate _fire = new Generate(pdfStream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.AllInOne);
+            Generate generator = new Generate(pdfStream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.AllInOne);
 
             foreach (var page in dataToPrint)
             {
-                _fire.ApplyDataToPage(page);
+                generator.ApplyDataToPage(page);
             }
 
             var tempFilename = Path.GetTempFileName();
-            _fire.Save(tempFilename);
+            generator.Save(tempFilename);
 
             // The bytes are copied into memory so the temp file can be deleted before the stream
             // is returned.
@@ -113,16 +113,16 @@ namespace LanviLor.Forms2020 {
             Assembly asm = Assembly.GetExecutingAssembly();
             Stream pdfStream = asm.GetManifestResourceStream(RESOURCE_NAME);
 
-            Generate _fire = new Generate(pdfStream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.AllInOne);
+            Generate generator = new Generate(pdfStream, parameters.IsDraft, parameters.PrintType == PrintParameters.PrintTypeEnum.AllInOne);
 
             foreach (var page in dataToPrint)
             {
-                _fire.ApplyDataToPage(page);
+                generator.ApplyDataToPage(page);
             }
 
-            List<string> filedData = _fire.SaveToFiles();
+            List<string> filePaths = generator.SaveToFiles();
 
-            Render _renderer = new Render(filedData, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
+            Render _renderer = new Render(filePaths, parameters.PrePrintedOffset, parameters.PrePrintedSizeOffset);
 
             _renderer.PrintPdf();
         }

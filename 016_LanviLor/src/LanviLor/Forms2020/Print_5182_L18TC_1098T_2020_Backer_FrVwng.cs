@@ -35,10 +35,10 @@ namespace LanviLor.Forms2020
         /// <returns>A list containing the concrete form objects.</returns>
         public List<I_1098_T> ExtractOperableItems(List<object> objects)
         {
-            Type _f = typeof(I_1098_T);
+            Type interfaceType = typeof(I_1098_T);
             // Matching is by runtime type, so a null entry throws here instead of being skipped.
             // Objects of other types are dropped silently.
-            List<I_1098_T> objs = objects.Where(q => _f.IsAssignableFrom(q.GetType())).Select(q => (I_1098_T)q).ToList();
+            List<I_1098_T> objs = objects.Where(q => interfaceType.IsAssignableFrom(q.GetType())).Select(q => (I_1098_T)q).ToList();
             return objs;
         }
 
