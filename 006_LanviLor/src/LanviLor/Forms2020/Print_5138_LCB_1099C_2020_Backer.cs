@@ -112,7 +112,7 @@ namespace LanviLor.Forms2020
                         {
                                 // The rename is made on the clone, so the item from data keeps its
                                 // '#' name.
-                                FieldData newItem = (FieldData)item.Clone();
+                                FieldData newItem = item.Clone();
                                 // page 1 values will end with a "1".  The string stored in XFAGenerators is expected to
                                 // end with "#".
                                 if (newItem.Name.Contains("#"))
@@ -135,7 +135,7 @@ namespace LanviLor.Forms2020
                 {
                     foreach (var item in pageData)
                     {
-                            FieldData newItem = (FieldData)item.Clone();
+                            FieldData newItem = item.Clone();
                             // page 1 values will end with a "1".  The string stored in XFAGenerators is expected to
                             // end with "#".
                             if (newItem.Name.Contains("#"))

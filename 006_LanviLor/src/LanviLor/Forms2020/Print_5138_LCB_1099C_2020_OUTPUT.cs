@@ -116,7 +116,7 @@ namespace LanviLor.Forms2020
                         {
                                 // The rename is made on the clone, so the item from data keeps its
                                 // '#' name for the next copy.
-                                FieldData newItem = (FieldData)item.Clone();
+                                FieldData newItem = item.Clone();
                                 // page 1 values will end with a "1".  The string stored in XFAGenerators is expected to
                                 // end with "#".
                                 if (newItem.Name.Contains("#"))
@@ -140,7 +140,7 @@ namespace LanviLor.Forms2020
                 {
                     foreach (var item in pageData)
                     {
-                            FieldData newItem = (FieldData)item.Clone();
+                            FieldData newItem = item.Clone();
                             // page 1 values will end with a "1".  The string stored in XFAGenerators is expected to
                             // end with "#".
                             if (newItem.Name.Contains("#"))

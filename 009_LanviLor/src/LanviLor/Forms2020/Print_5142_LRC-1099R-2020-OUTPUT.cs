@@ -54,7 +54,7 @@ namespace LanviLor.Forms2020
             {
                 // The as-cast gives null for any I_1099_R implementer other than this concrete
                 // class.
-                var inputType = (object)form as FireFormData.Forms2020._1099_R;
+                var inputType = form as FireFormData.Forms2020._1099_R;
                 FormsListData.Add(inputType.ToFieldData());
             }
 
@@ -96,7 +96,7 @@ namespace LanviLor.Forms2020
 
             foreach (var form in operableItems)
             {
-                var inputType = (object)form as FireFormData.Forms2020._1099_R;
+                var inputType = form as FireFormData.Forms2020._1099_R;
                 FormsListData.Add(inputType.ToFieldData());
             }
 
@@ -239,7 +239,7 @@ namespace LanviLor.Forms2020
 
             foreach (var form in operableItems)
             {
-                var inputType = (object)form as FireFormData.Forms2020._1099_R;
+                var inputType = form as FireFormData.Forms2020._1099_R;
                 FormsListData.Add(inputType.ToFieldData());
             }
 
@@ -275,7 +275,7 @@ namespace LanviLor.Forms2020
 
             foreach (var form in operableItems)
             {
-                var inputType = (object)form as FireFormData.Forms2020._1099_R;
+                var inputType = form as FireFormData.Forms2020._1099_R;
                 FormsListData.Add(inputType.ToFieldData());
             }
 

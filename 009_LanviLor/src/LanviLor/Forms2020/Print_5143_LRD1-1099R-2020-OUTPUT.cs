@@ -51,7 +51,7 @@ namespace LanviLor.Forms2020
 
             foreach (var form in operableItems)
             {
-                var inputType = (object)form as FireFormData.Forms2020._1099_R;
+                var inputType = form as FireFormData.Forms2020._1099_R;
                 FormsListData.Add(inputType.ToFieldData());
             }
 
@@ -92,7 +92,7 @@ namespace LanviLor.Forms2020
 
             foreach (var form in operableItems)
             {
-                var inputType = (object)form as FireFormData.Forms2020._1099_R;
+                var inputType = form as FireFormData.Forms2020._1099_R;
                 FormsListData.Add(inputType.ToFieldData());
             }
 
@@ -234,7 +234,7 @@ namespace LanviLor.Forms2020
 
             foreach (var form in operableItems)
             {
-                var inputType = (object)form as FireFormData.Forms2020._1099_R;
+                var inputType = form as FireFormData.Forms2020._1099_R;
                 FormsListData.Add(inputType.ToFieldData());
             }
 
@@ -270,7 +270,7 @@ namespace LanviLor.Forms2020
 
             foreach (var form in operableItems)
             {
-                var inputType = (object)form as FireFormData.Forms2020._1099_R;
+                var inputType = form as FireFormData.Forms2020._1099_R;
                 FormsListData.Add(inputType.ToFieldData());
             }
 

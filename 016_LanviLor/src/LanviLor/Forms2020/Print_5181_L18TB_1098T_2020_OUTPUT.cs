@@ -160,7 +160,7 @@ namespace LanviLor.Forms2020
                             // The rename happens on the clone because f is reused for every slot.
                             // Renaming f itself would stack suffixes, e.g. "Name#" would become
                             // "Name#12".
-                            FieldData tempData = (FieldData)f.Clone();
+                            FieldData tempData = f.Clone();
 
                             // Only "#" fields are slot specific, so "Name#" becomes "Name#2" in
                             // slot 2. Other fields are added unchanged once per slot, so with
@@ -187,7 +187,7 @@ namespace LanviLor.Forms2020
                 {
                     foreach (FieldData f in formFlat)
                     {
-                        FieldData tempData = (FieldData)f.Clone();
+                        FieldData tempData = f.Clone();
 
                         if (tempData.Name.Contains("#"))
                         {

@@ -159,7 +159,7 @@ namespace LanviLor.Forms2020
                             // The rename happens on the clone because f is reused for every slot.
                             // Renaming f itself would stack suffixes if the slot count were
                             // raised.
-                            FieldData tempData = (FieldData)f.Clone();
+                            FieldData tempData = f.Clone();
 
                             // Only "#" fields are slot specific, so "Name#" becomes "Name#1".
                             // Other fields are added unchanged once per slot.
@@ -185,7 +185,7 @@ namespace LanviLor.Forms2020
                 {
                     foreach (FieldData f in formFlat)
                     {
-                        FieldData tempData = (FieldData)f.Clone();
+                        FieldData tempData = f.Clone();
 
                         if (tempData.Name.Contains("#"))
                         {
