@@ -466,7 +466,7 @@ public class _1099_INT : I_1099_INT, IId, IFormValidation, IFireFormPayer, IFire
         FormValidation();
 
         bool isValid = true;
-        bool isPaperValid = true;
+        bool isPayerValid = true;
         bool isRecipientValid = true;
         List<string> errors = new List<string>();
         HashSet<string> formErrors = new HashSet<string>();
@@ -492,7 +492,7 @@ public class _1099_INT : I_1099_INT, IId, IFormValidation, IFireFormPayer, IFire
             // neither, so they affect only isValid.
             if (_payerFields.Contains(group.field))
             {
-                isPaperValid = false;
+                isPayerValid = false;
             }
             if (_recipientFields.Contains(group.field))
             {
@@ -501,10 +501,8 @@ public class _1099_INT : I_1099_INT, IId, IFormValidation, IFireFormPayer, IFire
             // Produces "field":"msg1|msg2"; several messages for one field are joined with a pipe.
             errors.Add($"\"{group.field}\":\"{fieldErrorsStr}\"");
         }
-        if (!isPaperValid)
+        if (!isPayerValid)
         {
-            // The flag variable is named isPaperValid, but the key written to the summary is
-            // isPayerValid.
             errors.Add($"\"{"isPayerValid"}\":\"{"false"}\"");
         }
         if (!isRecipientValid)
