@@ -629,7 +629,7 @@ namespace FireFormData.Forms2020
             // Amount in Box 6 must be less than amount in Box 5. 
 
             ValidateTrue(
-                !Social_security_withheld_.IsZero() && Social_security_withheld_.IsGreaterThan(Convert.ToDecimal(8537.40)),
+                !Social_security_withheld_.IsZero() && Social_security_withheld_.IsGreaterThan(8537.40m),
                 "Social Security Tax withheld (Box 4) cannot exceed $8,537.40.", 
                 nameof(Social_security_withheld_));
 
@@ -699,7 +699,7 @@ namespace FireFormData.Forms2020
          
             // For payer kind H, Box 5 may be zero or at least 2,200. For example, 1,999.99 fails.
             ValidateTrue(
-                Kind_of_Payer_.IsEqual("H") && !Medicare_wages_tips_.IsZero() && Medicare_wages_tips_.IsLessThan(Convert.ToDecimal(2200)),
+                Kind_of_Payer_.IsEqual("H") && !Medicare_wages_tips_.IsZero() && Medicare_wages_tips_.IsLessThan(2200m),
                 "Box 5 is less than the current year minimum of $2,200. Enter at least $2,200 or 0 in Medicare Wages.", 
                 nameof(Medicare_wages_tips_), nameof(Kind_of_Payer_));
 
@@ -745,22 +745,22 @@ namespace FireFormData.Forms2020
             // Code FF caps that Box 12 amount at 10,600. 10,600.00 passes and 10,600.01 fails. The
             // check is repeated for slots b, c and d.
             ValidateTrue(
-                _12_code_a_.IsEqual("FF") && _12_amt_a_.IsGreaterThan(Convert.ToDecimal(10600)),
+                _12_code_a_.IsEqual("FF") && _12_amt_a_.IsGreaterThan(10600m),
                 "The maximum amount in Box 12 cannot exceed $10,600 when code FF is selected.", 
                 nameof(_12_code_a_), nameof(_12_amt_a_));
 
             ValidateTrue(
-                _12_code_b_.IsEqual("FF") && _12_amt_b_.IsGreaterThan(Convert.ToDecimal(10600)),
+                _12_code_b_.IsEqual("FF") && _12_amt_b_.IsGreaterThan(10600m),
                 "The maximum amount in Box 12 cannot exceed $10,600 when code FF is selected.", 
                 nameof(_12_code_b_), nameof(_12_amt_b_));
 
             ValidateTrue(
-                _12_code_c_.IsEqual("FF") && _12_amt_c_.IsGreaterThan(Convert.ToDecimal(10600)),
+                _12_code_c_.IsEqual("FF") && _12_amt_c_.IsGreaterThan(10600m),
                 "The maximum amount in Box 12 cannot exceed $10,600 when code FF is selected.", 
                 nameof(_12_code_c_), nameof(_12_amt_c_));
 
             ValidateTrue(
-                _12_code_d_.IsEqual("FF") && _12_amt_d_.IsGreaterThan(Convert.ToDecimal(10600)),
+                _12_code_d_.IsEqual("FF") && _12_amt_d_.IsGreaterThan(10600m),
                 "The maximum amount in Box 12 cannot exceed $10,600 when code FF is selected.", 
                 nameof(_12_code_d_), nameof(_12_amt_d_));
 

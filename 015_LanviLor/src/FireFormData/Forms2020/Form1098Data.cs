@@ -490,7 +490,7 @@ namespace FireFormData.Forms2020
             ValidateTrue(
                 !CORRECTED_.IsTrue() &&
                 !Number_properties_.IsEmpty() &&
-                (Number_properties_.IsLessThan(Convert.ToDecimal(2)) || Number_properties_.IsGreaterThan(Convert.ToDecimal(9999))),
+                (Number_properties_.IsLessThan(2m) || Number_properties_.IsGreaterThan(9999m)),
                 "Box 9 must be greater than 1 but less than 10000, or left blank.",
                 new string[] { "Number_properties_" }
           );
@@ -500,7 +500,7 @@ namespace FireFormData.Forms2020
             ValidateTrue(
                 CORRECTED_.IsTrue() &&
                 !Number_properties_.IsEmpty() &&
-                (Number_properties_.IsLessThan(Convert.ToDecimal(1)) || Number_properties_.IsGreaterThan(Convert.ToDecimal(9999))),
+                (Number_properties_.IsLessThan(1m) || Number_properties_.IsGreaterThan(9999m)),
                 "Box 9 must be greater than zero or blank.",
                 new string[] { "Number_properties_" }
           );

@@ -45,42 +45,42 @@ namespace FireFormData.Forms2020
         /// Each text property passes through Truncate with the same limit on set and on get, and
         /// null stays null instead of becoming text. A 25-character EIN is kept to 20 here.
         /// </summary>
-        public string FILERS_employer_ID_no_ { get => _FILERS_employer_ID_no_ == null ? (string) null : _FILERS_employer_ID_no_.Truncate(20); set => _FILERS_employer_ID_no_ = value == null ? (string) null : value.Truncate(20); }
-        public string FILERS_Name1_ { get => _FILERS_Name1_ == null ? (string) null : _FILERS_Name1_.Truncate(40); set => _FILERS_Name1_ = value == null ? (string) null : value.Truncate(40); }
-        public string FILERS_address_1_ { get => _FILERS_address_1_ == null ? (string) null : _FILERS_address_1_.Truncate(250); set => _FILERS_address_1_ = value == null ? (string) null : value.Truncate(250); }
-        public string FILERS_address_2_ { get => _FILERS_address_2_ == null ? (string) null : _FILERS_address_2_.Truncate(250); set => _FILERS_address_2_ = value == null ? (string) null : value.Truncate(250); }
-        public string FILERS_city_ { get => _FILERS_city_ == null ? (string) null : _FILERS_city_.Truncate(60); set => _FILERS_city_ = value == null ? (string) null : value.Truncate(60); }
+        public string FILERS_employer_ID_no_ { get => _FILERS_employer_ID_no_ == null ? null : _FILERS_employer_ID_no_.Truncate(20); set => _FILERS_employer_ID_no_ = value == null ? null : value.Truncate(20); }
+        public string FILERS_Name1_ { get => _FILERS_Name1_ == null ? null : _FILERS_Name1_.Truncate(40); set => _FILERS_Name1_ = value == null ? null : value.Truncate(40); }
+        public string FILERS_address_1_ { get => _FILERS_address_1_ == null ? null : _FILERS_address_1_.Truncate(250); set => _FILERS_address_1_ = value == null ? null : value.Truncate(250); }
+        public string FILERS_address_2_ { get => _FILERS_address_2_ == null ? null : _FILERS_address_2_.Truncate(250); set => _FILERS_address_2_ = value == null ? null : value.Truncate(250); }
+        public string FILERS_city_ { get => _FILERS_city_ == null ? null : _FILERS_city_.Truncate(60); set => _FILERS_city_ = value == null ? null : value.Truncate(60); }
         /// <summary>
         /// State and country are also upper-cased, so "ny" reads back as "NY". Validation and the
         /// combined address lines see only the upper-case form.
         /// </summary>
-        public string FILERS_state_ { get => _FILERS_state_ == null ? (string) null : _FILERS_state_.Truncate(25).ToUpper(); set => _FILERS_state_ = value == null ? (string) null : value.Truncate(25).ToUpper(); }
-        public string FILERS_country_ { get => _FILERS_country_ == null ? (string) null : _FILERS_country_.Truncate(100).ToUpper(); set => _FILERS_country_ = value == null ? (string) null : value.Truncate(100).ToUpper(); }
-        public string FILERS_ZIP_code_ { get => _FILERS_ZIP_code_ == null ? (string) null : _FILERS_ZIP_code_.Truncate(15); set => _FILERS_ZIP_code_ = value == null ? (string) null : value.Truncate(15); }
-        public string FILERS_telephone_number_ { get => _FILERS_telephone_number_ == null ? (string) null : _FILERS_telephone_number_.Truncate(25); set => _FILERS_telephone_number_ = value == null ? (string) null : value.Truncate(25); }
-        public string FILERS_email_ { get => _FILERS_email_ == null ? (string) null : _FILERS_email_.Truncate(250); set => _FILERS_email_ = value == null ? (string) null : value.Truncate(250); }
+        public string FILERS_state_ { get => _FILERS_state_ == null ? null : _FILERS_state_.Truncate(25).ToUpper(); set => _FILERS_state_ = value == null ? null : value.Truncate(25).ToUpper(); }
+        public string FILERS_country_ { get => _FILERS_country_ == null ? null : _FILERS_country_.Truncate(100).ToUpper(); set => _FILERS_country_ = value == null ? null : value.Truncate(100).ToUpper(); }
+        public string FILERS_ZIP_code_ { get => _FILERS_ZIP_code_ == null ? null : _FILERS_ZIP_code_.Truncate(15); set => _FILERS_ZIP_code_ = value == null ? null : value.Truncate(15); }
+        public string FILERS_telephone_number_ { get => _FILERS_telephone_number_ == null ? null : _FILERS_telephone_number_.Truncate(25); set => _FILERS_telephone_number_ = value == null ? null : value.Truncate(25); }
+        public string FILERS_email_ { get => _FILERS_email_ == null ? null : _FILERS_email_.Truncate(250); set => _FILERS_email_ = value == null ? null : value.Truncate(250); }
         /// <summary>
         /// The student TIN is capped at 11 characters.
         /// </summary>
-        public string STUDENTS_TIN_ { get => _STUDENTS_TIN_ == null ? (string) null : _STUDENTS_TIN_.Truncate(11); set => _STUDENTS_TIN_ = value == null ? (string) null : value.Truncate(11); }
+        public string STUDENTS_TIN_ { get => _STUDENTS_TIN_ == null ? null : _STUDENTS_TIN_.Truncate(11); set => _STUDENTS_TIN_ = value == null ? null : value.Truncate(11); }
         /// <summary>
         /// Nullable bools and decimals have no limits. Null means the box is left unset.
         /// </summary>
         public bool? TIN_verification_ { get; set; }
-        public string STUDENTS_Name1_ { get => _STUDENTS_Name1_ == null ? (string) null : _STUDENTS_Name1_.Truncate(250); set => _STUDENTS_Name1_ = value == null ? (string) null : value.Truncate(250); }
-        public string STUDENTS_Name2_ { get => _STUDENTS_Name2_ == null ? (string) null : _STUDENTS_Name2_.Truncate(250); set => _STUDENTS_Name2_ = value == null ? (string) null : value.Truncate(250); }
-        public string STUDENTS_address_1_ { get => _STUDENTS_address_1_ == null ? (string) null : _STUDENTS_address_1_.Truncate(250); set => _STUDENTS_address_1_ = value == null ? (string) null : value.Truncate(250); }
-        public string STUDENTS_address_2_ { get => _STUDENTS_address_2_ == null ? (string) null : _STUDENTS_address_2_.Truncate(250); set => _STUDENTS_address_2_ = value == null ? (string) null : value.Truncate(250); }
+        public string STUDENTS_Name1_ { get => _STUDENTS_Name1_ == null ? null : _STUDENTS_Name1_.Truncate(250); set => _STUDENTS_Name1_ = value == null ? null : value.Truncate(250); }
+        public string STUDENTS_Name2_ { get => _STUDENTS_Name2_ == null ? null : _STUDENTS_Name2_.Truncate(250); set => _STUDENTS_Name2_ = value == null ? null : value.Truncate(250); }
+        public string STUDENTS_address_1_ { get => _STUDENTS_address_1_ == null ? null : _STUDENTS_address_1_.Truncate(250); set => _STUDENTS_address_1_ = value == null ? null : value.Truncate(250); }
+        public string STUDENTS_address_2_ { get => _STUDENTS_address_2_ == null ? null : _STUDENTS_address_2_.Truncate(250); set => _STUDENTS_address_2_ = value == null ? null : value.Truncate(250); }
         /// <summary>
         /// Limits differ between the two parties. Student city allows 250 characters and filer city
         /// 60. Student ZIP allows 25 and filer ZIP 15.
         /// </summary>
-        public string STUDENTS_city_ { get => _STUDENTS_city_ == null ? (string) null : _STUDENTS_city_.Truncate(250); set => _STUDENTS_city_ = value == null ? (string) null : value.Truncate(250); }
-        public string STUDENTS_state_ { get => _STUDENTS_state_ == null ? (string) null : _STUDENTS_state_.Truncate(25).ToUpper(); set => _STUDENTS_state_ = value == null ? (string) null : value.Truncate(25).ToUpper(); }
-        public string STUDENTS_country_ { get => _STUDENTS_country_ == null ? (string) null : _STUDENTS_country_.Truncate(100).ToUpper(); set => _STUDENTS_country_ = value == null ? (string) null : value.Truncate(100).ToUpper(); }
-        public string STUDENTS_ZIP_ { get => _STUDENTS_ZIP_ == null ? (string) null : _STUDENTS_ZIP_.Truncate(25); set => _STUDENTS_ZIP_ = value == null ? (string) null : value.Truncate(25); }
-        public string Recipient_email_ { get => _Recipient_email_ == null ? (string) null : _Recipient_email_.Truncate(250); set => _Recipient_email_ = value == null ? (string) null : value.Truncate(250); }
-        public string Recipient_phone_ { get => _Recipient_phone_ == null ? (string) null : _Recipient_phone_.Truncate(25); set => _Recipient_phone_ = value == null ? (string) null : value.Truncate(25); }
+        public string STUDENTS_city_ { get => _STUDENTS_city_ == null ? null : _STUDENTS_city_.Truncate(250); set => _STUDENTS_city_ = value == null ? null : value.Truncate(250); }
+        public string STUDENTS_state_ { get => _STUDENTS_state_ == null ? null : _STUDENTS_state_.Truncate(25).ToUpper(); set => _STUDENTS_state_ = value == null ? null : value.Truncate(25).ToUpper(); }
+        public string STUDENTS_country_ { get => _STUDENTS_country_ == null ? null : _STUDENTS_country_.Truncate(100).ToUpper(); set => _STUDENTS_country_ = value == null ? null : value.Truncate(100).ToUpper(); }
+        public string STUDENTS_ZIP_ { get => _STUDENTS_ZIP_ == null ? null : _STUDENTS_ZIP_.Truncate(25); set => _STUDENTS_ZIP_ = value == null ? null : value.Truncate(25); }
+        public string Recipient_email_ { get => _Recipient_email_ == null ? null : _Recipient_email_.Truncate(250); set => _Recipient_email_ = value == null ? null : value.Truncate(250); }
+        public string Recipient_phone_ { get => _Recipient_phone_ == null ? null : _Recipient_phone_.Truncate(25); set => _Recipient_phone_ = value == null ? null : value.Truncate(25); }
         /// <summary>
         /// Box amounts are decimals, so their format and digit-count rules live in FormValidation,
         /// not in the setters.
@@ -93,7 +93,7 @@ namespace FireFormData.Forms2020
         public bool? half_time_student_ { get; set; }
         public bool? graduate_student_ { get; set; }
         public decimal? contract_reimb_refund_ { get; set; }
-        public string Service_Provider_Acct_No_ { get => _Service_Provider_Acct_No_ == null ? (string) null : _Service_Provider_Acct_No_.Truncate(20); set => _Service_Provider_Acct_No_ = value == null ? (string) null : value.Truncate(20); }
+        public string Service_Provider_Acct_No_ { get => _Service_Provider_Acct_No_ == null ? null : _Service_Provider_Acct_No_.Truncate(20); set => _Service_Provider_Acct_No_ = value == null ? null : value.Truncate(20); }
         public bool? CORRECTED_ { get; set; }
         public bool? VOID_ { get; set; }
         /// <summary>
