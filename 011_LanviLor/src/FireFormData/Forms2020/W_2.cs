@@ -666,25 +666,25 @@ namespace FireFormData.Forms2020
                 "A corresponding value must be entered if a code is entered in Box 12a, 12b, 12c, or 12d. A value of zero is allowed.", 
                 nameof(_12_code_d_), nameof(_12_amt_d_));
 
-            // #42.2 Box 4 must be zero or blank if both Boxes 3 and 7 equal zero or are blank.
+            // Box 4 must be zero or blank if both Boxes 3 and 7 equal zero or are blank.
             ValidateTrue(
                 (Social_security_wages_.IsZero() && Social_security_tips_.IsZero()) && !Social_security_withheld_.IsZero(), 
                 "Box 4 must be zero or blank if the sum of Box 3 and Box 7 equal zero or are blank.", 
                 nameof(Social_security_tips_), nameof(Social_security_wages_), nameof(Social_security_withheld_));
 
-            // #42.3 Amount in Box 4 must be less than sum of Box 3 and Box 7.
+            // Amount in Box 4 must be less than sum of Box 3 and Box 7.
             ValidateTrue(
                 !Social_security_withheld_.IsZero() && Social_security_withheld_.IsGreaterThanOrEqualTo(Social_security_wages_, Social_security_tips_), 
                 "Amount in Box 4 must be less than sum of Box 3 and Box 7.", 
                 nameof(Social_security_tips_), nameof(Social_security_wages_), nameof(Social_security_withheld_));
 
-            // #42.5 Sum of Box 3 and Box 7 must not be greater than $137,700
+            // Sum of Box 3 and Box 7 must not be greater than $137,700
             ValidateTrue(
                 ((decimal?)137700).IsLessThan(Social_security_wages_, Social_security_tips_), 
                 "The sum of Box 3 and Box 7 must not be greater than $137,700.", 
                 nameof(Social_security_wages_), nameof(Social_security_tips_));
 
-            // #52 - Amount in Box 2 must be less than or equal to amount in Box 1 plus Box 14.
+            // Amount in Box 2 must be less than or equal to amount in Box 1 plus Box 14.
             ValidateTrue(
                 !Federal_tax_withheld_.IsZero() && Federal_tax_withheld_.IsGreaterThan(Wages_tips_other_, Other_amt_a_, Other_amt_b_, Other_amt_c_),
                 "Amount in Box 2 must be less than or equal to amount in Box 1 plus Box 14.", 
