@@ -24,7 +24,7 @@ Partial Public Class IrsForm1099Buc
             End If
 
             '.----- Filer Address ----
-            Vm.CurrRecipientVm.ParentFilerVm.TaxId = CStr(DataEncryption.Decrypt(BaseIrsFormVm.DtFiler.Rows(0).Item("TaxId").ToString()))
+            Vm.CurrRecipientVm.ParentFilerVm.TaxId = DataEncryption.Decrypt(BaseIrsFormVm.DtFiler.Rows(0).Item("TaxId").ToString())
             Vm.CurrRecipientVm.ParentFilerVm.EntityName1 = BaseIrsFormVm.DtFiler.Rows(0).Item("EntityName1").ToString()
             Vm.CurrRecipientVm.ParentFilerVm.EntityName2 = BaseIrsFormVm.DtFiler.Rows(0).Item("EntityName2").ToString()
             txtFederalNum.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
@@ -75,7 +75,7 @@ Partial Public Class IrsForm1099Buc
             txtCompanyName.Text = Vm.CurrRecipientVm.ParentCompany
             '.---------------------- Recipient Info ----------------------
             '.--- Tax ID No ---
-            Vm.CurrRecipientVm.TaxId = CStr(DataEncryption.Decrypt(BaseIrsFormVm.DtTax.Rows(0).Item("TaxId").ToString()))
+            Vm.CurrRecipientVm.TaxId = DataEncryption.Decrypt(BaseIrsFormVm.DtTax.Rows(0).Item("TaxId").ToString())
             txtTaxpayerNo.Text = Vm.CurrRecipientVm.TaxId
 
             '.--- First Name ---

@@ -16,7 +16,7 @@ Partial Public Class IrsForm1099GUc
         If BaseIrsFormVm.DtFiler.Rows.Count > 0 Then
             If Vm.currRecipientVm.ParentFilerVm Is Nothing Then Vm.currRecipientVm.ParentFilerVm = New FilerVm
             ' The stored TaxId is encrypted and is decrypted before it is shown.
-            Vm.currRecipientVm.ParentFilerVm.TaxId = CStr(DataEncryption.Decrypt(BaseIrsFormVm.DtFiler.Rows(0)("TaxId").ToString()))
+            Vm.currRecipientVm.ParentFilerVm.TaxId = DataEncryption.Decrypt(BaseIrsFormVm.DtFiler.Rows(0)("TaxId").ToString())
             Vm.currRecipientVm.ParentFilerVm.EntityName1 = BaseIrsFormVm.DtFiler.Rows(0)("EntityName1").ToString()
             Vm.currRecipientVm.ParentFilerVm.EntityName2 = BaseIrsFormVm.DtFiler.Rows(0)("EntityName2").ToString()
             txtFederalNum.Text = Vm.currRecipientVm.ParentFilerVm.TaxId
@@ -52,7 +52,7 @@ Partial Public Class IrsForm1099GUc
             Vm.currRecipientVm.ParentCompany = BaseIrsFormVm.DtTax.Rows(0)("EntityName2").ToString()
             Vm.currRecipientVm.EntityName2 = BaseIrsFormVm.DtTax.Rows(0)("EntityName2").ToString()
             txtCompanyName.Text = Vm.currRecipientVm.ParentCompany
-            Vm.currRecipientVm.TaxId = CStr(DataEncryption.Decrypt(BaseIrsFormVm.DtTax.Rows(0)("TaxId").ToString()))
+            Vm.currRecipientVm.TaxId = DataEncryption.Decrypt(BaseIrsFormVm.DtTax.Rows(0)("TaxId").ToString())
             txtTaxpayerNo.Text = Vm.currRecipientVm.TaxId
             Vm.currRecipientVm.PersonNameFirst = BaseIrsFormVm.DtTax.Rows(0)("PersNameFirst").ToString()
             txtRecipientNameFirst.Text = Vm.currRecipientVm.PersonNameFirst.ToString
@@ -92,7 +92,7 @@ Partial Public Class IrsForm1099GUc
             ' The state lookup is keyed by the recipient's state code and the filer id. State 1
             ' and its ID are filled only when a match exists and the recipient country is US;
             ' otherwise they keep their current text.
-            Dim dt As DataTable = New StateCodeVm().GetStateByStateCode(CStr(BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString.Trim), CInt(BaseIrsFormVm.DtFiler.Rows(0)("filerId").ToString()))
+            Dim dt As DataTable = New StateCodeVm().GetStateByStateCode(BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString.Trim, CInt(BaseIrsFormVm.DtFiler.Rows(0)("filerId").ToString()))
             If dt.Rows.Count > 0 Then
                 If BaseIrsFormVm.DtTax.Rows(0)("AddressCountryCode").ToString().ToUpper().Trim() = "US" Then
                     txtState1.Text = BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString().ToUpper().Trim()
@@ -117,7 +117,7 @@ Partial Public Class IrsForm1099GUc
             Return ""
         Else
             dbDataNum = Replace(dbDataNum, ",", String.Empty)
-            Return CStr(CDec(dbDataNum).ToString("#,###,###,##0.00"))
+            Return CDec(dbDataNum).ToString("#,###,###,##0.00")
         End If
     End Function
 

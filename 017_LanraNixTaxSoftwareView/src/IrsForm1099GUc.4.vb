@@ -278,7 +278,7 @@ Partial Public Class IrsForm1099GUc
             If Vm.CurrRecipientVm.ParentFilerVm Is Nothing Then
                 Vm.CurrRecipientVm.ParentFilerVm = New FilerVm
             End If
-            Vm.CurrRecipientVm.ParentFilerVm.TaxId = CStr(DataEncryption.Decrypt(BaseIrsFormVm.DtFiler.Rows(0)("TaxId").ToString()))
+            Vm.CurrRecipientVm.ParentFilerVm.TaxId = DataEncryption.Decrypt(BaseIrsFormVm.DtFiler.Rows(0)("TaxId").ToString())
             Vm.CurrRecipientVm.ParentFilerVm.EntityName1 = BaseIrsFormVm.DtFiler.Rows(0)("EntityName1").ToString()
             Vm.CurrRecipientVm.ParentFilerVm.EntityName2 = BaseIrsFormVm.DtFiler.Rows(0)("EntityName2").ToString()
             txtFederalNum.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
