@@ -167,7 +167,6 @@ Partial Public Class IrsForm1099Buc
     Public Function GetNumEmpty(ByVal dbDataNum As String) As String
 
 
-        'DOTNET-268-Tool doesn't "accept" numerical entry of .00 into "Other Tax Withheld" field
         If String.IsNullOrEmpty(dbDataNum.Trim()) Then
             Return ""
         Else
@@ -178,7 +177,6 @@ Partial Public Class IrsForm1099Buc
             Return String.Format("{0:#,###,###,##0.00;(#,###,###,##0.00)}", CDec(dbDataNum))
         End If
 
-        'End DOTNET-268-Tool doesn't "accept" numerical entry of .00 into "Other Tax Withheld" field
 
     End Function
 

@@ -9,7 +9,6 @@ Partial Public Class IrsForm1099GUc
     ''' <summary>
     ''' fills controls with database values
     ''' </summary>
-    ''' <remarks>PV 30399 and PV-30400 changes</remarks>
     Private Sub FillTaxData()
         ' With no tax rows, every box keeps its previous text and chkIsVoid keeps its enabled
         ' state.
@@ -28,10 +27,9 @@ Partial Public Class IrsForm1099GUc
         txtAccountNumber.Text = BaseIrsFormVm.DtTax.Rows(0)("AccountNumber").ToString()
         txtAmtUnemployment.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("AmtUnemployment").ToString())
         txtAmtStateRefunds.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("AmtStateRefunds").ToString())
-        txtBox2TaxYear.Text = BaseIrsFormVm.DtTax.Rows(0)("Box2TaxYear").ToString()  'Dts 2015 target
+        txtBox2TaxYear.Text = BaseIrsFormVm.DtTax.Rows(0)("Box2TaxYear").ToString()
         'NEW FIEDLS
         txtAmtFederalTax.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("AmtFederalTax").ToString())
-        'PV-32028 -added new field for rtaa
         txtAmtRTAA.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("AmtRTAA").ToString())
         txtAmtGrants.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("AmtGrants").ToString())
         txtAmtAgriculture.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("AmtAgriculture").ToString())
@@ -69,12 +67,10 @@ Partial Public Class IrsForm1099GUc
         AddHandler txtAmtStateRefunds.TextChanged, AddressOf TextBox_TextChanged
         AddHandler txtBox2TaxYear.TextChanged, AddressOf TextBox_TextChanged
         AddHandler txtAmtFederalTax.TextChanged, AddressOf TextBox_TextChanged
-        'PV-32028 -added new fields
         AddHandler txtAmtRTAA.TextChanged, AddressOf TextBox_TextChanged
         AddHandler txtAmtGrants.TextChanged, AddressOf TextBox_TextChanged
         AddHandler txtAmtAgriculture.TextChanged, AddressOf TextBox_TextChanged
         AddHandler txtAmtMarketGain.TextChanged, AddressOf TextBox_TextChanged
-        'DTS 2015 (adding to fix missing event firings)
         AddHandler txtAmtFederalTax.TextChanged, AddressOf TextBox_TextChanged
         AddHandler txtStateTaxWithheld1.TextChanged, AddressOf TextBox_TextChanged
         AddHandler txtStateTaxWithheld2.TextChanged, AddressOf TextBox_TextChanged
@@ -88,7 +84,6 @@ Partial Public Class IrsForm1099GUc
         AddHandler txtAmtUnemployment.KeyPress, AddressOf AmtBox_KeyPress
         AddHandler txtAmtStateRefunds.KeyPress, AddressOf AmtBox_KeyPress
         AddHandler txtAmtFederalTax.KeyPress, AddressOf AmtBox_KeyPress
-        'PV-32028 -added new fields
         AddHandler txtAmtRTAA.KeyPress, AddressOf AmtBox_KeyPress
         AddHandler txtAmtGrants.KeyPress, AddressOf AmtBox_KeyPress
         AddHandler txtAmtAgriculture.KeyPress, AddressOf AmtBox_KeyPress
@@ -99,7 +94,6 @@ Partial Public Class IrsForm1099GUc
         AddHandler txtAmtUnemployment.Leave, AddressOf AmtBox_Leave
         AddHandler txtAmtStateRefunds.Leave, AddressOf AmtBox_Leave
         AddHandler txtAmtFederalTax.Leave, AddressOf AmtBox_Leave
-        'PV-32028 -added new fields
         AddHandler txtAmtRTAA.Leave, AddressOf AmtBox_Leave
         AddHandler txtAmtGrants.Leave, AddressOf AmtBox_Leave
         AddHandler txtAmtAgriculture.Leave, AddressOf AmtBox_Leave
@@ -110,7 +104,7 @@ Partial Public Class IrsForm1099GUc
     End Sub
 
     Private Sub StateBox_Leave(sender As Object, e As EventArgs)
-        'PV-49050 2015 changes - this method is written to make the text in the text boxes uppercase when the control is left
+        'This method is written to make the text in the text boxes uppercase when the control is left
         Dim sbxTextBox As System.Windows.Forms.TextBox
         ' The cast throws unless the sender is a TextBox.
         sbxTextBox = CType(sender, System.Windows.Forms.TextBox)
@@ -124,7 +118,6 @@ Partial Public Class IrsForm1099GUc
     ''' </summary>
     Private Sub IrsForm1099gUC_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtBox2TaxYear.KeyPress, Me.KeyPress
         '*********************************************************************
-        'PV-51883 W2 UI-Textbox need filters 2015
         '   Preventing characters for the below fields in case of keypress event itself
         '   Copied this event from Irs1099MisUC.vb file as it is common
         '   for all 1099 forms
@@ -150,14 +143,13 @@ Partial Public Class IrsForm1099GUc
     ''' <summary>
     ''' displays Filer screen as modal dialog, updates/saves data
     ''' </summary>
-    ''' <remarks>PV-30399 and PV-30400
-    ''' PV-29592 changes for the recipient and payer datagridview(filers) have their own index
+    ''' <remarks>The recipient and payer datagridview(filers) have their own index
     ''' so they are removed from global varible _selectedDGVRowIndex</remarks>
     Private Sub Recipient_Click(sender As Object, e As EventArgs) Handles txtRecipientNameMiddleInitial.Click, txtRecipientNameLast.Click, txtRecipientNameFirst.Click, txtRecipientNameSuffix.Click, txtTaxpayerNo.Click, txtRecipientAddressLine2.Click, txtRecipientAddressLine1.Click, txtCompanyName.Click
         ' TryCast gives Nothing when the parent form is not a DataList, and the grid access below
         ' then throws. This control must be hosted in a DataList.
         Dim MyDatalist As DataList = TryCast(Me.ParentForm, DataList)
-        'PV-28823(GA-490) changes for the recipient and filer datagridview have their own index
+        'The recipient and filer datagridview have their own index
         'so they are removed from global varible _selectedDGVRowIndex 
         If String.IsNullOrEmpty(Vm.TransId) Then
             If MyDatalist.dgvRecipFormsNotReadyForFiling.CurrentCell Is Nothing Then
@@ -203,7 +195,6 @@ Partial Public Class IrsForm1099GUc
 
         Else
             Dim selectedRecipientVm As RecipientVm = New RecipientVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, Vm.RecipientId)
-            'PV-27363 2015 changes 
             Dim rform As Filer = New Filer(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm, selectedRecipientVm, Filer.EntityTypeEnum.F1099Recipient)
             rform.ShowDialog()
             rform.Dispose()
@@ -330,13 +321,12 @@ Partial Public Class IrsForm1099GUc
         txtCompanyName.Text = String.Empty
     End Sub
     ''' <summary>
-    ''' PV-58931 Added new check box for Post filing
+    ''' Added new check box for Post filing
     ''' </summary>
-    ''' <remarks>PV-58931 Resetting the Data fields on check box click with out any post saving even though the data has not been saved</remarks>
+    ''' <remarks>Resetting the Data fields on check box click with out any post saving even though the data has not been saved</remarks>
     Private Sub chkIsVoid_CheckedChanged(sender As Object, e As EventArgs) Handles chkIsVoid.CheckedChanged
         ' Only checking the box acts. Clearing it does nothing here.
         If chkIsVoid.Checked Then
-            'PV-51883 W2 UI-Textbox need filters 2015
             '   Changed the order of the below message box's choices
             '   so that by default YES will be selected
             If (MsgBox("Are you sure you want to delete this 1099-G transaction?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "1099-G") = MsgBoxResult.Yes) Then
