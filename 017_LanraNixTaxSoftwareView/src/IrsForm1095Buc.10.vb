@@ -11,8 +11,8 @@ Partial Public Class IrsForm1095Buc
     Private Sub IrsFormFilerChange_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtL17_TIN.KeyPress, txtL18_TIN.KeyPress,
          txtL19_TIN.KeyPress, txtL20_TIN.KeyPress, txtL21_TIN.KeyPress, txtL22_TIN.KeyPress, txtL23_TIN.KeyPress, txtL24_TIN.KeyPress, txtL25_TIN.KeyPress, txtL26_TIN.KeyPress, txtL27_TIN.KeyPress,
          txtL28_TIN.KeyPress, txtL29_TIN.KeyPress, txtL30_TIN.KeyPress, txtL31_TIN.KeyPress, txtL32_TIN.KeyPress, txtL33_TIN.KeyPress, txtL34_TIN.KeyPress
-        ' When _changeCode is 8, no key filtering or dash insertion happens.
-        If _changeCode <> 8 Then
+        ' After Backspace, no key filtering or dash insertion happens.
+        If _changeCode <> Keys.Back Then
             If Not Char.IsNumber(e.KeyChar) Then
                 e.Handled = True
             End If
@@ -29,7 +29,7 @@ Partial Public Class IrsForm1095Buc
         End If
     End Sub
     Private Sub txtEmployerEin_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtEmployerEin.KeyPress
-        If _changeCode <> 8 Then
+        If _changeCode <> Keys.Back Then
             If Not Char.IsNumber(e.KeyChar) And e.KeyChar <> ChrW(Keys.Back) And e.KeyChar <> "." And e.KeyChar <> "-" Then
                 e.Handled = True
             End If
@@ -109,7 +109,7 @@ Partial Public Class IrsForm1095Buc
     End Sub
 
     Private Sub txtEmployerPostal_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtEmployerPostal.KeyPress
-        If _changeCode <> 8 Then
+        If _changeCode <> Keys.Back Then
             ' Non-US postal codes get no key filtering or formatting.
             If cboCountry.Text.ToUpper = "UNITED STATES" Then
                 If Not Char.IsNumber(e.KeyChar) And e.KeyChar <> ChrW(Keys.Back) And e.KeyChar <> "." And e.KeyChar <> "-" Then

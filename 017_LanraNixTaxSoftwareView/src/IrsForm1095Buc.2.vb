@@ -125,9 +125,9 @@ Partial Public Class IrsForm1095Buc
        DtpL24_Dob.TextChanged, DtpL20_Dob.TextChanged, DtpL21_Dob.TextChanged, DtpL18_Dob.TextChanged, DtpL23_Dob.TextChanged,
        DtpL19_Dob.TextChanged, DtpL26_Dob.TextChanged, DtpL27_Dob.TextChanged, DtpL25_Dob.TextChanged, DtpL17_Dob.TextChanged,
        DtpL34_Dob.TextChanged, DtpL33_Dob.TextChanged
-        ' Key code 8 is Keys.Back. After a Backspace the slash is not re-added, otherwise deleting
+        ' After a Backspace the slash is not re-added, otherwise deleting
         ' a slash would put it straight back. Empty text is skipped too.
-        If Not (_changeCode = 8 Or String.IsNullOrEmpty(sender.text)) Then
+        If Not (_changeCode = Keys.Back Or String.IsNullOrEmpty(sender.text)) Then
             CType(sender, TextBox).ForeColor = Color.Black
             ' Counts digits without slashes and appends "/" after the month and the day. For
             ' example, "12" becomes "12/" and "12/31" becomes "12/31/". Setting Text raises

@@ -123,8 +123,8 @@ Partial Public Class IrsForm1099GUc
         '   for all 1099 forms
         '*********************************************************************
         If Not Char.IsNumber(e.KeyChar) Then
-            ' Chr(8) is backspace, and it is let through so digits can still be deleted.
-            If Not e.KeyChar = Chr(8) Then
+            ' Backspace is let through so digits can still be deleted.
+            If Not e.KeyChar = ChrW(Keys.Back) Then
                 e.Handled = True
             End If
         End If

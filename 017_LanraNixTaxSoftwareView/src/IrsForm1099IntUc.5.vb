@@ -198,9 +198,9 @@ Partial Public Class IrsForm1099IntUc
 
 
     Private Sub txtTaxExemptAndCUSIPNo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtTaxExemptAndCUSIPNo.KeyPress
-        ' Only letters, digits and backspace (ChrW(8)) get through. Char.IsLetterOrDigit also accepts
+        ' Only letters, digits and backspace get through. Char.IsLetterOrDigit also accepts
         ' non-ASCII letters and digits, and pasted text never passes through KeyPress.
-        If Not Char.IsLetterOrDigit(e.KeyChar) AndAlso e.KeyChar <> ChrW(8) Then
+        If Not Char.IsLetterOrDigit(e.KeyChar) AndAlso e.KeyChar <> ChrW(Keys.Back) Then
             e.Handled = True
         End If
     End Sub

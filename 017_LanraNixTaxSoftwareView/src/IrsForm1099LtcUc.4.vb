@@ -259,9 +259,9 @@ Partial Public Class IrsForm1099LtcUc
     End Sub
 
     Private Sub dtpOrigination_KeyUp(ByVal sender As Object, ByVal e As EventArgs) Handles DtpCertified.TextChanged
-        ' Key code 8 is Backspace. Skipping the auto-slash while deleting lets the user remove
+        ' Skipping the auto-slash while deleting lets the user remove
         ' a slash instead of having it put back at once.
-        If Not (_changeCode = 8 Or String.IsNullOrEmpty(sender.text)) Then
+        If Not (_changeCode = Keys.Back Or String.IsNullOrEmpty(sender.text)) Then
             DtpCertified.ForeColor = Color.Black
             ' Slashes are ignored when counting digits, so "12" becomes "12/" and "12/31"
             ' becomes "12/31/". Setting Text raises TextChanged again, but the text then ends
