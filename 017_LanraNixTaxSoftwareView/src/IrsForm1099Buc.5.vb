@@ -8,21 +8,21 @@ Partial Public Class IrsForm1099Buc
 #Region "Events"
 
     Private Sub Payer_Click(sender As Object, e As EventArgs) Handles txtFilerName.Click, txtFilerAddressLine1.Click, txtFilerAddressLine2.Click, txtFilerAddressCityStateZip.Click, txtFilerPhone.Click, txtFederalNum.Click
-        Dim vf As New FilerVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm.Id, String.Empty)
+        Dim payerVm As New FilerVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm.Id, String.Empty)
 
-        Dim ar As New Filer(_currMdiHostVm, vf, Nothing, Filer.EntityTypeEnum.FFiler)
-        ar.cboKindOfPayer.DataSource = EnumUtil.GetListEnumDescriptions(Of KindOfPayerEnum)()
-        ar.cboKindOfPayer.DisplayMember = "Value"
-        ar.cboKindOfPayer.ValueMember = "Key"
-        ar.cboKindOfEmployer.DataSource = EnumUtil.GetListEnumDescriptions(Of KindOfEmployerEnum)()
-        ar.cboKindOfEmployer.DisplayMember = "Value"
-        ar.cboKindOfEmployer.ValueMember = "Key"
+        Dim payerForm As New Filer(_currMdiHostVm, payerVm, Nothing, Filer.EntityTypeEnum.FFiler)
+        payerForm.cboKindOfPayer.DataSource = EnumUtil.GetListEnumDescriptions(Of KindOfPayerEnum)()
+        payerForm.cboKindOfPayer.DisplayMember = "Value"
+        payerForm.cboKindOfPayer.ValueMember = "Key"
+        payerForm.cboKindOfEmployer.DataSource = EnumUtil.GetListEnumDescriptions(Of KindOfEmployerEnum)()
+        payerForm.cboKindOfEmployer.DisplayMember = "Value"
+        payerForm.cboKindOfEmployer.ValueMember = "Key"
 
-        ar.GetData()
-        ar.StartPosition = FormStartPosition.CenterParent
+        payerForm.GetData()
+        payerForm.StartPosition = FormStartPosition.CenterParent
 
-        ar.ShowDialog(Me)
-        ar.Dispose()
+        payerForm.ShowDialog(Me)
+        payerForm.Dispose()
         ' With no recipient name and no company on screen, the dialog was opened from an empty
         ' form. Only payer data is reloaded and the rest is reset. Otherwise the payer and the
         ' current recipient are both reread and redrawn.

@@ -228,8 +228,8 @@ Partial Public Class IrsForm1099IntUc
                                                                       txtFilerAddressLine2.Click, txtFilerAddressCityStateZip.Click, txtFilerPhone.Click
         ' A fresh FilerVm is built for the current payer id, so the editor loads that payer rather
         ' than sharing the panel's view model.
-        Dim fl = New ViewModel.FilerVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm.Id, String.Empty)
-        Dim frmadd As New Filer(_currMdiHostVm, fl, Nothing, Filer.EntityTypeEnum.FFiler)
+        Dim payerVm = New ViewModel.FilerVm(_currMdiHostVm, Vm.CurrRecipientVm.ParentFilerVm.Id, String.Empty)
+        Dim frmadd As New Filer(_currMdiHostVm, payerVm, Nothing, Filer.EntityTypeEnum.FFiler)
         With frmadd
             .cboKindOfPayer.DataSource = LanraNix.Utilities.EnumUtil.GetListEnumDescriptions(Of LanraNix.TaxSoftware.Enums.KindOfPayerEnum)()
             .cboKindOfPayer.DisplayMember = "Value"

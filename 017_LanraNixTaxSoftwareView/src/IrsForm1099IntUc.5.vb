@@ -36,15 +36,15 @@ Partial Public Class IrsForm1099IntUc
             Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince = BaseIrsFormVm.DtFiler.Rows(0)("AddressStateOrProvince").ToString
             Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode = BaseIrsFormVm.DtFiler.Rows(0)("AddressCountryCode").ToString
             Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode = BaseIrsFormVm.DtFiler.Rows(0)("AddressPostalCode").ToString
-            Dim strCounty As String
+            Dim strCountry As String
             ' Any country code other than US, in any letter case, adds the country name. US gives
             ' "Austin, TX 78701". FR gives "Lyon, ARA , <country name>, 69001".
             If UCase(Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) <> "US" Then
-                strCounty = ", " + Me.Vm.GetCountry(Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) + ", "
+                strCountry = ", " + Me.Vm.GetCountry(Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) + ", "
             Else
-                strCounty = ""
+                strCountry = ""
             End If
-            Me.txtFilerAddressCityStateZip.Text = Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.City + ", " + Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince + " " + strCounty + Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode
+            Me.txtFilerAddressCityStateZip.Text = Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.City + ", " + Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince + " " + strCountry + Me.Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode
             If Me.Vm.CurrRecipientVm.ParentFilerVm.Phone Is Nothing Then
                 Me.Vm.CurrRecipientVm.ParentFilerVm.Phone = New PhoneNumberVm
             End If

@@ -241,18 +241,18 @@ Partial Public Class IrsForm1099LtcUc
 
 
     Private Sub AmtBox_Leave(sender As Object, e As EventArgs)
-        Dim tb_City As TextBox = DirectCast(sender, TextBox)
-        Dim strAmt As String = tb_City.Text
+        Dim amtBox As TextBox = DirectCast(sender, TextBox)
+        Dim strAmt As String = amtBox.Text
         ' 16 characters fit a formatted amount such as "9,999,999,999.99".
-        tb_City.MaxLength = 16
+        amtBox.MaxLength = 16
         ' Commas are removed so that an amount already formatted on an earlier leave is parsed
         ' again as a plain number.
         strAmt = Replace(strAmt, ",", String.Empty)
         ' The flag passed to FormatNumber follows the Corrected box.
         If chkIsCorrected.Checked Then
-            tb_City.Text = ValidationList.FormatNumber(strAmt, True)
+            amtBox.Text = ValidationList.FormatNumber(strAmt, True)
         Else
-            tb_City.Text = ValidationList.FormatNumber(strAmt, False)
+            amtBox.Text = ValidationList.FormatNumber(strAmt, False)
         End If
     End Sub
 End Class
