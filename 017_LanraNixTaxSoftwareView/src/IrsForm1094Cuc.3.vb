@@ -415,7 +415,7 @@ Partial Public Class IrsForm1094Cuc
         'Build ALE TRADE OR Business NAME List
         Vm.ALENameList = New List(Of String)
 
-        Dim NameList As New TextBox
+        Dim NameList As TextBox
         ' 0 To 29 is inclusive, which gives 30 entries. Entry i comes from control i + 36, so i =
         ' 0 reads Name36 and i = 29 reads Name65.
         For i = 0 To 29
@@ -433,7 +433,7 @@ Partial Public Class IrsForm1094Cuc
         'Build ALE EIN List
         Vm.ALEEINList = New List(Of String)
 
-        Dim EinList As New TextBox
+        Dim EinList As TextBox
         ' Same 0 To 29 range as the name loop. Both lists always come out with 30 entries, empty
         ' boxes included as empty strings.
         For o = 0 To 29

@@ -18,7 +18,7 @@ Partial Public Class IrsForm1095Buc
     Private Sub CopyDataToList()
         'for firstname 
         Vm.FNameList = New List(Of String)
-        Dim lblFname As New Label
+        Dim lblFname As Label
         For count As Integer = 0 To 17
             ' Find with True also searches nested containers. Every named control must exist and
             ' be a Label, or this line throws.
@@ -29,7 +29,7 @@ Partial Public Class IrsForm1095Buc
         Next
         'for MiddleName 
         Vm.MNameList = New List(Of String)
-        Dim lblMname As New Label
+        Dim lblMname As Label
         For count As Integer = 0 To 17
             lblMname = Me.Controls.Find("lblL" + (count + 17).ToString + "_MI", True).FirstOrDefault
             Vm.MNameList.Insert(count, lblMname.Text)
@@ -37,7 +37,7 @@ Partial Public Class IrsForm1095Buc
 
         'for LastName 
         Vm.LNameList = New List(Of String)
-        Dim lblLname As New Label
+        Dim lblLname As Label
         For count As Integer = 0 To 17
             lblLname = Me.Controls.Find("lblL" + (count + 17).ToString + "_LastName", True).FirstOrDefault
             Vm.LNameList.Insert(count, lblLname.Text)
@@ -61,7 +61,7 @@ Partial Public Class IrsForm1095Buc
 
         'For isAll month checkboxs 
         Vm.CheckAllMonthList = New List(Of Boolean)
-        Dim AllMonthcheck As New CheckBox
+        Dim AllMonthcheck As CheckBox
         For count As Integer = 0 To 17
             ' The All Months flag is read on its own and is not derived from the twelve month
             ' boxes.
@@ -73,7 +73,7 @@ Partial Public Class IrsForm1095Buc
 
         'for each month'
         Vm.CheckMonthList = New List(Of List(Of String))
-        Dim Monthcheck As New CheckBox
+        Dim Monthcheck As CheckBox
         For count As Integer = 0 To 17
             ' One inner list per row with twelve entries, index 0 for January through 11 for
             ' December. Checked is stored as the string "True" or "False".
@@ -139,7 +139,7 @@ Partial Public Class IrsForm1095Buc
             DobText.ReadOnly = True
         Next
         ' chkIsAll_Months
-        Dim AllMonthcheck As New CheckBox
+        Dim AllMonthcheck As CheckBox
         For count As Integer = 0 To 17
             AllMonthcheck = Me.Controls.Find("chkIs" + (count + 17).ToString + "AllMonths", True).FirstOrDefault
             ' Check boxes have no ReadOnly property, so disabling them is the only way to lock
@@ -147,7 +147,7 @@ Partial Public Class IrsForm1095Buc
             AllMonthcheck.Enabled = False
         Next
         'for each month 
-        Dim Monthcheck As New CheckBox
+        Dim Monthcheck As CheckBox
         For count As Integer = 0 To 17
             Dim TempList As New List(Of String)
             'January
@@ -191,7 +191,7 @@ Partial Public Class IrsForm1095Buc
         DobText.ReadOnly = False
         Dim value As New Object
 
-        Dim AllMonthcheck As New CheckBox
+        Dim AllMonthcheck As CheckBox
         ' TryCast yields Nothing for a missing or non-CheckBox control, and setting Enabled on it
         ' then throws. The order of the months below does not matter.
         AllMonthcheck = TryCast(Me.Controls.Find("chkIs" + (i).ToString + "Jan", True).FirstOrDefault(), CheckBox)

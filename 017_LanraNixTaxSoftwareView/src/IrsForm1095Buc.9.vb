@@ -17,9 +17,9 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
     Dim form As New CoveredIndividual(_currMdiHostVm, (Integer.Parse(Mid(CStr(sender.Name()), 5, 2)) + 6).ToString, "1095-B")
     form.txtSSN.Text = String.Empty
     form.txtDOB.Text = String.Empty
-    Dim lbl As New Label
-    ' The Label and TextBox made with New in this method are replaced at once by the row's own
-    ' controls. Writing to lbl, lblMI and lblL after the dialog closes updates the panel.
+    Dim lbl As Label
+    ' lbl, lblMI and lblL are the row's own labels, so writing to them after the dialog closes
+    ' updates the panel.
     Dim lblctr2 As Control = Me.Controls.Find("lblL" & personNumber & "_FirstName", True).FirstOrDefault()
     lbl = CType(lblctr2, Label)
     'Person Number 17 check for the First name across all occurrences
@@ -38,7 +38,7 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
       form.txtDOB.Text = String.Empty
     End If
 
-    Dim lblMI As New Label
+    Dim lblMI As Label
     Dim lblctr As Control = Me.Controls.Find("lblL" & personNumber & "_MI", True).FirstOrDefault()
     lblMI = CType(lblctr, Label)
     If personNumber = "17" And lblMI.Text = "" Then
@@ -46,7 +46,7 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
     Else
       form.txtMiName.Text = lblMI.Text
     End If
-    Dim lblL As New Label
+    Dim lblL As Label
     Dim lblLn As Control = Me.Controls.Find("lblL" & personNumber & "_LastName", True).FirstOrDefault()
     lblL = CType(lblLn, Label)
     If personNumber = "17" And lblL.Text = "" Then
@@ -54,7 +54,7 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
     Else
       form.txtLastName.Text = lblL.Text
     End If
-    Dim txtTin As New TextBox
+    Dim txtTin As TextBox
     Dim txtTin1 As Control = Me.Controls.Find("txtL" & personNumber & "_TIN", True).FirstOrDefault()
     txtTin = CType(txtTin1, TextBox)
 
@@ -76,7 +76,7 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
     End If
 
 
-    Dim dtp As New TextBox
+    Dim dtp As TextBox
     Dim dtp1 As Control = Me.Controls.Find("DtpL" & personNumber & "_Dob", True).FirstOrDefault()
     dtp = CType(dtp1, TextBox)
     ' An empty row-17 birth date takes the recipient's box text as it stands.
@@ -93,7 +93,7 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
     If form.NotCancel = "Cancel" Then
       form.NotCancel = String.Empty
     ElseIf form.NotCancel = "Save" Then
-      Dim tb As New TextBox
+      Dim tb As TextBox
       Dim personNumValue As String = Mid(CStr(sender.name()), 5, 2)
       Dim txtTin2 As Control = Me.Controls.Find("txtL" & personNumValue & "_TIN", True).FirstOrDefault()
       tb = CType(txtTin2, TextBox)
@@ -101,12 +101,11 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
       ' locks them again.
       tb.Enabled = True
       tb.ReadOnly = False
-      Dim dtb As New TextBox
+      Dim dtb As TextBox
       Dim dtp2 As Control = Me.Controls.Find("DtpL" & personNumValue & "_Dob", True).FirstOrDefault()
       dtb = CType(dtp2, TextBox)
       dtb.Enabled = True
       dtb.ReadOnly = False
-      Dim chchk As New CheckBox
       Dim chk1 As CheckBox
       Dim chk As Control
       chk = Me.Controls.Find("chkIs" & personNumValue & "Jan", True).FirstOrDefault()
@@ -168,8 +167,8 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
       ' spaces, so "Ann", "" and "Lee" give "Ann  Lee" with two spaces inside.
       sender.Text = (lbl.Text & " " & lblMI.Text & " " & lblL.Text).Trim()
 
-      Dim txtTin3 As New TextBox
-      Dim dtp3 As New TextBox
+      Dim txtTin3 As TextBox
+      Dim dtp3 As TextBox
       ' Row 17 never takes the TIN or birth date typed in the dialog. If the saved first and last
       ' names match the recipient boxes, it copies txtTaxpayerNo and the recipient birth date.
       ' Otherwise it clears both. The TaxId check still reads the view model, not txtTaxpayerNo.
@@ -200,7 +199,7 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
 
 
     ElseIf form.NotCancel = "Delete" Then
-      Dim tb As New TextBox
+      Dim tb As TextBox
       Dim personNumValue() As String = Split(CStr(sender.name()), ",")
       Dim personNumValueT As String = Mid(CStr(sender.name()), 5, 2)
       Dim txtTin2 As Control = Me.Controls.Find("txtL" & personNumValueT & "_TIN", True).FirstOrDefault()
@@ -209,13 +208,12 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
       ' both Enabled and ReadOnly.
       tb.ReadOnly = True
       tb.Text = String.Empty
-      Dim dtb As New TextBox
+      Dim dtb As TextBox
       Dim dtp2 As Control = Me.Controls.Find("DtpL" & personNumValueT & "_Dob", True).FirstOrDefault()
       dtb = CType(dtp2, TextBox)
       dtb.ReadOnly = True
       dtb.Text = String.Empty
 
-      Dim chchk As New CheckBox
       Dim chk1 As CheckBox
       Dim chk As Control
       ' Each month box is unchecked as well as disabled, so a deleted row carries no coverage
@@ -303,7 +301,7 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
       lblL.Text = form.txtLastName.Text.Trim
       sender.Text = (lbl.Text & " " & lblMI.Text & " " & lblL.Text).Trim()
 
-      Dim dtb2 As New TextBox
+      Dim dtb2 As TextBox
       Dim dtp4 As Control = Me.Controls.Find("DtpL" & personNumValueT & "_Dob", True).FirstOrDefault()
       dtb2 = TryCast(dtp4, TextBox)
       ' Restores the grey "MM/DD/YYYY" placeholder after the birth date was cleared above. Row 17
@@ -323,7 +321,6 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
       chkIs26AllMonths.Click, chkIs27AllMonths.Click, chkIs25AllMonths.Click, chkIs17AllMonths.Click, chkIs34AllMonths.Click, chkIs33AllMonths.Click
 
     Dim chkItem() As String = Split(CStr(sender.name()), ",")
-    Dim Chk As New CheckBox
     Dim chkbx As CheckBox
     Dim chk1 As Control
     ' Check-box names carry the row at characters 6 and 7, e.g. "chkIs17AllMonths" gives "17".
@@ -421,7 +418,6 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
       chkIs33Nov.Click, chkIs33Oct.Click, chkIs33Sep.Click, chkIs33Aug.Click, chkIs33Dec.Click, chkIs33July.Click,
       chkIs33May.Click, chkIs33April.Click, chkIs33Mar.Click, chkIs33Feb.Click, chkIs33June.Click, chkIs33Jan.Click
     Dim chkItem() As String = Split(CStr(sender.name()), ",")
-    Dim Chk As New CheckBox
     Dim chkbx As CheckBox
     Dim chk1 As Control
     ' Same row extraction as in the all-year handler, character 6 for two characters.

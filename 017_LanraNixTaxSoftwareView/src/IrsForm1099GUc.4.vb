@@ -105,11 +105,10 @@ Partial Public Class IrsForm1099GUc
 
     Private Sub StateBox_Leave(sender As Object, e As EventArgs)
         'This method is written to make the text in the text boxes uppercase when the control is left
-        Dim sbxTextBox As System.Windows.Forms.TextBox
+        Dim stateBox As System.Windows.Forms.TextBox
         ' The cast throws unless the sender is a TextBox.
-        sbxTextBox = CType(sender, System.Windows.Forms.TextBox)
-        Dim strStr As String = sbxTextBox.Text
-        sbxTextBox.Text = UCase(strStr)
+        stateBox = CType(sender, System.Windows.Forms.TextBox)
+        stateBox.Text = UCase(stateBox.Text)
     End Sub
 
     ''' <summary>
