@@ -20,7 +20,7 @@ Partial Friend Class DataList
                     irsForm.ResetWithoutRecipient()
                     ' ColName holds the header last clicked in the ready grid. It is empty if no
                     ' header was clicked or the grid had no rows at the click.
-                    _vm.PopulateFilledRecipients(SelectedFiler.Id, Me.dgvRecipFormsReadyForFiling, GetFillingMethod(), ColName)  'V-7
+                    _vm.PopulateFilledRecipients(SelectedFiler.Id, Me.dgvRecipFormsReadyForFiling, GetFillingMethod(), ColName)
                     Me.dgvRecipFormsReadyForFiling.Refresh()
                     ' The summary form only loads when at least one recipient form matches the
                     ' method. Otherwise printing and saving are turned off and both grids are
@@ -104,7 +104,7 @@ Partial Friend Class DataList
                     IrsFormW3Cuc1.ResetWithoutRecipient()
                     ' W-3C reads W-2C recipients, while W-3 and 1094-C share
                     ' PopulateFilledRecipients.
-                    _vm.PopulateW2CFilledRecipients(SelectedFiler.Id, Me.dgvRecipFormsReadyForFiling, GetFillingMethod(), ColName)  'V-7
+                    _vm.PopulateW2CFilledRecipients(SelectedFiler.Id, Me.dgvRecipFormsReadyForFiling, GetFillingMethod(), ColName)
                     Me.dgvRecipFormsReadyForFiling.Refresh()
                     If Me.dgvRecipFormsReadyForFiling.RowCount > 0 Then
                         IrsFormW3Cuc1.SetViewModel(SelectedFiler.Id, GetFillingMethod())
@@ -121,7 +121,7 @@ Partial Friend Class DataList
             Case IrsFormType.Form_1094C
                 If (Me.cboCompany.SelectedIndex > 0) Then
                     IrsForm1094Cuc1.ResetWithoutRecipient()
-                    _vm.PopulateFilledRecipients(SelectedFiler.Id, Me.dgvRecipFormsReadyForFiling, GetFillingMethod(), ColName)  'V-7
+                    _vm.PopulateFilledRecipients(SelectedFiler.Id, Me.dgvRecipFormsReadyForFiling, GetFillingMethod(), ColName)
                     Me.dgvRecipFormsReadyForFiling.Refresh()
                     If Me.dgvRecipFormsReadyForFiling.RowCount > 0 Then
                         ' Unlike W-3 and W-3C, the filing method is not passed here.

@@ -109,7 +109,7 @@ Public Class MenuBuilder
     MdiHost.mnuSepTax7.Visible = False
     MdiHost.mnuACA.Visible = False
 
-#Region "mnu1098E.Enabled = False BCS 24-88"
+#Region "mnu1098E.Enabled = False"
     MdiHost.mnu1098E.Enabled = False
     MdiHost.mnu1098E.Visible = False
     MdiHost.mnu1099A.Enabled = False
@@ -153,7 +153,7 @@ Public Class MenuBuilder
     MdiHost.mnuSepTax6.Visible = False
     MdiHost.mnuDivider5.Visible = False
     MdiHost.mnuUpgradeToXL.Visible = False
-#Region "New ToolBar Visible 18-1233"
+#Region "New ToolBar Visible"
     MdiHost.popup1094B.Enabled = False
     MdiHost.popup1094B.Visible = False
     MdiHost.popup1094C.Enabled = False
@@ -264,7 +264,7 @@ Public Class MenuBuilder
     MdiHost.mnuW3C.Visible = False
 #End Region
 
-#Region "Disable Menu items column 18-1233"
+#Region "Disable Menu items column"
     MdiHost.mnu1098.Enabled = False
     MdiHost.mnu1098.Visible = False
     MdiHost.mnu1098E.Enabled = False
