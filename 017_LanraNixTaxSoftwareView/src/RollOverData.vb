@@ -266,7 +266,7 @@ L0:
             If optSingleCompany.Checked = True Then
                 'Check If Company Is Selected
                 If lstCompany.SelectedIndex = -1 Then
-                    StringUtil.RetVar = MyMsg.XMsgBox(("Please select a " & _strFiler & " from the list to import."), "Import Prior Year Data", CType(32, MyMsg.FlagType))
+                    StringUtil.RetVar = MyMsg.XMsgBox(("Please select a " & _strFiler & " from the list to import."), "Import Prior Year Data", MyMsg.FlagType.vbQuestion)
                     Exit Sub
                 End If
                 _vmPopup.ResetBusinessEntityDescription()
