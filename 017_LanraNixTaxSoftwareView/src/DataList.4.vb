@@ -15,76 +15,76 @@ Partial Friend Class DataList
     ''' depend on this.
     ''' </summary>
     Public Sub CopyVmToView()
-        Dim filte As New BindingList(Of FilerVm)
+        Dim allowedFilers As New BindingList(Of FilerVm)
 
         txtSearch.Text = String.Empty
         Select Case SelectedIrsForm
             Case IrsFormType.F1095C
-                filte.Add(New FilerVm)
+                allowedFilers.Add(New FilerVm)
                 For Each filerItem As FilerVm In _vm.Filers
-                    Dim sprams(1) As SQLiteParameter
+                    Dim sparams(1) As SQLiteParameter
                     ' Only @CountryCode is bound. A filer stays in the list only when the country
                     ' query returns at least one row for its code.
-                    sprams(1) = New SQLiteParameter("@CountryCode", filerItem.CountryCode.CountryCode.ToString)
+                    sparams(1) = New SQLiteParameter("@CountryCode", filerItem.CountryCode.CountryCode.ToString)
                     Dim connStr As String = ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ToString
-                    Dim ds As DataSet = LanraNix.Utilities.DbUtils.ExecuteSqLiteDataset(connStr, QueryBuilder.GetAcaSelfCountryName, sprams)
+                    Dim ds As DataSet = LanraNix.Utilities.DbUtils.ExecuteSqLiteDataset(connStr, QueryBuilder.GetAcaSelfCountryName, sparams)
                     If ds.Tables(0) IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
-                        filte.Add(filerItem)
+                        allowedFilers.Add(filerItem)
                     End If
 
                 Next
             Case IrsFormType.F1095B
-                filte.Add(New FilerVm)
+                allowedFilers.Add(New FilerVm)
                 For Each filerItem As FilerVm In _vm.Filers
-                    Dim sprams(1) As SQLiteParameter
-                    sprams(1) = New SQLiteParameter("@CountryCode", filerItem.CountryCode.CountryCode.ToString)
+                    Dim sparams(1) As SQLiteParameter
+                    sparams(1) = New SQLiteParameter("@CountryCode", filerItem.CountryCode.CountryCode.ToString)
                     Dim connStr As String = ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ToString
-                    Dim ds As DataSet = LanraNix.Utilities.DbUtils.ExecuteSqLiteDataset(connStr, QueryBuilder.GetAcaSelfCountryName, sprams)
+                    Dim ds As DataSet = LanraNix.Utilities.DbUtils.ExecuteSqLiteDataset(connStr, QueryBuilder.GetAcaSelfCountryName, sparams)
                     If ds.Tables(0) IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
-                        filte.Add(filerItem)
+                        allowedFilers.Add(filerItem)
                     End If
 
                 Next
             Case IrsFormType.F1094C
-                filte.Add(New FilerVm)
+                allowedFilers.Add(New FilerVm)
                 For Each filerItem As FilerVm In _vm.Filers
-                    Dim sprams(1) As SQLiteParameter
-                    sprams(1) = New SQLiteParameter("@CountryCode", filerItem.CountryCode.CountryCode.ToString)
+                    Dim sparams(1) As SQLiteParameter
+                    sparams(1) = New SQLiteParameter("@CountryCode", filerItem.CountryCode.CountryCode.ToString)
                     Dim connStr As String = ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ToString
-                    Dim ds As DataSet = LanraNix.Utilities.DbUtils.ExecuteSqLiteDataset(connStr, QueryBuilder.GetAcaSelfCountryName, sprams)
+                    Dim ds As DataSet = LanraNix.Utilities.DbUtils.ExecuteSqLiteDataset(connStr, QueryBuilder.GetAcaSelfCountryName, sparams)
                     If ds.Tables(0) IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
-                        filte.Add(filerItem)
+                        allowedFilers.Add(filerItem)
                     End If
 
                 Next
             Case IrsFormType.F1094B
-                filte.Add(New FilerVm)
+                allowedFilers.Add(New FilerVm)
                 For Each filerItem As FilerVm In _vm.Filers
-                    Dim sprams(1) As SQLiteParameter
-                    sprams(1) = New SQLiteParameter("@CountryCode", filerItem.CountryCode.CountryCode.ToString)
+                    Dim sparams(1) As SQLiteParameter
+                    sparams(1) = New SQLiteParameter("@CountryCode", filerItem.CountryCode.CountryCode.ToString)
                     Dim connStr As String = ConfigurationManager.ConnectionStrings("TaxSoftwareConnection").ToString
-                    Dim ds As DataSet = LanraNix.Utilities.DbUtils.ExecuteSqLiteDataset(connStr, QueryBuilder.GetAcaSelfCountryName, sprams)
+                    Dim ds As DataSet = LanraNix.Utilities.DbUtils.ExecuteSqLiteDataset(connStr, QueryBuilder.GetAcaSelfCountryName, sparams)
                     If ds.Tables(0) IsNot Nothing AndAlso ds.Tables(0).Rows.Count > 0 Then
-                        filte.Add(filerItem)
+                        allowedFilers.Add(filerItem)
                     End If
 
                 Next
             Case IrsFormType.F5498Esa
-                filte.Add(New FilerVm)
+                allowedFilers.Add(New FilerVm)
                 For Each filerItem As FilerVm In _vm.Filers
                     ' The pattern is not anchored, so a TaxId containing ddd-dd-dddd anywhere is
                     ' left out. "123-45-6789" is excluded; "12-3456789" is kept.
                     If Not Regex.IsMatch(filerItem.TaxId, "\d{3}-\d{2}-\d{4}") Then
-                        filte.Add(filerItem)
+                        allowedFilers.Add(filerItem)
                     End If
                 Next
             Case Else
-                filte.Add(New FilerVm)
+                allowedFilers.Add(New FilerVm)
                 For Each filerItem As FilerVm In _vm.Filers
-                    filte.Add(filerItem)
+                    allowedFilers.Add(filerItem)
                 Next
         End Select
-        cboCompany.DataSource = filte
+        cboCompany.DataSource = allowedFilers
         ' The placeholder text chosen here is compared with SelectPayer later, both in the
         ' selection handler and in SetW3/SetW3C, to tell whether a payer is chosen.
         If lblCompany.Text.Contains("Payer/Company") Then
@@ -286,17 +286,17 @@ Partial Friend Class DataList
                     IrsForm1095Buc1.ResetWithoutRecipient()
                     ' For 1095-B and 1095-C an SSN payer gets a warning and disabled grids, but
                     ' the handler continues.
-                    Dim filerNh As New FilerVm(CurrentMdiHostVm, SelectedFiler.Id)
-                    filerNh.GetTaxPayerData(SelectedFiler.Id)
-                    If CheckFedId(filerNh) Then
+                    Dim acaFiler As New FilerVm(CurrentMdiHostVm, SelectedFiler.Id)
+                    acaFiler.GetTaxPayerData(SelectedFiler.Id)
+                    If CheckFedId(acaFiler) Then
                         MsgBox("This Payer is setup with an SSN and Form 1095-B cannot be filed with an SSN; a payer EIN is required to file Form 1095-B.", MsgBoxStyle.Critical, "Reminder")
                         checkEntity2 = False
                     End If
                 Case IrsFormType.F1095C
                     IrsForm1095Cuc1.ResetWithoutRecipient()
-                    Dim filerNh As New FilerVm(CurrentMdiHostVm, SelectedFiler.Id)
-                    filerNh.GetTaxPayerData(SelectedFiler.Id)
-                    If CheckFedId(filerNh) Then
+                    Dim acaFiler As New FilerVm(CurrentMdiHostVm, SelectedFiler.Id)
+                    acaFiler.GetTaxPayerData(SelectedFiler.Id)
+                    If CheckFedId(acaFiler) Then
                         MsgBox("This Payer is setup with an SSN and Form 1095-C cannot be filed with an SSN; a payer EIN is required to file Form 1095-C.", MsgBoxStyle.Critical, "Reminder")
                         checkEntity2 = False
                     End If
