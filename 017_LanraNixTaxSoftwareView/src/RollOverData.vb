@@ -57,7 +57,6 @@ Partial Friend Class RollOverData
         Exit Sub
 
 L0:
-        Dim ex As Integer = Err.Number
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Import Prior Year Data")
         ClearCompanyList()
     End Sub
