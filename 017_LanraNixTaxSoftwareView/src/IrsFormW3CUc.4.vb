@@ -14,7 +14,6 @@ Partial Public Class IrsFormW3CUc
             End If
         End If
 
-        'WSCR-348
         If Not txtFilerEIN.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId Then
             Me.txtEinReported.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
         End If
@@ -101,7 +100,6 @@ Partial Public Class IrsFormW3CUc
         If dicErrorFields.Count > 0 Then
             Return dicErrorFields
         End If
-        ' IssueID WSCR-826
         If dicErrorFields.Count = 0 Then
 
             If Not cbIs941.Checked And Not cbIsMilitary.Checked And Not cbIs943.Checked And Not cbIs944.Checked And
@@ -262,7 +260,6 @@ Partial Public Class IrsFormW3CUc
         txtAmtLocalTaxCorrect.Text = String.Empty
         Me.cbIsYes.CheckState = CheckState.Unchecked
         Me.cbIsNo.CheckState = CheckState.Unchecked
-        'IssueID WSCR-398
         txtEinReported.Text = String.Empty
         txtEstablishmentReported.Text = String.Empty
         txtEstablishmentCorrect.Text = String.Empty
@@ -353,7 +350,7 @@ Partial Public Class IrsFormW3CUc
                     Vm.Getw3COtherDataByYear(_filer, Me.cbbYearCorrect.Text)
                     Vm.YearCorrected = Me.cbbYearCorrect.Text
 
-                    'ADDED FOR WSCR-657, FILLS BOX 15 WITH ACTUAL TAX STATES REPORTED FOR A FILER
+                    ' Fills box 15 with the tax states actually reported for the filer.
                     Vm.RetrieveTaxStates(_filer, _notEfileFiling, Me.cbbYearCorrect.Text)
 
                     'Load DataGridView on right side
