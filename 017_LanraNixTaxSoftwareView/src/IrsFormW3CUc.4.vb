@@ -293,8 +293,7 @@ Partial Public Class IrsFormW3CUc
     'Or to avoid too many back and forth clicks if wrongly checked.
     Private Sub cbKindOfPayers_MouseUp(sender As Object, e As EventArgs)
 
-        Dim cb As CheckBox = New CheckBox()
-        cb = CType(sender, CheckBox)
+        Dim cb = CType(sender, CheckBox)
 
         ResetKindOfPayer(cb)
         cb.CheckState = CheckState.Checked
@@ -303,8 +302,7 @@ Partial Public Class IrsFormW3CUc
 
     Private Sub cbKindOfEmployers_MouseUp(sender As Object, e As EventArgs)
 
-        Dim cb As CheckBox = New CheckBox()
-        cb = CType(sender, CheckBox)
+        Dim cb = CType(sender, CheckBox)
 
         ResetKindOfEmployers(cb)
         cb.CheckState = CheckState.Checked

@@ -253,8 +253,7 @@ Partial Public Class IrsFormw3Uc
             MsgBox("The 'Paper' filing method must be selected in order to edit this field.", MsgBoxStyle.Exclamation, "W-3")
             Return
         End If
-        Dim cb As New CheckBox
-        cb = sender
+        Dim cb = CType(sender, CheckBox)
         ' The group behaves like radio buttons: the others are cleared, and this box is forced
         ' checked, so clicking an already checked box does not empty the group.
         ResetKindOfPayer(cb)
@@ -267,8 +266,7 @@ Partial Public Class IrsFormw3Uc
             MsgBox("The 'Paper' filing method must be selected in order to edit this field.", MsgBoxStyle.Exclamation, "W-3")
             Return
         End If
-        Dim cb As New CheckBox
-        cb = sender
+        Dim cb = CType(sender, CheckBox)
         ResetKindOfEmployers(cb)
         cb.CheckState = CheckState.Checked
     End Sub
