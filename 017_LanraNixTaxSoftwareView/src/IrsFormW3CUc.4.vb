@@ -46,18 +46,18 @@ Partial Public Class IrsFormW3CUc
         AddHandler Me.txtThirdPartyTaxReported.TextChanged, AddressOf TextBox_TextChanged
 
         ' Click, unlike MouseUp, is raised for a toggle by the space bar too.
-        AddHandler Me.cbIs941.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIsMilitary.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIs943.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIs944.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIsCT1.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIsHshld.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIsMedicare.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler Me.cbIsNoneApply.Click, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler Me.cbIs501c.Click, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler Me.cbIsStateLocalNon501c.Click, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler Me.cbIsStateLocal501c.Click, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler Me.cbIsFederal.Click, AddressOf cbKindOfEmployers_MouseUp
+        AddHandler Me.cbIs941.Click, AddressOf cbKindOfPayers_Click
+        AddHandler Me.cbIsMilitary.Click, AddressOf cbKindOfPayers_Click
+        AddHandler Me.cbIs943.Click, AddressOf cbKindOfPayers_Click
+        AddHandler Me.cbIs944.Click, AddressOf cbKindOfPayers_Click
+        AddHandler Me.cbIsCT1.Click, AddressOf cbKindOfPayers_Click
+        AddHandler Me.cbIsHshld.Click, AddressOf cbKindOfPayers_Click
+        AddHandler Me.cbIsMedicare.Click, AddressOf cbKindOfPayers_Click
+        AddHandler Me.cbIsNoneApply.Click, AddressOf cbKindOfEmployers_Click
+        AddHandler Me.cbIs501c.Click, AddressOf cbKindOfEmployers_Click
+        AddHandler Me.cbIsStateLocalNon501c.Click, AddressOf cbKindOfEmployers_Click
+        AddHandler Me.cbIsStateLocal501c.Click, AddressOf cbKindOfEmployers_Click
+        AddHandler Me.cbIsFederal.Click, AddressOf cbKindOfEmployers_Click
 
         'Added as this clicking of check resets the state & local cbs as well
         AddHandler Me.cbIsYes.CheckedChanged, AddressOf CheckYesNo_Checked
@@ -288,10 +288,10 @@ Partial Public Class IrsFormW3CUc
     End Sub
 
 
-    'added these new mouse up event handlers for the purpose of allowing the user
+    'added these new click event handlers for the purpose of allowing the user
     'to be able to uncheck the check boxes on clicking the first time. 
     'Or to avoid too many back and forth clicks if wrongly checked.
-    Private Sub cbKindOfPayers_MouseUp(sender As Object, e As EventArgs)
+    Private Sub cbKindOfPayers_Click(sender As Object, e As EventArgs)
 
         Dim cb = CType(sender, CheckBox)
 
@@ -300,7 +300,7 @@ Partial Public Class IrsFormW3CUc
 
     End Sub
 
-    Private Sub cbKindOfEmployers_MouseUp(sender As Object, e As EventArgs)
+    Private Sub cbKindOfEmployers_Click(sender As Object, e As EventArgs)
 
         Dim cb = CType(sender, CheckBox)
 

@@ -35,21 +35,21 @@ Partial Public Class IrsFormw3Uc
         AddHandler txtIncomeBySickPay.TextChanged, AddressOf TextBox_TextChanged
 
 
-        AddHandler cbIs941.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler cbIsMilitary.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler cbIs943.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler cbIs944.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler cbIsCT1.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler cbIsHshld.Click, AddressOf cbKindOfPayers_MouseUp
-        AddHandler cbIsMedicare.Click, AddressOf cbKindOfPayers_MouseUp
+        AddHandler cbIs941.Click, AddressOf cbKindOfPayers_Click
+        AddHandler cbIsMilitary.Click, AddressOf cbKindOfPayers_Click
+        AddHandler cbIs943.Click, AddressOf cbKindOfPayers_Click
+        AddHandler cbIs944.Click, AddressOf cbKindOfPayers_Click
+        AddHandler cbIsCT1.Click, AddressOf cbKindOfPayers_Click
+        AddHandler cbIsHshld.Click, AddressOf cbKindOfPayers_Click
+        AddHandler cbIsMedicare.Click, AddressOf cbKindOfPayers_Click
         ' "None apply" belongs to the kind-of-employer group, not the kind-of-payer group.
-        AddHandler cbIsNoneApply.Click, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler cbIs501c.Click, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler cbIsStateLocalNon501c.Click, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler cbIsStateLocal501c.Click, AddressOf cbKindOfEmployers_MouseUp
-        AddHandler cbIsFederal.Click, AddressOf cbKindOfEmployers_MouseUp
+        AddHandler cbIsNoneApply.Click, AddressOf cbKindOfEmployers_Click
+        AddHandler cbIs501c.Click, AddressOf cbKindOfEmployers_Click
+        AddHandler cbIsStateLocalNon501c.Click, AddressOf cbKindOfEmployers_Click
+        AddHandler cbIsStateLocal501c.Click, AddressOf cbKindOfEmployers_Click
+        AddHandler cbIsFederal.Click, AddressOf cbKindOfEmployers_Click
         AddHandler txtIncomeBySickPay.Leave, AddressOf AmtBox_Leave
-        AddHandler cbIsThirdPartySickPay.Click, AddressOf cbIsThirdPartySickPay_CheckedChanged
+        AddHandler cbIsThirdPartySickPay.Click, AddressOf cbIsThirdPartySickPay_Click
         AddHandler txtContactPerson.Click, AddressOf ReadOnly_Click
         AddHandler txtPhoneNum.Click, AddressOf ReadOnly_Click
         AddHandler txtFaxNum.Click, AddressOf ReadOnly_Click
@@ -244,7 +244,7 @@ Partial Public Class IrsFormw3Uc
         Next
     End Sub
 
-    Private Sub cbKindOfPayers_MouseUp(sender As System.Object, e As System.EventArgs)
+    Private Sub cbKindOfPayers_Click(sender As System.Object, e As System.EventArgs)
         If (CType(Me.ParentForm, DataList)).cbGetEfile.Text.Contains("Paper") = False Then
             ' By the time Click is raised, the click has already toggled the box, so flipping it
             ' back undoes the user's change. The late-bound "checked" member needs Option Strict
@@ -260,7 +260,7 @@ Partial Public Class IrsFormw3Uc
         cb.CheckState = CheckState.Checked
     End Sub
 
-    Private Sub cbKindOfEmployers_MouseUp(sender As System.Object, e As System.EventArgs)
+    Private Sub cbKindOfEmployers_Click(sender As System.Object, e As System.EventArgs)
         If (CType(Me.ParentForm, DataList)).cbGetEfile.Text.Contains("Paper") = False Then
             sender.checked = Not sender.checked
             MsgBox("The 'Paper' filing method must be selected in order to edit this field.", MsgBoxStyle.Exclamation, "W-3")
@@ -271,7 +271,7 @@ Partial Public Class IrsFormw3Uc
         cb.CheckState = CheckState.Checked
     End Sub
 
-    Private Sub cbIsThirdPartySickPay_CheckedChanged(sender As Object, e As System.EventArgs)
+    Private Sub cbIsThirdPartySickPay_Click(sender As Object, e As System.EventArgs)
         ' This handler is wired to Click. When Paper filing is not selected, the click's toggle
         ' is undone here.
         If (CType(Me.ParentForm, DataList)).cbGetEfile.Text.Contains("Paper") = False Then
