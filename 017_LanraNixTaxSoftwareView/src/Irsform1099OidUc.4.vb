@@ -73,10 +73,9 @@ Partial Public Class IrsForm1099OidUc
         ' parsed again.
         strNum = Replace(strNum, ",", String.Empty)
         If chkIsCorrected.Checked Then
-            ' FormatNumber takes a digit count as its second argument, so True becomes -1 (the
-            ' regional default number of decimals) and False becomes 0, which rounds to whole
-            ' units. For example, "1,234.56" is shown with its decimals on a corrected form but as
-            ' "1,235" otherwise.
+            ' ValidationList.FormatNumber shows two decimals; its second argument keeps a negative
+            ' amount, which only a corrected form allows. For example, "-12.5" is shown as "-12.50"
+            ' on a corrected form but as "12.50" otherwise.
             senderBox.Text = FormatNumber(strNum, True)
         Else
             senderBox.Text = FormatNumber(strNum, False)
