@@ -29,16 +29,16 @@ Partial Public Class IrsForm1099NecUc
 			Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince = BaseIrsFormVm.DtFiler.Rows(0)("AddressStateOrProvince").ToString	'USStateCd	'payer state
 			Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode = BaseIrsFormVm.DtFiler.Rows(0)("AddressCountryCode").ToString	'payer country
 			Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode = BaseIrsFormVm.DtFiler.Rows(0)("AddressPostalCode").ToString	 'payer postal code
-			Dim world As String
+			Dim country As String
 			' The code is compared in upper case, so "us" also counts as a US address.
 			If UCase(Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) <> "US" Then
-				world = ", " & Vm.GetCountry(Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) & ", "
+				country = ", " & Vm.GetCountry(Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) & ", "
 			Else
-				world = " "
+				country = " "
 			End If
 			' Worked example: a US address gives "Springfield, IL 62701", and a foreign one gives
 			' "City, ST, <country>, 12345".
-			txtFilerAddressCityStateZip.Text = Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.City & ", " & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince & world & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode
+			txtFilerAddressCityStateZip.Text = Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.City & ", " & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince & country & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode
 			If Vm.CurrRecipientVm.ParentFilerVm.Phone Is Nothing Then Vm.CurrRecipientVm.ParentFilerVm.Phone = New PhoneNumberVm
 			Vm.CurrRecipientVm.ParentFilerVm.Phone.Number = BaseIrsFormVm.DtFiler.Rows(0)("Phone").ToString	'payer ph num
 			txtFilerPhone.Text = BaseIrsFormVm.DtFiler.Rows(0)("Phone").ToString
@@ -75,15 +75,15 @@ Partial Public Class IrsForm1099NecUc
 			Vm.CurrRecipientVm.EntityAddress.StateOrProvince = BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString	'USStateCd	'recipient state
 			Vm.CurrRecipientVm.EntityAddress.PostalCode = BaseIrsFormVm.DtTax.Rows(0)("AddressPostalCode").ToString	 'recipient postal code
 			Vm.CurrRecipientVm.EntityAddress.CountryCode = BaseIrsFormVm.DtTax.Rows(0)("AddressCountryCode").ToString	'recipient country
-			Dim world As String
+			Dim country As String
 			' A foreign address puts the country name after the postal code. A US address puts a
 			' space, not a comma, between the state and the postal code.
 			If UCase(BaseIrsFormVm.DtTax.Rows(0)("AddressCountryCode").ToString()) <> "US" Then
-				world = ", " & Vm.GetCountry(Vm.CurrRecipientVm.EntityAddress.CountryCode)
+				country = ", " & Vm.GetCountry(Vm.CurrRecipientVm.EntityAddress.CountryCode)
 				'if it is international address
 				txtRecipientAddressCityStateCountryPostalCode.Text = BaseIrsFormVm.DtTax.Rows(0)("AddressCity").ToString & ", " &
 				BaseIrsFormVm.DtTax.Rows(0)("AddressStateOrProvince").ToString & ", " &
-				BaseIrsFormVm.DtTax.Rows(0)("AddressPostalCode").ToString & world
+				BaseIrsFormVm.DtTax.Rows(0)("AddressPostalCode").ToString & country
 			Else
 				'for usa address
 				txtRecipientAddressCityStateCountryPostalCode.Text = BaseIrsFormVm.DtTax.Rows(0)("AddressCity").ToString & ", " &
@@ -152,15 +152,15 @@ Partial Public Class IrsForm1099NecUc
 			Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.City = BaseIrsFormVm.DtFiler.Rows(0)("AddressCity").ToString	'CityNm	'payer city
 			Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince = BaseIrsFormVm.DtFiler.Rows(0)("AddressStateOrProvince").ToString	'USStateCd	'payer state
 			Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode = BaseIrsFormVm.DtFiler.Rows(0)("AddressPostalCode").ToString	 'payer postal code
-			Dim world As String
+			Dim country As String
 			If UCase(Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) <> "US" Then
-				world = ", " & Vm.GetCountry(Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) & ", "
+				country = ", " & Vm.GetCountry(Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.CountryCode) & ", "
 			Else
-				world = " "
+				country = " "
 			End If
 			' Worked example: a US address gives "City, ST 12345", and a foreign one gives "City,
 			' ST, <country>, 12345", as in FillData.
-			txtFilerAddressCityStateZip.Text = Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.City & ", " & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince & world & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode
+			txtFilerAddressCityStateZip.Text = Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.City & ", " & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.StateOrProvince & country & Vm.CurrRecipientVm.ParentFilerVm.EntityAddress.PostalCode
 			If Vm.CurrRecipientVm.ParentFilerVm.Phone Is Nothing Then Vm.CurrRecipientVm.ParentFilerVm.Phone = New PhoneNumberVm
 			Vm.CurrRecipientVm.ParentFilerVm.Phone.Number = BaseIrsFormVm.DtFiler.Rows(0)("Phone").ToString	'payer ph num
 			txtFilerPhone.Text = BaseIrsFormVm.DtFiler.Rows(0)("Phone").ToString

@@ -285,22 +285,22 @@ Partial Public Class IrsForm1099NecUc
 
 #Region "Collecting data"
     Private Sub Recipient_Click(sender As Object, e As EventArgs) Handles txtRecipientNameMiddleInitial.Click, txtRecipientNameLast.Click, txtRecipientNameFirst.Click, txtRecipientNameSuffix.Click, txtRecipientTaxId.Click, txtRecipientAddressLine1.Click, txtRecipientAddressLine2.Click, txtRecipientAddressCityStateCountryPostalCode.Click, txtCompanyName.Click
-        ' This control must sit on a DataList form; otherwise localvm is Nothing and the grid
+        ' This control must sit on a DataList form; otherwise host is Nothing and the grid
         ' reads below throw.
-        Dim localvm As DataList = TryCast(ParentForm, DataList)
+        Dim host As DataList = TryCast(ParentForm, DataList)
         ' A non-empty TransId means a stored transaction is shown, and its recipient is looked up
         ' in the ready grid; otherwise the not-ready grid is used. The row index is kept because
         ' the grid is rebuilt further down.
         If Not String.IsNullOrEmpty(Vm.TransId) Then
-            If localvm.dgvRecipFormsReadyForFiling.CurrentCell Is Nothing Then
+            If host.dgvRecipFormsReadyForFiling.CurrentCell Is Nothing Then
                 _readyFillNum = 0
             Else
-                _readyFillNum = localvm.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex()
+                _readyFillNum = host.dgvRecipFormsReadyForFiling.CurrentCell.RowIndex()
             End If
-        ElseIf localvm.dgvRecipFormsNotReadyForFiling.CurrentCell Is Nothing Then
+        ElseIf host.dgvRecipFormsNotReadyForFiling.CurrentCell Is Nothing Then
             _fillNum = 0
         Else
-            _fillNum = localvm.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex()
+            _fillNum = host.dgvRecipFormsNotReadyForFiling.CurrentCell.RowIndex()
         End If
 
         ' No last name and no company means there is no recipient yet, so the dialog opens to
@@ -317,13 +317,13 @@ Partial Public Class IrsForm1099NecUc
             ' An empty SaveData selects and loads the first not-ready row, so the panel still
             ' shows a recipient.
             If recFrm.SaveData.Count = 0 Then
-                localvm.CollectingRecipients()
-                If localvm.dgvRecipFormsNotReadyForFiling.Rows.Count > 0 Then
-                    localvm.dgvRecipFormsNotReadyForFiling.Rows(0).Selected = True
-                    Dim x = localvm.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value
-                    Vm.RecipientId = CInt(localvm.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value)
-                    localvm.dgvRecipFormsNotReadyForFiling.CurrentCell = localvm.dgvRecipFormsNotReadyForFiling(1, 0)
-                    Vm.RetrieveRecipientData(x, localvm.SelectedFiler.Id)
+                host.CollectingRecipients()
+                If host.dgvRecipFormsNotReadyForFiling.Rows.Count > 0 Then
+                    host.dgvRecipFormsNotReadyForFiling.Rows(0).Selected = True
+                    Dim x = host.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value
+                    Vm.RecipientId = CInt(host.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value)
+                    host.dgvRecipFormsNotReadyForFiling.CurrentCell = host.dgvRecipFormsNotReadyForFiling(1, 0)
+                    Vm.RetrieveRecipientData(x, host.SelectedFiler.Id)
                     FillData()
                 End If
             End If
@@ -340,19 +340,19 @@ Partial Public Class IrsForm1099NecUc
 
             FillData()
             '' After the grid is built, re-select the current recipient.
-            localvm.CollectingRecipients()
+            host.CollectingRecipients()
             If Not String.IsNullOrEmpty(Vm.TransId) Then
                 ' The saved index assumes the rebuilt grid keeps the same row order; an index past
                 ' the last row throws.
-                localvm.dgvRecipFormsReadyForFiling.Rows(_readyFillNum).Selected = True
-                localvm.dgvRecipFormsReadyForFiling.CurrentCell = localvm.dgvRecipFormsReadyForFiling(1, _readyFillNum)
+                host.dgvRecipFormsReadyForFiling.Rows(_readyFillNum).Selected = True
+                host.dgvRecipFormsReadyForFiling.CurrentCell = host.dgvRecipFormsReadyForFiling(1, _readyFillNum)
                 ' Cell 0 of the selected row holds the recipient id.
-                Dim x = localvm.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value
-                Vm.RecipientId = CInt(localvm.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value)
-                Vm.RetrieveRecipientData(x, localvm.SelectedFiler.Id)
+                Dim x = host.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value
+                Vm.RecipientId = CInt(host.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value)
+                Vm.RetrieveRecipientData(x, host.SelectedFiler.Id)
                 FillData()
             Else
-                localvm.dgvRecipFormsNotReadyForFiling.Rows(_fillNum).Selected = True
+                host.dgvRecipFormsNotReadyForFiling.Rows(_fillNum).Selected = True
             End If
         End If
     End Sub
@@ -395,12 +395,12 @@ Partial Public Class IrsForm1099NecUc
             ' tax fields and disables the parent's save button, leaving BChange False.
             If MsgBox("Are you sure you want to delete this 1099-NEC transaction?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "1099-NEC") = MsgBoxResult.Yes Then
                 Delete()
-                Dim localvm As DataList = TryCast(ParentForm, DataList)
-                localvm.CollectingRecipients()
+                Dim host As DataList = TryCast(ParentForm, DataList)
+                host.CollectingRecipients()
                 ResetTaxData()
                 BChange = False
-                localvm.IrsForm1099MiscUc1.Enabled = False
-                localvm.btnSave.Enabled = False
+                host.IrsForm1099MiscUc1.Enabled = False
+                host.btnSave.Enabled = False
             Else
                 ' Unchecking raises CheckedChanged again, but Checked is then False, so the prompt
                 ' is not shown twice. The reset after a delete unchecks the box through the same
