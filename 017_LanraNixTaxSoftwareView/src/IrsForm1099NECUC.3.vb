@@ -15,7 +15,7 @@ Partial Public Class IrsForm1099NecUc
 			If Vm.CurrRecipientVm.ParentFilerVm Is Nothing Then Vm.CurrRecipientVm.ParentFilerVm = New FilerVm
 			' The tax ID is stored encrypted and is decrypted here before it is shown in the text
 			' box.
-			Vm.CurrRecipientVm.ParentFilerVm.TaxId = CStr(DataEncryption.Decrypt(BaseIrsFormVm.DtFiler.Rows(0)("TaxId").ToString()))	'tax id(tin)
+			Vm.CurrRecipientVm.ParentFilerVm.TaxId = DataEncryption.Decrypt(BaseIrsFormVm.DtFiler.Rows(0)("TaxId").ToString())	'tax id(tin)
 			txtFilerFederalTaxId.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
 			Vm.CurrRecipientVm.ParentFilerVm.EntityName1 = BaseIrsFormVm.DtFiler.Rows(0)("EntityName1").ToString		'payer name1
 			txtFilerEntityName1.Text = BaseIrsFormVm.DtFiler.Rows(0)("EntityName1").ToString
@@ -52,7 +52,7 @@ Partial Public Class IrsForm1099NecUc
 			Vm.CurrRecipientVm.ParentCompany = BaseIrsFormVm.DtTax.Rows(0)("EntityName2").ToString
 			Vm.CurrRecipientVm.EntityName2 = BaseIrsFormVm.DtTax.Rows(0)("EntityName2").ToString
 			txtCompanyName.Text = Vm.CurrRecipientVm.ParentCompany	'Company's name
-			Vm.CurrRecipientVm.TaxId = CStr(DataEncryption.Decrypt(BaseIrsFormVm.DtTax.Rows(0)("TaxId").ToString()))	'recipient tax id (tin)
+			Vm.CurrRecipientVm.TaxId = DataEncryption.Decrypt(BaseIrsFormVm.DtTax.Rows(0)("TaxId").ToString())	'recipient tax id (tin)
 			txtRecipientTaxId.Text = Vm.CurrRecipientVm.TaxId
 			' CBool throws on a DBNull value, so isTaxIdSSN must hold a value.
 			Vm.CurrRecipientVm.IsTaxIdSsn = CBool(BaseIrsFormVm.DtTax.Rows(0)("isTaxIdSSN"))
@@ -104,13 +104,13 @@ Partial Public Class IrsForm1099NecUc
 			' The state lookup is scoped by the payer's filerId, so it reads the payer row even
 			' though this is the recipient block.
 			If BaseIrsFormVm.DtFiler.Rows.Count > 0 Then
-				Dim state = (New StateCodeVm).GetStateByStateCode(CStr(BaseIrsFormVm.DtTax.Rows(0).Item("AddressStateOrProvince").ToString.Trim), CInt(BaseIrsFormVm.DtFiler.Rows(0)("filerId").ToString))
+				Dim state = (New StateCodeVm).GetStateByStateCode(BaseIrsFormVm.DtTax.Rows(0).Item("AddressStateOrProvince").ToString.Trim, CInt(BaseIrsFormVm.DtFiler.Rows(0)("filerId").ToString))
 				' A state code is suggested only when the box is empty, the code matches a known
 				' state, and the address is in the US. A code the user entered is left alone.
 				If txtStateCode1.Text.Trim = "" AndAlso state.Rows.Count > 0 AndAlso BaseIrsFormVm.DtTax.Rows(0).Item("AddressCountryCode").ToString.ToUpper.Trim = "US" Then
 					' The code is stored trimmed and upper-cased, but the lookup above used it only
 					' trimmed.
-					txtStateCode1.Text = CStr(BaseIrsFormVm.DtTax.Rows(0).Item("AddressStateOrProvince").ToString.ToUpper.Trim)
+					txtStateCode1.Text = BaseIrsFormVm.DtTax.Rows(0).Item("AddressStateOrProvince").ToString.ToUpper.Trim
 					txtStateId1.Text = state.Rows(0).Item("StateID").ToString.Trim
 				End If
 			End If
@@ -138,7 +138,7 @@ Partial Public Class IrsForm1099NecUc
 		If Vm.CurrRecipientVm Is Nothing Then Vm.CurrRecipientVm = New RecipientVm
 		If BaseIrsFormVm.DtFiler.Rows.Count > 0 Then
 			If Vm.CurrRecipientVm.ParentFilerVm Is Nothing Then Vm.CurrRecipientVm.ParentFilerVm = New FilerVm
-			Vm.CurrRecipientVm.ParentFilerVm.TaxId = CStr(DataEncryption.Decrypt(BaseIrsFormVm.DtFiler.Rows(0)("TaxId").ToString()))	'tax id
+			Vm.CurrRecipientVm.ParentFilerVm.TaxId = DataEncryption.Decrypt(BaseIrsFormVm.DtFiler.Rows(0)("TaxId").ToString())	'tax id
 			txtFilerFederalTaxId.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
 			Vm.CurrRecipientVm.ParentFilerVm.EntityName1 = BaseIrsFormVm.DtFiler.Rows(0)("EntityName1").ToString		'payer name1
 			txtFilerEntityName1.Text = BaseIrsFormVm.DtFiler.Rows(0)("EntityName1").ToString

@@ -238,7 +238,7 @@ Partial Public Class IrsForm1099PatrUc
             End If
 
             ' TaxId is stored encrypted and is decrypted before it is shown.
-            Vm.CurrRecipientVm.ParentFilerVm.TaxId = CStr(DataEncryption.Decrypt(DtFiler.Rows(0)("TaxId").ToString()))
+            Vm.CurrRecipientVm.ParentFilerVm.TaxId = DataEncryption.Decrypt(DtFiler.Rows(0)("TaxId").ToString())
             Vm.CurrRecipientVm.ParentFilerVm.EntityName1 = DtFiler.Rows(0)("EntityName1").ToString()
             Vm.CurrRecipientVm.ParentFilerVm.EntityName2 = DtFiler.Rows(0)("EntityName2").ToString()
             txtTaxpayerNo.Text = Vm.CurrRecipientVm.ParentFilerVm.TaxId
