@@ -320,10 +320,10 @@ Partial Public Class IrsForm1099NecUc
                 host.CollectingRecipients()
                 If host.dgvRecipFormsNotReadyForFiling.Rows.Count > 0 Then
                     host.dgvRecipFormsNotReadyForFiling.Rows(0).Selected = True
-                    Dim x = host.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value
+                    Dim recipientId = host.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value
                     Vm.RecipientId = CInt(host.dgvRecipFormsNotReadyForFiling.SelectedRows(0).Cells(0).Value)
                     host.dgvRecipFormsNotReadyForFiling.CurrentCell = host.dgvRecipFormsNotReadyForFiling(1, 0)
-                    Vm.RetrieveRecipientData(x, host.SelectedFiler.Id)
+                    Vm.RetrieveRecipientData(recipientId, host.SelectedFiler.Id)
                     FillData()
                 End If
             End If
@@ -347,9 +347,9 @@ Partial Public Class IrsForm1099NecUc
                 host.dgvRecipFormsReadyForFiling.Rows(_readyFillNum).Selected = True
                 host.dgvRecipFormsReadyForFiling.CurrentCell = host.dgvRecipFormsReadyForFiling(1, _readyFillNum)
                 ' Cell 0 of the selected row holds the recipient id.
-                Dim x = host.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value
+                Dim recipientId = host.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value
                 Vm.RecipientId = CInt(host.dgvRecipFormsReadyForFiling.SelectedRows(0).Cells(0).Value)
-                Vm.RetrieveRecipientData(x, host.SelectedFiler.Id)
+                Vm.RetrieveRecipientData(recipientId, host.SelectedFiler.Id)
                 FillData()
             Else
                 host.dgvRecipFormsNotReadyForFiling.Rows(_fillNum).Selected = True
