@@ -60,8 +60,7 @@ Partial Public Class IrsForm1099NecUc
 
     Private Sub StateBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
         With CType(sender, TextBox)
-            Dim tmp As String = .Text
-            .Text = UCase(tmp)
+            .Text = UCase(.Text)
         End With
     End Sub
 

@@ -72,8 +72,7 @@ Partial Public Class IrsFormW2GUc
     ''' </summary>
     Private Sub StateBox_Leave(sender As Object, e As EventArgs)
         With DirectCast(sender, TextBox)
-            Dim strText As String = .Text
-            .Text = UCase(strText)
+            .Text = UCase(.Text)
         End With
     End Sub
 
