@@ -355,16 +355,16 @@ Partial Public Class IrsForm1099Ruc
     End Sub
 
     Private Sub AmtBox_KeyPress(sender As Object, e As KeyPressEventArgs)
-        ' Only digits, backspace (Chr(8)) and the decimal point can be typed, so commas and
+        ' Only digits, backspace and the decimal point can be typed, so commas and
         ' minus signs are rejected as keys.
-        If Not Char.IsNumber(e.KeyChar) AndAlso Not e.KeyChar = Chr(8) AndAlso Not e.KeyChar = "."c Then
+        If Not Char.IsNumber(e.KeyChar) AndAlso Not e.KeyChar = ControlChars.Back AndAlso Not e.KeyChar = "."c Then
             e.Handled = True
         End If
     End Sub
 
     Private Sub DateBox_KeyPress(sender As Object, e As KeyPressEventArgs)
         ' Only digits and backspace are accepted, so date separators cannot be typed.
-        If Not Char.IsNumber(e.KeyChar) AndAlso Not e.KeyChar = Chr(8) Then
+        If Not Char.IsNumber(e.KeyChar) AndAlso Not e.KeyChar = ControlChars.Back Then
             e.Handled = True
         End If
     End Sub

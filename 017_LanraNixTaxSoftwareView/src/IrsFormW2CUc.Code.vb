@@ -293,7 +293,7 @@ Partial Public Class IrsFormW2CUc
 
     Private Sub AmtBox_KeyPress(sender As Object, e As KeyPressEventArgs)
         'Allow to input number, backspace key and dot (. key)
-        If (Not Char.IsNumber(e.KeyChar) AndAlso e.KeyChar <> ChrW(8) AndAlso e.KeyChar <> "."c) Then
+        If (Not Char.IsNumber(e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back AndAlso e.KeyChar <> "."c) Then
             e.Handled = True
         End If
     End Sub

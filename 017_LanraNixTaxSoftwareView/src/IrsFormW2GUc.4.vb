@@ -238,10 +238,10 @@ Partial Public Class IrsFormW2GUc
 
 
     Private Sub dptDateWon_KeyUp(sender As Object, e As EventArgs) Handles dptDateWon.TextChanged
-        ' _changeCode holds the last KeyDown code, and 8 is Keys.Back. After a Backspace no slash
+        ' _changeCode holds the last KeyDown code. After a Backspace no slash
         ' is re-added, so deleting a slash does not immediately restore it. An emptied box is left
         ' alone.
-        If Not (_changeCode = 8 Or String.IsNullOrEmpty(sender.text)) Then
+        If Not (_changeCode = Keys.Back Or String.IsNullOrEmpty(sender.text)) Then
             dptDateWon.ForeColor = Color.Black
             ' A slash is appended once 2 or 4 digits are typed: "12" becomes "12/" and "12/31"
             ' becomes "12/31/". Assigning Text re-enters this handler. The digit count is still 2

@@ -97,10 +97,10 @@ Partial Public Class IrsFormW3CUc
     End Sub
 
     Private Sub dtpOrigination_KeyUp(sender As Object, e As EventArgs) Handles dptReturnDate.TextChanged
-        ' KeyDown runs before TextChanged, so _changeCode holds the key of this edit; 8 is
-        ' Keys.Back, so backspacing never adds a slash back. Empty text is left alone, which keeps
+        ' KeyDown runs before TextChanged, so _changeCode holds the key of this edit, so
+        ' backspacing never adds a slash back. Empty text is left alone, which keeps
         ' the placeholder clear from click from being processed.
-        If Not (_changeCode = 8 Or String.IsNullOrEmpty(sender.text)) Then
+        If Not (_changeCode = Keys.Back Or String.IsNullOrEmpty(sender.text)) Then
             CType(sender, TextBox).ForeColor = Color.Black
             ' Slashes are ignored when counting, so a slash is added after 2 and 4 digits: "12"
             ' becomes "12/", "12/34" becomes "12/34/". The trailing-slash test stops the nested
