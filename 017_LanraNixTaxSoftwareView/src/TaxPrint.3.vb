@@ -131,7 +131,7 @@ Partial Friend Class TaxPrint
 
 #Region "copy Data from ViewModel to View"
     Public Sub CopyVmToView()
-        ' helpdesk 54937 if you are in 2020 and enter 2021 then you have filers but there are none for 2021 -- return the ones in _currMdiHostVm.Filers
+        ' If you are in 2020 and enter 2021 then you have filers but there are none for 2021 -- return the ones in _currMdiHostVm.Filers
         If _currMdiHostVm.Filers.Count = 0 OrElse BaseVm.BRollover Then
             _currMdiHostVm.GetFilers()
 

@@ -81,8 +81,8 @@ Partial Friend Class TaxPrint
                     ' Unchecked after the instructions are printed, so the next click prints forms
                     ' instead of instructions again.
                     chkPrintInstructions.CheckState = CheckState.Unchecked
-                    '#2274 while printing 1095C latest,after printing the instructions  "Select All" button showing "DeSelect All" 
-                    'so reverting the change of #875 and setting teh text in genuine way.
+                    'After printing the 1095-C instructions the "Select All" button showed "DeSelect All",
+                    'so its text is set back here.
                     cmdSelectAll.Text = printTaxFormsVm.SelectAllRecipients
                 Else
                     ' NOTE This is looking at the W- 2 C capability
@@ -214,7 +214,7 @@ Partial Friend Class TaxPrint
                         MsgBox("Please select Copy option to print.", vbOKOnly + vbInformation, "Tax Form Printing")
                         Exit Sub
                     Else
-                        'VR1007 Make helper message for 1095B/C only when it is selected in copy check-boxes
+                        'Make helper message for 1095B/C only when it is selected in copy check-boxes
                         If (opt1095B.Checked OrElse opt1095C.Checked) Then
                             ' Orientation is asked for only on 1095-B/C copies B or C.
                             If (((chkB.CheckState = CheckState.Checked) OrElse (chkC.CheckState = CheckState.Checked))) Then
@@ -340,7 +340,7 @@ Partial Friend Class TaxPrint
 
                     End If
                     If opt1094B.Checked Then
-                        'VR1008 Display helper Message
+                        'Display helper Message
                         If (optPreprinted.Checked = False Or chkA.CheckState = CheckState.Unchecked) Then
                             MsgBox("Please select Printing and Copy options to print 1094-B.", vbOKOnly + vbInformation, "Print Tax Form")
                             Exit Sub
@@ -640,8 +640,8 @@ Partial Friend Class TaxPrint
                     ' the 1094 button and the work fields are then reset for the next run.
                     chkSecondForm.CheckState = CheckState.Unchecked
                     chkSecondForm.Visible = False
-                    '#2274 while printing 1095C latest,after printing the instructions  "Select All" button showing "DeSelect All" 
-                    'so reverting the change of #875 and setting teh text in genuine way.
+                    'After printing the 1095-C instructions the "Select All" button showed "DeSelect All",
+                    'so its text is set back here.
                     cmdSelectAll.Text = printTaxFormsVm.SelectAllRecipients
                     ResetListboxes()
                     ResetButton1094()
