@@ -16,7 +16,7 @@ Partial Friend Class TaxPrint
             Frm1099Format()
 
             opt3Up.Enabled = False
-            opt1096.CheckState = 0
+            opt1096.CheckState = CheckState.Unchecked
             UnchkCopies()
             BasicCopies()
             ' BasicCopies sets the copy boxes first and then they are locked, so the user cannot
@@ -31,7 +31,7 @@ Partial Friend Class TaxPrint
             optPreprinted.Checked = True
 
             chkA.Enabled = True
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Enabled = True
             optA.Checked = True
             ' The button is already checked here, so this assignment raises no second
@@ -44,7 +44,7 @@ Partial Friend Class TaxPrint
 
 
             StrFormLink = "W3"
-            chkEfile.CheckState = 1
+            chkEfile.CheckState = CheckState.Checked
             ' Called directly, with cboPayer as sender, to rerun the payer handler for the new
             ' form. It comes after StrFormLink and the e-file box are set.
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
@@ -65,7 +65,7 @@ Partial Friend Class TaxPrint
 
         ' This is outside the Checked test, so 1096 is cleared both when this form is picked and
         ' when it is left.
-        opt1096.CheckState = 0
+        opt1096.CheckState = CheckState.Unchecked
         If eventSender.Checked Then
             ResetTaxBoolean()
             ' Set after ResetTaxBoolean so the reset cannot clear this form's flag.
@@ -77,23 +77,23 @@ Partial Friend Class TaxPrint
             OffW2()
             Frm1099Format()
 
-            If opt1096.CheckState = 0 Then
+            If opt1096.CheckState = CheckState.Unchecked Then
                 UnchkCopies()
                 BasicCopies()
                 opt3Up.Enabled = False
                 opt2Up.Enabled = True
                 opt2Up.Checked = True
-            ElseIf opt1096.CheckState = 1 Then
+            ElseIf opt1096.CheckState = CheckState.Checked Then
                 UnchkCopies()
             End If
 
             chkD.Enabled = False
             optD.Enabled = False
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
             optPreprinted.Checked = True
             StrFormLink = "1099INT"
-            chkEfile.CheckState = 1
+            chkEfile.CheckState = CheckState.Checked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             chkSecondForm.Visible = False
             FormatAca(False)
@@ -101,7 +101,7 @@ Partial Friend Class TaxPrint
         End If
     End Sub
     Private Sub opt99LTC_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles opt99LTC.CheckedChanged
-        opt1096.CheckState = 0
+        opt1096.CheckState = CheckState.Unchecked
         If eventSender.Checked Then
             ResetTaxBoolean()
             _b1099Ltc = True
@@ -112,20 +112,20 @@ Partial Friend Class TaxPrint
             OffW2()
             Frm1099Format()
 
-            If opt1096.CheckState = 0 Then
+            If opt1096.CheckState = CheckState.Unchecked Then
                 UnchkCopies()
                 BasicCopies()
                 opt3Up.Enabled = True
                 opt3Up.Checked = True
-            ElseIf opt1096.CheckState = 1 Then
+            ElseIf opt1096.CheckState = CheckState.Checked Then
                 UnchkCopies()
             End If
 
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
             optPreprinted.Checked = True
             StrFormLink = "1099LTC"
-            chkEfile.CheckState = 0
+            chkEfile.CheckState = CheckState.Unchecked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             chkSecondForm.Visible = False
             FormatAca(False)
@@ -133,7 +133,7 @@ Partial Friend Class TaxPrint
         End If
     End Sub
     Private Sub opt99MISC_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles opt99MISC.CheckedChanged
-        opt1096.CheckState = 0
+        opt1096.CheckState = CheckState.Unchecked
         If eventSender.Checked Then
             ' This is the same enum description that the laser and preprinted handlers compare
             ' cboTaxForm.Text against, so those handlers recognise 1099-MISC.
@@ -153,17 +153,17 @@ Partial Friend Class TaxPrint
             opt2Up.Enabled = True
             opt2Up.Checked = True
 
-            If opt1096.CheckState = 0 Then
+            If opt1096.CheckState = CheckState.Unchecked Then
                 UnchkCopies()
                 BasicCopies()
                 ExtraCopies()
-            ElseIf opt1096.CheckState = 1 Then
+            ElseIf opt1096.CheckState = CheckState.Checked Then
                 UnchkCopies()
             End If
 
             chkD.Enabled = False
             optD.Enabled = False
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
             optPreprinted.Checked = True
 
@@ -176,7 +176,7 @@ Partial Friend Class TaxPrint
                 BonusMisc(False)
             End If
 
-            chkEfile.CheckState = 1
+            chkEfile.CheckState = CheckState.Checked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             chkSecondForm.Visible = False
             FormatAca(False)
@@ -184,7 +184,7 @@ Partial Friend Class TaxPrint
         End If
     End Sub
     Private Sub opt99Nec_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles opt99NEC.CheckedChanged
-        opt1096.CheckState = 0
+        opt1096.CheckState = CheckState.Unchecked
         If eventSender.Checked Then
             ' This is the same enum description the laser handler compares against, so it can turn
             ' on the bonus layout for 1099-NEC.
@@ -204,17 +204,17 @@ Partial Friend Class TaxPrint
             opt2Up.Enabled = True
             opt2Up.Checked = True
 
-            If opt1096.CheckState = 0 Then
+            If opt1096.CheckState = CheckState.Unchecked Then
                 UnchkCopies()
                 BasicCopies()
                 ExtraCopies()
-            ElseIf opt1096.CheckState = 1 Then
+            ElseIf opt1096.CheckState = CheckState.Checked Then
                 UnchkCopies()
             End If
 
             chkD.Enabled = False
             optD.Enabled = False
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
             optPreprinted.Checked = True
 
@@ -226,7 +226,7 @@ Partial Friend Class TaxPrint
                 BonusMisc(False)
             End If
 
-            chkEfile.CheckState = 1
+            chkEfile.CheckState = CheckState.Checked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             chkSecondForm.Visible = False
             FormatAca(False)
@@ -234,7 +234,7 @@ Partial Friend Class TaxPrint
         End If
     End Sub
     Private Sub opt99MSA_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles opt99MSA.CheckedChanged
-        opt1096.CheckState = 0
+        opt1096.CheckState = CheckState.Unchecked
         If eventSender.Checked Then
             ResetTaxBoolean()
             _b1099Msa = True
@@ -245,29 +245,29 @@ Partial Friend Class TaxPrint
             OffW2()
             Frm1099Format()
 
-            If opt1096.CheckState = 0 Then
+            If opt1096.CheckState = CheckState.Unchecked Then
                 UnchkCopies()
                 BasicCopies()
                 opt3Up.Enabled = True
                 opt3Up.Checked = True
-            ElseIf opt1096.CheckState = 1 Then
+            ElseIf opt1096.CheckState = CheckState.Checked Then
                 UnchkCopies()
             End If
 
             chkD.Enabled = False
             optD.Enabled = False
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
             optPreprinted.Checked = True
             StrFormLink = "1099MSA"
-            chkEfile.CheckState = 0
+            chkEfile.CheckState = CheckState.Unchecked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             FormatAca(False)
             fraPage1094C.Visible = False
         End If
     End Sub
     Private Sub opt99OID_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles opt99OID.CheckedChanged
-        opt1096.CheckState = 0
+        opt1096.CheckState = CheckState.Unchecked
         If eventSender.Checked Then
             ResetTaxBoolean()
             _b1099Oid = True
@@ -282,20 +282,20 @@ Partial Friend Class TaxPrint
             opt2Up.Checked = True
             opt3Up.Enabled = False
 
-            If opt1096.CheckState = 0 Then
+            If opt1096.CheckState = CheckState.Unchecked Then
                 UnchkCopies()
                 BasicCopies()
-            ElseIf opt1096.CheckState = 1 Then
+            ElseIf opt1096.CheckState = CheckState.Checked Then
                 UnchkCopies()
             End If
 
             chkD.Enabled = False
             optD.Enabled = False
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
             optPreprinted.Checked = True
             StrFormLink = "1099OID"
-            chkEfile.CheckState = 0
+            chkEfile.CheckState = CheckState.Unchecked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             chkSecondForm.Visible = False
             FormatAca(False)
@@ -303,7 +303,7 @@ Partial Friend Class TaxPrint
         End If
     End Sub
     Private Sub opt99PATR_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles opt99PATR.CheckedChanged
-        opt1096.CheckState = 0
+        opt1096.CheckState = CheckState.Unchecked
         If eventSender.Checked Then
             ResetTaxBoolean()
             _b1099Patr = True
@@ -314,29 +314,29 @@ Partial Friend Class TaxPrint
             OffW2()
             Frm1099Format()
 
-            If opt1096.CheckState = 0 Then
+            If opt1096.CheckState = CheckState.Unchecked Then
                 UnchkCopies()
                 BasicCopies()
                 opt3Up.Enabled = True
                 opt3Up.Checked = True
-            ElseIf opt1096.CheckState = 1 Then
+            ElseIf opt1096.CheckState = CheckState.Checked Then
                 UnchkCopies()
             End If
 
             chkD.Enabled = False
             optD.Enabled = False
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
             optPreprinted.Checked = True
             StrFormLink = "1099PATR"
-            chkEfile.CheckState = 0
+            chkEfile.CheckState = CheckState.Unchecked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             FormatAca(False)
             fraPage1094C.Visible = False
         End If
     End Sub
     Private Sub opt99Q_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles opt99Q.CheckedChanged
-        opt1096.CheckState = 0
+        opt1096.CheckState = CheckState.Unchecked
         If eventSender.Checked Then
             ResetTaxBoolean()
             _b1099Q = True
@@ -347,29 +347,29 @@ Partial Friend Class TaxPrint
             OffW2()
             Frm1099Format()
 
-            If opt1096.CheckState = 0 Then
+            If opt1096.CheckState = CheckState.Unchecked Then
                 UnchkCopies()
                 BasicCopies()
                 opt3Up.Enabled = True
                 opt3Up.Checked = True
-            ElseIf opt1096.CheckState = 1 Then
+            ElseIf opt1096.CheckState = CheckState.Checked Then
                 UnchkCopies()
             End If
 
             chkD.Enabled = False
             optD.Enabled = False
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
             optPreprinted.Checked = True
             StrFormLink = "1099Q"
-            chkEfile.CheckState = 0
+            chkEfile.CheckState = CheckState.Unchecked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             FormatAca(False)
             fraPage1094C.Visible = False
         End If
     End Sub
     Private Sub opt99R_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles opt99R.CheckedChanged
-        opt1096.CheckState = 0
+        opt1096.CheckState = CheckState.Unchecked
         If eventSender.Checked Then
             ResetTaxBoolean()
             _b1099R = True
@@ -383,17 +383,17 @@ Partial Friend Class TaxPrint
             opt2Up.Checked = True
             opt3Up.Enabled = False
 
-            If opt1096.CheckState = 0 Then
+            If opt1096.CheckState = CheckState.Unchecked Then
                 UnchkCopies()
                 BasicCopies()
-            ElseIf opt1096.CheckState = 1 Then
+            ElseIf opt1096.CheckState = CheckState.Checked Then
                 UnchkCopies()
             End If
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
             optPreprinted.Checked = True
             StrFormLink = "1099R"
-            chkEfile.CheckState = 1
+            chkEfile.CheckState = CheckState.Checked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             chkSecondForm.Visible = False
             FormatAca(False)
@@ -401,7 +401,7 @@ Partial Friend Class TaxPrint
         End If
     End Sub
     Private Sub opt99S_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles opt99S.CheckedChanged
-        opt1096.CheckState = 0
+        opt1096.CheckState = CheckState.Unchecked
         If eventSender.Checked Then
             ResetTaxBoolean()
             _b1099S = True
@@ -412,22 +412,22 @@ Partial Friend Class TaxPrint
             OffW2()
             Frm1099Format()
 
-            If opt1096.CheckState = 0 Then
+            If opt1096.CheckState = CheckState.Unchecked Then
                 UnchkCopies()
                 BasicCopies()
                 opt3Up.Enabled = True
                 opt3Up.Checked = True
-            ElseIf opt1096.CheckState = 1 Then
+            ElseIf opt1096.CheckState = CheckState.Checked Then
                 UnchkCopies()
             End If
 
             chkD.Enabled = False
             optD.Enabled = False
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
             optPreprinted.Checked = True
             StrFormLink = "1099S"
-            chkEfile.CheckState = 1
+            chkEfile.CheckState = CheckState.Checked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             FormatAca(False)
             fraPage1094C.Visible = False
@@ -446,21 +446,21 @@ Partial Friend Class TaxPrint
             OffW2()
             Frm1099Format()
 
-            If opt1096.CheckState = 0 Then
+            If opt1096.CheckState = CheckState.Unchecked Then
                 UnchkCopies()
                 BasicCopies()
                 ExtraCopies()
                 opt3Up.Enabled = False
                 opt2Up.Enabled = True
-            ElseIf opt1096.CheckState = 1 Then
+            ElseIf opt1096.CheckState = CheckState.Checked Then
                 UnchkCopies()
             End If
 
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
             optPreprinted.Checked = True
             StrFormLink = "W2G"
-            chkEfile.CheckState = 0
+            chkEfile.CheckState = CheckState.Unchecked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             chkSecondForm.Visible = False
             FormatAca(False)
@@ -472,7 +472,7 @@ Partial Friend Class TaxPrint
             ResetTaxBoolean()
             cboState.Visible = False
             EnabledCopies(True)
-            opt1096.CheckState = 0
+            opt1096.CheckState = CheckState.Unchecked
             fra96Info.Visible = False
             fraYear.Visible = False
             fraYearW2C.Visible = False
@@ -488,13 +488,13 @@ Partial Friend Class TaxPrint
             opt3Up.Enabled = True
             opt2Up.Checked = True
             optW2.Checked = True
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
             optPreprinted.Checked = True
 
             StrFormLink = "W2"
 
-            chkEfile.CheckState = 1
+            chkEfile.CheckState = CheckState.Checked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             chkSecondForm.Visible = False
             chkVoid.Visible = False
@@ -529,7 +529,7 @@ Partial Friend Class TaxPrint
             UnchkCopies()
             fra96Info.Visible = False
             fraYear.Visible = False
-            opt1096.CheckState = 0
+            opt1096.CheckState = CheckState.Unchecked
             optW2C.Checked = True
             optPreprinted.Enabled = True
             optPreprinted.Checked = True
@@ -537,12 +537,12 @@ Partial Friend Class TaxPrint
             ' checked laser button also runs its Else branch, which turns the bonus layout off and
             ' shows chkD.
             optLaser.Enabled = False
-            chkA.CheckState = 1
+            chkA.CheckState = CheckState.Checked
             optA.Checked = True
 
             optLaser.Checked = False
             StrFormLink = "W2C"
-            chkEfile.CheckState = 0
+            chkEfile.CheckState = CheckState.Unchecked
             cboPayer_SelectedValueChanged(cboPayer, New System.EventArgs())
             chkSecondForm.Visible = False
             DisplayPrintTotalBox()
@@ -594,7 +594,7 @@ Partial Friend Class TaxPrint
             UnchkCopies()
             ' Copy A is cleared and locked on blank laser paper. The preprinted handler unlocks it
             ' again.
-            chkA.CheckState = 0
+            chkA.CheckState = CheckState.Unchecked
             chkA.Enabled = False
             optA.Checked = False
             optA.Enabled = False
@@ -609,7 +609,7 @@ Partial Friend Class TaxPrint
 
             ' The bonus MISC/NEC layout is offered only when 1096 is not selected, and chkD is
             ' hidden while it is on.
-            If opt1096.CheckState = 0 Then
+            If opt1096.CheckState = CheckState.Unchecked Then
                 If cboTaxForm.Text = LanraNix.Utilities.EnumUtil.GetEnumDescription(Enums.IrsFormType.[_1099MISC]) _
                     OrElse cboTaxForm.Text = LanraNix.Utilities.EnumUtil.GetEnumDescription(Enums.IrsFormType.[_1099NEC]) Then
                     BonusMisc(True)
@@ -647,7 +647,7 @@ Partial Friend Class TaxPrint
             End If
 
             ' The second form is cleared and hidden on laser paper.
-            chkSecondForm.CheckState = 0
+            chkSecondForm.CheckState = CheckState.Unchecked
             chkSecondForm.Visible = False
         Else
             BonusMisc(False)
@@ -667,7 +667,7 @@ Partial Friend Class TaxPrint
             fraAlign.Enabled = True
             CalculateTwip()
             UnchkCopies()
-            chkA.CheckState = 0
+            chkA.CheckState = CheckState.Unchecked
             chkA.Enabled = True
             optA.Enabled = True
             fraCopy.Enabled = True

@@ -446,7 +446,7 @@ Partial Friend Class TaxPrint
         opt4Horiz.Enabled = False
         opt4Vert.Enabled = False
 
-        opt1096.CheckState = 0
+        opt1096.CheckState = CheckState.Unchecked
         opt1096.Enabled = False
 
         optPreprinted.Enabled = True
@@ -455,7 +455,7 @@ Partial Friend Class TaxPrint
         optLaser.Enabled = True
         optLaser.Checked = False
 
-        chkEfile.CheckState = 0
+        chkEfile.CheckState = CheckState.Unchecked
 
         UnchkCopies()
         BasicCopies()
@@ -473,7 +473,7 @@ Partial Friend Class TaxPrint
         chk1.Visible = False
         chk2.Visible = False
 
-        chkA.CheckState = 0
+        chkA.CheckState = CheckState.Unchecked
 
         chkSecondForm.Visible = False
 

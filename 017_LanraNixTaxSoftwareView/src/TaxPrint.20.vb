@@ -461,7 +461,7 @@ Partial Friend Class TaxPrint
 
                     ' On 2-up sheets, a totals form is appended only for forms outside W-2C, W-3,
                     ' W-3C, 1096, 1094 and 1095, and only when totals are ticked.
-                    If opt2Up.Checked AndAlso optW2C.Checked = False AndAlso optW3.Checked = False AndAlso optW3C.Checked = False AndAlso opt1096.CheckState = 0 _
+                    If opt2Up.Checked AndAlso optW2C.Checked = False AndAlso optW3.Checked = False AndAlso optW3C.Checked = False AndAlso opt1096.CheckState = CheckState.Unchecked _
                        AndAlso opt1095B.Checked = False AndAlso opt1095C.Checked = False AndAlso opt1094B.Checked = False AndAlso opt1094C.Checked = False _
                        AndAlso chkTotal.CheckState = CheckState.Checked Then
                         lstSSN.Items.Add(TransIdTotal & strSpaces & iEmp.ValueOfTransIdForTotals)
@@ -495,7 +495,7 @@ Partial Friend Class TaxPrint
                         lstSSN.Items.Add(strListBox)
                     Next
 
-                    If opt2Up.Checked AndAlso optW2C.Checked = False AndAlso optW3.Checked = False AndAlso optW3C.Checked = False AndAlso opt1096.CheckState = 0 _
+                    If opt2Up.Checked AndAlso optW2C.Checked = False AndAlso optW3.Checked = False AndAlso optW3C.Checked = False AndAlso opt1096.CheckState = CheckState.Unchecked _
                        AndAlso opt1095B.Checked = False AndAlso opt1095C.Checked = False AndAlso opt1094B.Checked = False AndAlso opt1094C.Checked = False _
                        AndAlso chkTotal.CheckState = CheckState.Checked Then
                         lstSSN.Items.Add(TransIdTotal & strSpaces & iEmp.ValueOfTransIdForTotals)

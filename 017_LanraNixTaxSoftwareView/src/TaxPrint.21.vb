@@ -82,7 +82,7 @@ Partial Friend Class TaxPrint
         fraPayees.Visible = True
 
         ' Set default option button
-        If chkContinuation.Visible = False And chkContinuation.CheckState = 0 Then
+        If chkContinuation.Visible = False And chkContinuation.CheckState = CheckState.Unchecked Then
             optPreprinted.Checked = True
         End If
     End Sub

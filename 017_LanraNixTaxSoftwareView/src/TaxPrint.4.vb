@@ -116,7 +116,7 @@ Partial Friend Class TaxPrint
 
         ' Unchecking A in those layouts turns B, C and 2 back on, so either A or the B/C/2 group
         ' is always chosen.
-        If chkA.CheckState = 0 Then
+        If chkA.CheckState = CheckState.Unchecked Then
             If optW2.Checked = True Then
                 If opt3Up.Checked = True OrElse opt4Horiz.Checked = True OrElse opt4Vert.Checked = True Then
                     chkB.CheckState = CheckState.Checked
