@@ -20,7 +20,7 @@ Partial Friend Class TaxPrint
 #End Region
 
     Private Sub cmdPreview_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdPreview.Click
-        Dim ii As Integer
+        Dim answer As Integer
         Dim sFormAttribute As String
         Dim sPage1 As String
         Dim sStatus As String
@@ -104,13 +104,12 @@ Partial Friend Class TaxPrint
                 ' The style combines OkCancel (1), AbortRetryIgnore (2) and Question (32). Since 1
                 ' Or 2 is 3, the YesNoCancel value, the box shows Yes, No and Cancel as its text
                 ' describes.
-                ii = MsgBox("Would you like to preview W-3 form for " & lstSSN.Items.Count & _
+                answer = MsgBox("Would you like to preview W-3 form for " & lstSSN.Items.Count & _
                             " recipient(s) only?" & vbCrLf & "Click YES to preview W-3 form for those recipients." & vbCrLf & _
                             "Click NO to preview W-3 form for the payer." & vbCrLf & "Click CANCEL to terminate this process.", MsgBoxStyle.OkCancel Or MsgBoxStyle.Question Or MsgBoxStyle.AbortRetryIgnore, "Print Tax Form")
-                ' 6 is Yes, 7 is No and 2 is Cancel. Yes limits the W-3 to the listed recipients.
-                ' No clears the list and prepares for the whole payer. Cancel clears the list and
-                ' leaves without a preview.
-                If ii = 6 Then
+                ' Yes limits the W-3 to the listed recipients. No clears the list and prepares for
+                ' the whole payer. Cancel clears the list and leaves without a preview.
+                If answer = vbYes Then
                     ' Order matters here. Every W-2 is first marked unfinished, then only the
                     ' listed ones are marked finished again. The W-3 is prepared from that state,
                     ' and afterwards all are set back to finished. The restore runs only after the
@@ -126,15 +125,15 @@ Partial Friend Class TaxPrint
                         ' and the transaction in its last 3. Both are trimmed and passed on
                         ' through the text boxes.
                         txtRecipId.Text = Trim(StringUtil.GetLeft(lstSSN.Items.Item(iRows).ToString, 9))
-                        txtTrans.Text = Trim(StringUtil.GetRight(CStr(lstSSN.Items.Item(iRows).ToString), 3))
+                        txtTrans.Text = Trim(StringUtil.GetRight(lstSSN.Items.Item(iRows).ToString, 3))
                         _vmw3.ConvertListOfFinishedW2(txtRecipId.Text, txtTrans.Text)
                     Next
                     _vmw3.PrepareW3ByFilerByState(txtCompID.Text, cboState.Text, txtStateId.Text)
                     _vmw3.ConvertAllW2ToFinished()
-                ElseIf ii = 7 Then
+                ElseIf answer = vbNo Then
                     lstSSN.Items.Clear()
                     _vmw3.PrepareW3ByFilerByState(txtCompID.Text, cboState.Text, txtStateId.Text)
-                ElseIf ii = 2 Then
+                ElseIf answer = vbCancel Then
                     lstSSN.Items.Clear()
                     Exit Sub
                 End If
@@ -159,14 +158,14 @@ Partial Friend Class TaxPrint
             End If
             If chkCorrected.CheckState = CheckState.Unchecked Then
                 If lstSSN.Items.Count > 0 Then
-                    ii = MsgBox("Would you like to preview 1094-B form for " & lstSSN.Items.Count & _
+                    answer = MsgBox("Would you like to preview 1094-B form for " & lstSSN.Items.Count & _
                             " policy holder(s) only?" & vbCrLf & "Click YES to preview 1094-B form for those policy holders." & vbCrLf & _
                             "Click NO to terminate this process.", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Print Tax Form")
-                    ' 6 is Yes. 7 (No) clears the list and stops.
-                    If ii = 6 Then
+                    ' No clears the list and stops.
+                    If answer = vbYes Then
                         _vm1094B.Prepare1094B(txtCompID.Text, lstSSN.Items.Count)
                         _vm1094B.Print1094B("View", "A", txtTwipUpDown1.Text, txtTwipLeftRight.Text, sStatus)
-                    ElseIf ii = 7 Then
+                    ElseIf answer = vbNo Then
                         lstSSN.Items.Clear()
                         Exit Sub
                     End If
@@ -199,14 +198,14 @@ Partial Friend Class TaxPrint
             If optPage3.Checked Then sPage1 = "Page 3"
             If chkCorrected.CheckState = CheckState.Unchecked Then
                 If lstSSN.Items.Count > 0 Then
-                    ii = MsgBox("Would you like to preview 1094-C form for " & lstSSN.Items.Count & _
+                    answer = MsgBox("Would you like to preview 1094-C form for " & lstSSN.Items.Count & _
                             " employee(s) only?" & vbCrLf & "Click YES to preview 1094-C form for those employees." & vbCrLf & _
                             "Click NO to terminate this process.", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Print Tax Form")
-                    If ii = 6 Then
+                    If answer = vbYes Then
                         _vm1094C.Prepare1094C(txtCompID.Text, lstSSN.Items.Count, False)
 
                         _vm1094C.Print1094C("View", txtTwipUpDown1.Text, txtTwipLeftRight.Text, sStatus, sPage1)
-                    ElseIf ii = 7 Then
+                    ElseIf answer = vbNo Then
                         lstSSN.Items.Clear()
                         Exit Sub
                     End If
@@ -329,27 +328,27 @@ Partial Friend Class TaxPrint
             If _bList2 AndAlso lstSSN.Items.Count > 0 Then
                 ' Same combined style as the W-3 prompt, so the box again shows Yes, No and
                 ' Cancel.
-                ii = MsgBox("Would you like to preview 1096 form for " & lstSSN.Items.Count & _
+                answer = MsgBox("Would you like to preview 1096 form for " & lstSSN.Items.Count & _
                             " payee(s) only?" & vbCrLf & "Click YES to preview 1096 form for those payees." & vbCrLf & _
                             "Click NO to preview 1096 form for the payer." & vbCrLf & "Click CANCEL to terminate this process.", MsgBoxStyle.OkCancel Or MsgBoxStyle.Question Or MsgBoxStyle.AbortRetryIgnore, "Print Tax Form")
-                ' Same 6/7/2 meaning as the W-3 prompt. The revert, mark, prepare and restore
+                ' Same answers as the W-3 prompt. The revert, mark, prepare and restore
                 ' order is the same, applied to _taxFormTable.
-                If ii = 6 Then
+                If answer = vbYes Then
                     _vm1096.RevertTaxFormToUnFinished(_taxFormTable)
                     For iRows = 0 To lstSSN.Items.Count
                         If iRows = lstSSN.Items.Count Then
                             Exit For
                         End If
                         txtRecipId.Text = Trim(StringUtil.GetLeft(lstSSN.Items.Item(iRows).ToString, 9))
-                        txtTrans.Text = Trim(StringUtil.GetRight(CStr(lstSSN.Items.Item(iRows).ToString), 3))
+                        txtTrans.Text = Trim(StringUtil.GetRight(lstSSN.Items.Item(iRows).ToString, 3))
                         _vm1096.ConvertListOfFinishedTaxForm(_taxFormTable, txtRecipId.Text, txtTrans.Text)
                     Next
                     _vm1096.Prepare1096ByMethod(txtCompID.Text, _taxFormTable, GetFillingMethod, iCorrected)
                     _vm1096.ConvertAllToFinished(_taxFormTable)
-                ElseIf ii = 7 Then
+                ElseIf answer = vbNo Then
                     lstSSN.Items.Clear()
                     _vm1096.Prepare1096ByMethod(txtCompID.Text, _taxFormTable, GetFillingMethod, iCorrected)
-                ElseIf ii = 2 Then
+                ElseIf answer = vbCancel Then
                     lstSSN.Items.Clear()
                     Exit Sub
                 End If
