@@ -232,87 +232,87 @@ Partial Friend Class TaxPrint
         ' Each quarter line or column is 3 units, so "0.75 Line Down" gives 9 and "1.00 Column
         ' Left" gives -12.
         If cboLineUpDown.Text.Contains("1.00 Line Down") Then
-            strUpDown = CType((12), String)
+            strUpDown = "12"
         End If
         If cboLineUpDown.Text.Contains("0.75 Line Down") Then
-            strUpDown = CType((9), String)
+            strUpDown = "9"
         End If
         If cboLineUpDown.Text.Contains("0.50 Line Down") Then
-            strUpDown = CType((6), String)
+            strUpDown = "6"
         End If
         If cboLineUpDown.Text.Contains("0.25 Line Down") Then
-            strUpDown = CType((3), String)
+            strUpDown = "3"
         End If
         If cboLineUpDown.Text.Contains("1.00 Line Up") Then
-            strUpDown = CType((-12), String)
+            strUpDown = "-12"
         End If
         If cboLineUpDown.Text.Contains("0.75 Line Up") Then
-            strUpDown = CType((-9), String)
+            strUpDown = "-9"
         End If
         If cboLineUpDown.Text.Contains("0.50 Line Up") Then
-            strUpDown = CType((-6), String)
+            strUpDown = "-6"
         End If
         If cboLineUpDown.Text.Contains("0.25 Line Up") Then
-            strUpDown = CType((-3), String)
+            strUpDown = "-3"
         End If
         ' The checks run in order and the last match wins, so the "0.00" test is applied after all
         ' the others.
         If cboLineUpDown.Text.Contains("0.00 Line") Then
-            strUpDown = CType((0), String)
+            strUpDown = "0"
         End If
         If cboLeftRight.Text.Contains("1.00 Column Left") Then
-            strRightLeft = CType(-12, String)
+            strRightLeft = "-12"
         End If
         If cboLeftRight.Text.Contains("0.75 Column Left") Then
-            strRightLeft = CType(-9, String)
+            strRightLeft = "-9"
         End If
         If cboLeftRight.Text.Contains("0.50 Column Left") Then
-            strRightLeft = CType(-6, String)
+            strRightLeft = "-6"
         End If
         If cboLeftRight.Text.Contains("0.25 Column Left") Then
-            strRightLeft = CType(-3, String)
+            strRightLeft = "-3"
         End If
         If cboLeftRight.Text.Contains("1.00 Column Right") Then
-            strRightLeft = CType(12, String)
+            strRightLeft = "12"
         End If
         If cboLeftRight.Text.Contains("0.75 Column Right") Then
-            strRightLeft = CType(9, String)
+            strRightLeft = "9"
         End If
         If cboLeftRight.Text.Contains("0.50 Column Right") Then
-            strRightLeft = CType(6, String)
+            strRightLeft = "6"
         End If
         If cboLeftRight.Text.Contains("0.25 Column Right") Then
-            strRightLeft = CType(3, String)
+            strRightLeft = "3"
         End If
         If cboLeftRight.Text.Contains("0.00 Column") Then
-            strRightLeft = CType(0, String)
+            strRightLeft = "0"
         End If
         If cboForm2Alignment.Text.Contains("1.00 Line Up") Then
-            strAdjust2 = CType(-12, String)
+            strAdjust2 = "-12"
         End If
         If cboForm2Alignment.Text.Contains("0.75 Line Up") Then
-            strAdjust2 = CType(-9, String)
+            strAdjust2 = "-9"
         End If
         If cboForm2Alignment.Text.Contains("0.50 Line Up") Then
-            strAdjust2 = CType(-6, String)
+            strAdjust2 = "-6"
         End If
         If cboForm2Alignment.Text.Contains("0.25 Line Up") Then
-            strAdjust2 = CType(-3, String)
+            strAdjust2 = "-3"
         End If
         If cboForm2Alignment.Text.Contains("1.00 Line Down") Then
-            strAdjust2 = CType(12, String)
+            strAdjust2 = "12"
         End If
         If cboForm2Alignment.Text.Contains("0.75 Line Down") Then
-            strAdjust2 = CType(9, String)
+            strAdjust2 = "9"
         End If
         If cboForm2Alignment.Text.Contains("0.50 Line Down") Then
-            strAdjust2 = CType(6, String)
+            strAdjust2 = "6"
         End If
         If cboForm2Alignment.Text.Contains("0.25 Line Down") Then
-            strAdjust2 = CType(3, String)
+            strAdjust2 = "3"
         End If
         If cboForm2Alignment.Text.Contains("0.00 Line") Then
-            strAdjust2 = CType(0, String)
+            strAdjust2 = "0"
         End If
         Dim objPrint As New LanraNix.TaxSoftware.ViewModel.PrintTaxForms()
         ' Text that matches none of the labels counts as 0, and the combo is reset to its default

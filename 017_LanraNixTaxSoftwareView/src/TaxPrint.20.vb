@@ -145,7 +145,7 @@ Partial Friend Class TaxPrint
 
         Me.fra96Info.Visible = True
 
-        If CStr(cboTaxForm.Text) = EnumUtil.GetEnumDescription(TaxSoftware.Enums.IrsFormType.FormW3) Then
+        If cboTaxForm.Text = EnumUtil.GetEnumDescription(TaxSoftware.Enums.IrsFormType.FormW3) Then
             fra96Info.Text = _vm.TitleW3
         Else
             fra96Info.Text = _vm.Title1096

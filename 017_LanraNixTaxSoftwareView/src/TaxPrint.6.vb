@@ -60,8 +60,8 @@ Partial Friend Class TaxPrint
             ' runs on whatever was prepared before.
             If cboYear.Text <> "" Then
                 ' "X" is the only state value that suppresses this notice.
-                If cboState3C.Text.ToString <> "X" Then
-                    MsgBox("you are viewing/printing " & cboState3C.Text.ToString & " state of W-3C.", MsgBoxStyle.OkOnly, "W-3C")
+                If cboState3C.Text <> "X" Then
+                    MsgBox("you are viewing/printing " & cboState3C.Text & " state of W-3C.", MsgBoxStyle.OkOnly, "W-3C")
                 End If
 
                 Dim sStateCodeCorrect As String

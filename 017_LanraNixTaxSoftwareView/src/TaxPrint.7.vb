@@ -257,8 +257,8 @@ Partial Friend Class TaxPrint
                     End If
                     If optW3C.Checked Then ' added for W-3 and W-3C
                         If Not cboYear.Text = "" Then
-                            If Not cboState3C.Text.ToString = "X" Then
-                                sAns = "you are viewing/printing " + cboState3C.Text.ToString + " state of W-3C."
+                            If Not cboState3C.Text = "X" Then
+                                sAns = "you are viewing/printing " + cboState3C.Text + " state of W-3C."
                                 MsgBox(sAns, vbOKOnly, "W-3C")
                             End If
                             Dim stateCodeCorrect As String = ""
