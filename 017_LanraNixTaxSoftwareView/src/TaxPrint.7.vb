@@ -18,7 +18,7 @@ Partial Friend Class TaxPrint
 
         Dim totalicut As String = String.Empty
         Dim okROcancel As Integer
-        Dim strDoubleSpace As String
+        Dim strSpaces As String
         Dim sAns As String
         Dim strRecipId As String
         Dim strTrans As String
@@ -48,7 +48,7 @@ Partial Friend Class TaxPrint
                 ' example, "123456789" plus ten spaces plus "12" reads back as "123456789" and
                 ' "12". A recipient id longer than 9 characters would come back truncated, and the
                 ' ten spaces keep the right 3 inside the gap for trans ids of up to 3 characters.
-                strDoubleSpace = New String(" ", 10)
+                strSpaces = New String(" ", 10)
                 Dim printTaxFormsVm = New ViewModel.PrintTaxForms
                 Dim Ans As String
                 If chkPrintInstructions.CheckState = CheckState.Checked Then
@@ -105,7 +105,7 @@ Partial Friend Class TaxPrint
                             ' The trans id is the last two characters of the row's second column,
                             ' trimmed.
                             strTrans = Trim(LanraNix.Utilities.StringUtil.GetRight(loopItem(1).ToString, 2))
-                            Ans = strRecipId & strDoubleSpace & strTrans
+                            Ans = strRecipId & strSpaces & strTrans
                             lstSSN.Items.Add(Ans)
                         Next
 
@@ -115,7 +115,7 @@ Partial Friend Class TaxPrint
                         ' and the 1094/1095 family.
                         If opt2Up.Checked = True And optW2C.Checked = False And optW3.Checked = False And optW3C.Checked = False And opt1096.CheckState = CheckState.Unchecked _
                         And opt1095B.Checked = False And opt1095C.Checked = False And opt1094B.Checked = False And opt1094C.Checked = False AndAlso chkTotal.CheckState = CheckState.Checked Then
-                            lstSSN.Items.Add("99999" & strDoubleSpace & printTaxFormsVm.ValueOfTransIdForTotals)
+                            lstSSN.Items.Add("99999" & strSpaces & printTaxFormsVm.ValueOfTransIdForTotals)
                         End If
                         ' 3-up padding applies to every 3-up form except W-2.
                         If opt3Up.Checked = True AndAlso optW2.Checked = False Then
@@ -128,12 +128,12 @@ Partial Friend Class TaxPrint
                                 ' Mod 3 = 0, the totals entry starts a new sheet: 3 becomes 4.
                                 ' With n = 0 nothing is added.
                                 If (_intTotal > 3 AndAlso _intTotal Mod 3 = 1) OrElse _intTotal = 1 Then
-                                    lstSSN.Items.Add("99999" & strDoubleSpace & printTaxFormsVm.ValueOfTransIdForVoid)
-                                    lstSSN.Items.Add("99999" & strDoubleSpace & printTaxFormsVm.ValueOfTransIdForTotals)
+                                    lstSSN.Items.Add("99999" & strSpaces & printTaxFormsVm.ValueOfTransIdForVoid)
+                                    lstSSN.Items.Add("99999" & strSpaces & printTaxFormsVm.ValueOfTransIdForTotals)
                                 ElseIf (_intTotal >= 3 AndAlso _intTotal Mod 3 = 0) Then
-                                    lstSSN.Items.Add("99999" & strDoubleSpace & printTaxFormsVm.ValueOfTransIdForTotals)
+                                    lstSSN.Items.Add("99999" & strSpaces & printTaxFormsVm.ValueOfTransIdForTotals)
                                 ElseIf _intTotal = 2 OrElse (_intTotal > 3 AndAlso _intTotal Mod 3 = 2) Then
-                                    lstSSN.Items.Add("99999" & strDoubleSpace & printTaxFormsVm.ValueOfTransIdForTotals)
+                                    lstSSN.Items.Add("99999" & strSpaces & printTaxFormsVm.ValueOfTransIdForTotals)
                                 End If
 
                             End If
@@ -144,23 +144,23 @@ Partial Friend Class TaxPrint
                         For Each loopItem As DataRowView In lstPrinted.SelectedItems
                             strRecipId = loopItem(0).ToString
                             strTrans = Trim(LanraNix.Utilities.StringUtil.GetRight(loopItem(1).ToString, 2))
-                            Ans = strRecipId & strDoubleSpace & strTrans
+                            Ans = strRecipId & strSpaces & strTrans
                             lstSSN.Items.Add(Ans)
                         Next
                         If opt2Up.Checked = True And optW2C.Checked = False And optW3.Checked = False And optW3C.Checked = False And opt1096.CheckState = CheckState.Unchecked _
                         And opt1095B.Checked = False And opt1095C.Checked = False And opt1094B.Checked = False And opt1094C.Checked = False AndAlso chkTotal.CheckState = CheckState.Checked Then
-                            lstSSN.Items.Add("99999" & strDoubleSpace & printTaxFormsVm.ValueOfTransIdForTotals)
+                            lstSSN.Items.Add("99999" & strSpaces & printTaxFormsVm.ValueOfTransIdForTotals)
                         End If
                         If opt3Up.Checked = True AndAlso optW2.Checked = False Then
                             _intTotal = lstSSN.Items.Count
                             If chkTotal.CheckState = CheckState.Checked Then
                                 If (_intTotal > 3 AndAlso _intTotal Mod 3 = 1) OrElse _intTotal = 1 Then
-                                    lstSSN.Items.Add("99999" & strDoubleSpace & printTaxFormsVm.ValueOfTransIdForVoid)
-                                    lstSSN.Items.Add("99999" & strDoubleSpace & printTaxFormsVm.ValueOfTransIdForTotals)
+                                    lstSSN.Items.Add("99999" & strSpaces & printTaxFormsVm.ValueOfTransIdForVoid)
+                                    lstSSN.Items.Add("99999" & strSpaces & printTaxFormsVm.ValueOfTransIdForTotals)
                                 ElseIf (_intTotal >= 3 AndAlso _intTotal Mod 3 = 0) Then
-                                    lstSSN.Items.Add("99999" & strDoubleSpace & printTaxFormsVm.ValueOfTransIdForTotals)
+                                    lstSSN.Items.Add("99999" & strSpaces & printTaxFormsVm.ValueOfTransIdForTotals)
                                 ElseIf _intTotal = 2 OrElse (_intTotal > 3 AndAlso _intTotal Mod 3 = 2) Then
-                                    lstSSN.Items.Add("99999" & strDoubleSpace & printTaxFormsVm.ValueOfTransIdForTotals)
+                                    lstSSN.Items.Add("99999" & strSpaces & printTaxFormsVm.ValueOfTransIdForTotals)
                                 End If
 
                             End If
