@@ -17,7 +17,7 @@ Public Class ReportContainer
     ''' layout for the master and 1095-B reports only while this is empty, so a layout chosen by the
     ''' button survives the reload.
     ''' </summary>
-    Public Cr1 As String = String.Empty
+    Public LayoutFile As String = String.Empty
     Public Cr2 As String
     Public ReportPath As String
     Public Form As String
@@ -97,7 +97,7 @@ Public Class ReportContainer
             End If
             ' Must run after the tables are added, because it decrypts and re-sorts them in place.
             GetReport(Report, Form, Copy, Continuation, PrintLayout, Page, Orderby)
-            ReportViewer1.LocalReport.ReportPath = Cr1
+            ReportViewer1.LocalReport.ReportPath = LayoutFile
             ReportViewer1.RefreshReport()
         Catch ex As Exception
             ' Any failure, including a missing table, column or layout file, is shown here and
@@ -106,8 +106,8 @@ Public Class ReportContainer
         End Try
     End Sub
     ''' <summary>
-    ''' Sets btReport, the window title and Cr1 for the report type, then decrypts and sorts the
-    ''' bound rows. When copies is non-empty no layout is chosen, and Cr1 keeps whatever value it
+    ''' Sets btReport, the window title and LayoutFile for the report type, then decrypts and sorts the
+    ''' bound rows. When copies is non-empty no layout is chosen, and LayoutFile keeps whatever value it
     ''' already had.
     ''' </summary>
     Private Sub GetReport(ByRef reports As String, Optional ByRef forms As String = "", Optional ByRef copies As String = "", Optional ByRef continuationPage As String = "", Optional ByRef layout As String = "", Optional ByRef pages As String = "", Optional ByRef sortOrder As String = "")
@@ -117,153 +117,153 @@ Public Class ReportContainer
             Select Case reports
                 Case "Master Database Report"
                     btReport.Visible = True
-                    If Cr1 = String.Empty Then
-                        Cr1 = ReportPath & "PayerList.rdlc"
+                    If LayoutFile = String.Empty Then
+                        LayoutFile = ReportPath & "PayerList.rdlc"
                     End If
                     Me.Text = "View Master Reports"
                 Case "Payer/Recipient Report"
                     btReport.Visible = False
-                    Cr1 = ReportPath & "PayerInfo.rdlc"
+                    LayoutFile = ReportPath & "PayerInfo.rdlc"
                     Me.Text = "View Payer/Recipient Reports"
                 Case "Company/Employee Report"
                     btReport.Visible = False
-                    Cr1 = ReportPath & "PayerInfo.rdlc"
+                    LayoutFile = ReportPath & "PayerInfo.rdlc"
                     Me.Text = "View Company/Employee Reports"
                 Case "Summary Report"
                     Me.Text = "View Summary Reports"
                     Select Case forms
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form1098)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info1098.rdlc"
+                            LayoutFile = ReportPath & "info1098.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form1098E)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info1098e.rdlc"
+                            LayoutFile = ReportPath & "info1098e.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form1098T)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info1098t.rdlc"
+                            LayoutFile = ReportPath & "info1098t.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form1095B)
                             btReport.Visible = True
                             If btReport.Text = String.Empty Then btReport.Text = "View Part IV Cont."
-                            If Cr1 = String.Empty Then
-                                Cr1 = ReportPath & "info1095B1.rdlc"
+                            If LayoutFile = String.Empty Then
+                                LayoutFile = ReportPath & "info1095B1.rdlc"
                             End If
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form1095C)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info1095C1.rdlc"
+                            LayoutFile = ReportPath & "info1095C1.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99A)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99a.rdlc"
+                            LayoutFile = ReportPath & "info99a.rdlc"
 
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99B)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99b.rdlc"
+                            LayoutFile = ReportPath & "info99b.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99C)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99c.rdlc"
+                            LayoutFile = ReportPath & "info99c.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99CAP)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99Cap.rdlc"
+                            LayoutFile = ReportPath & "info99Cap.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99DIV)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99div.rdlc"
+                            LayoutFile = ReportPath & "info99div.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99G)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99g.rdlc"
+                            LayoutFile = ReportPath & "info99g.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99Int)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99int.rdlc"
+                            LayoutFile = ReportPath & "info99int.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99LTC)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99ltc.rdlc"
+                            LayoutFile = ReportPath & "info99ltc.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99MISC)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99misc.rdlc"
+                            LayoutFile = ReportPath & "info99misc.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99NEC)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99nec.rdlc"
+                            LayoutFile = ReportPath & "info99nec.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99OID)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99oid.rdlc"
+                            LayoutFile = ReportPath & "info99oid.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99PATR)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99Patr.rdlc"
+                            LayoutFile = ReportPath & "info99Patr.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99Q)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99q.rdlc"
+                            LayoutFile = ReportPath & "info99q.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99R)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99r.rdlc"
+                            LayoutFile = ReportPath & "info99r.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99S)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99s.rdlc"
+                            LayoutFile = ReportPath & "info99s.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form99SA)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info99Sa.rdlc"
+                            LayoutFile = ReportPath & "info99Sa.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form3921)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info3921.rdlc"
+                            LayoutFile = ReportPath & "info3921.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form3922)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info3922.rdlc"
+                            LayoutFile = ReportPath & "info3922.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form5498)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info5498.rdlc"
+                            LayoutFile = ReportPath & "info5498.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form5498ESA)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info5498Esa.rdlc"
+                            LayoutFile = ReportPath & "info5498Esa.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.Form5498SA)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "info5498Sa.rdlc"
+                            LayoutFile = ReportPath & "info5498Sa.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.FormW2G)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "infoW2g.rdlc"
+                            LayoutFile = ReportPath & "infoW2g.rdlc"
                         Case EnumUtil.GetEnumDescription(IrsFormType.FormW2)
                             btReport.Visible = False
-                            Cr1 = ReportPath & "infow2.rdlc"
+                            LayoutFile = ReportPath & "infow2.rdlc"
                     End Select
-                ' Each line compares forms independently. A form with no match leaves Cr1
+                ' Each line compares forms independently. A form with no match leaves LayoutFile
                 ' unchanged.
                 Case "Totals Report"
                     btReport.Visible = False
                     Me.Text = "View totals Reports"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form1098) Then Cr1 = ReportPath & "info1098totals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form1098E) Then Cr1 = ReportPath & "info1098etotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form1098T) Then Cr1 = ReportPath & "info1098ttotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99A) Then Cr1 = ReportPath & "info99atotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99B) Then Cr1 = ReportPath & "info99btotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99C) Then Cr1 = ReportPath & "info99ctotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99CAP) Then Cr1 = ReportPath & "info99Captotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99DIV) Then Cr1 = ReportPath & "info99divtotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99G) Then Cr1 = ReportPath & "info99Gtotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99Int) Then Cr1 = ReportPath & "info99inttotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99LTC) Then Cr1 = ReportPath & "info99Ltctotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99MISC) Then Cr1 = ReportPath & "info99misctotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99NEC) Then Cr1 = ReportPath & "info99nectotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99OID) Then Cr1 = ReportPath & "info99Oidtotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99PATR) Then Cr1 = ReportPath & "info99Patrtotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99Q) Then Cr1 = ReportPath & "info99qtotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99R) Then Cr1 = ReportPath & "info99Rtotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99S) Then Cr1 = ReportPath & "info99stotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99SA) Then Cr1 = ReportPath & "info99Satotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form3921) Then Cr1 = ReportPath & "info3921totals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form3922) Then Cr1 = ReportPath & "info3922totals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form5498) Then Cr1 = ReportPath & "info5498totals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form5498ESA) Then Cr1 = ReportPath & "info5498Esatotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form5498SA) Then Cr1 = ReportPath & "info5498Satotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.FormW2G) Then Cr1 = ReportPath & "infoW2gtotals.rdlc"
-                    If forms = EnumUtil.GetEnumDescription(IrsFormType.FormW2) Then Cr1 = ReportPath & "infow3.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form1098) Then LayoutFile = ReportPath & "info1098totals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form1098E) Then LayoutFile = ReportPath & "info1098etotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form1098T) Then LayoutFile = ReportPath & "info1098ttotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99A) Then LayoutFile = ReportPath & "info99atotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99B) Then LayoutFile = ReportPath & "info99btotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99C) Then LayoutFile = ReportPath & "info99ctotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99CAP) Then LayoutFile = ReportPath & "info99Captotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99DIV) Then LayoutFile = ReportPath & "info99divtotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99G) Then LayoutFile = ReportPath & "info99Gtotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99Int) Then LayoutFile = ReportPath & "info99inttotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99LTC) Then LayoutFile = ReportPath & "info99Ltctotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99MISC) Then LayoutFile = ReportPath & "info99misctotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99NEC) Then LayoutFile = ReportPath & "info99nectotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99OID) Then LayoutFile = ReportPath & "info99Oidtotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99PATR) Then LayoutFile = ReportPath & "info99Patrtotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99Q) Then LayoutFile = ReportPath & "info99qtotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99R) Then LayoutFile = ReportPath & "info99Rtotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99S) Then LayoutFile = ReportPath & "info99stotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form99SA) Then LayoutFile = ReportPath & "info99Satotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form3921) Then LayoutFile = ReportPath & "info3921totals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form3922) Then LayoutFile = ReportPath & "info3922totals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form5498) Then LayoutFile = ReportPath & "info5498totals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form5498ESA) Then LayoutFile = ReportPath & "info5498Esatotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.Form5498SA) Then LayoutFile = ReportPath & "info5498Satotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.FormW2G) Then LayoutFile = ReportPath & "infoW2gtotals.rdlc"
+                    If forms = EnumUtil.GetEnumDescription(IrsFormType.FormW2) Then LayoutFile = ReportPath & "infow3.rdlc"
                 Case "Error"
                     btReport.Visible = False
                     Me.Text = "Import Error List"
-                    Cr1 = ReportPath & "ErrorList.rdlc"
+                    LayoutFile = ReportPath & "ErrorList.rdlc"
                 Case "Efile"
                     btReport.Visible = False
                     Me.Text = "Efile List"
-                    Cr1 = ReportPath & "efilelist.rdlc"
+                    LayoutFile = ReportPath & "efilelist.rdlc"
                 Case "Export"
                     btReport.Visible = False
                     Me.Text = "Exported Payer/Recipients List"
-                    Cr1 = ReportPath & "exported.rdlc"
+                    LayoutFile = ReportPath & "exported.rdlc"
             End Select
         End If
         ' The ID columns of every other report are decrypted and sorted. Error, efile and export
@@ -339,21 +339,21 @@ Public Class ReportContainer
     Private Sub btReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReport.Click
         ' Reset so that, when the label matches neither pair, GetReport falls back to the default
         ' layout.
-        Cr1 = String.Empty
+        LayoutFile = String.Empty
         If btReport.Text = "View Payee List" Then
-            Cr1 = ReportPath & "PayeeList.rdlc"
+            LayoutFile = ReportPath & "PayeeList.rdlc"
             ' The label is flipped before ViewReport runs, because ViewReport reads it to decide
             ' whether Table2 is bound.
             btReport.Text = "View Payer List"
         ElseIf btReport.Text = "View Payer List" Then
-            Cr1 = ReportPath & "PayerList.rdlc"
+            LayoutFile = ReportPath & "PayerList.rdlc"
             btReport.Text = "View Payee List"
         End If
         If btReport.Text.Contains("View Part IV Cont.") Then
-            Cr1 = ReportPath & "info1095B2.rdlc"
+            LayoutFile = ReportPath & "info1095B2.rdlc"
             btReport.Text = "View Main 1095-B"
         ElseIf btReport.Text.Contains("View Main 1095-B") Then
-            Cr1 = ReportPath & "info1095B1.rdlc"
+            LayoutFile = ReportPath & "info1095B1.rdlc"
             btReport.Text = "View Part IV Cont."
         End If
         Call ViewReport()

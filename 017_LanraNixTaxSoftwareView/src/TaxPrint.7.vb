@@ -50,7 +50,7 @@ Partial Friend Class TaxPrint
                 ' ten spaces keep the right 3 inside the gap for trans ids of up to 3 characters.
                 strSpaces = New String(" ", 10)
                 Dim printTaxFormsVm = New ViewModel.PrintTaxForms
-                Dim Ans As String
+                Dim listEntry As String
                 If chkPrintInstructions.CheckState = CheckState.Checked Then
                     ' Instructions print from the current tab's selection only. When both lists
                     ' have items, _bList1 or _bList2 decides which one is cleared, so selections
@@ -105,8 +105,8 @@ Partial Friend Class TaxPrint
                             ' The trans id is the last two characters of the row's second column,
                             ' trimmed.
                             strTrans = Trim(LanraNix.Utilities.StringUtil.GetRight(loopItem(1).ToString, 2))
-                            Ans = strRecipId & strSpaces & strTrans
-                            lstSSN.Items.Add(Ans)
+                            listEntry = strRecipId & strSpaces & strTrans
+                            lstSSN.Items.Add(listEntry)
                         Next
 
 
@@ -144,8 +144,8 @@ Partial Friend Class TaxPrint
                         For Each loopItem As DataRowView In lstPrinted.SelectedItems
                             strRecipId = loopItem(0).ToString
                             strTrans = Trim(LanraNix.Utilities.StringUtil.GetRight(loopItem(1).ToString, 2))
-                            Ans = strRecipId & strSpaces & strTrans
-                            lstSSN.Items.Add(Ans)
+                            listEntry = strRecipId & strSpaces & strTrans
+                            lstSSN.Items.Add(listEntry)
                         Next
                         If opt2Up.Checked = True And optW2C.Checked = False And optW3.Checked = False And optW3C.Checked = False And opt1096.CheckState = CheckState.Unchecked _
                         And opt1095B.Checked = False And opt1095C.Checked = False And opt1094B.Checked = False And opt1094C.Checked = False AndAlso chkTotal.CheckState = CheckState.Checked Then
