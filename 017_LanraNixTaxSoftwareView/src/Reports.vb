@@ -237,8 +237,8 @@ Friend Class Reports
                     .Orderby = strSort
                 }
 
-                ' Modal, so this dialog stays blocked until the report window closes.
-                displayDialog.ShowDialog()
+                    ' Modal, so this dialog stays blocked until the report window closes.
+                    displayDialog.ShowDialog()
                 End Using
 
             End If
