@@ -8,7 +8,7 @@ Imports LanraNix.Utilities
 Imports LanraNix.Utilities.View.WinForms
 
 ''' <summary>
-''' The Excel import (J13) and the Import Error List (J3) on a fresh copy of the shipped database:
+''' The Excel import and the Import Error List on a fresh copy of the shipped database:
 ''' a template saved for a form, filled in, then imported in the order the import screen runs.
 ''' </summary>
 Public Class ExcelImportTests

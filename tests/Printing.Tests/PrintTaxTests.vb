@@ -7,7 +7,7 @@ Imports LanraNix.TaxSoftware.ViewModel
 Imports LanraNix.Utilities
 
 ''' <summary>
-''' The Print Tax Forms job (J7) through its view models on a fresh copy of the shipped database,
+''' The Print Tax Forms job through its view models on a fresh copy of the shipped database,
 ''' taking the lists' rows the way TaxPrint does (column 0 the recipient, the last two characters of
 ''' column 1 the form).
 ''' </summary>

@@ -9,8 +9,8 @@ Imports LanraNix.Utilities
 
 ''' <summary>
 ''' Dialogs that close rather than dispose themselves are disposed by the screens that show them
-''' once their modal loop ends: under Mono, the finalizer of an undisposed dialog ends the program
-''' (J2, J3, J6, J13, J16, J20). Needs a display: .ci/run starts Xvfb.
+''' once their modal loop ends: under Mono, the finalizer of an undisposed dialog ends the program.
+''' Needs a display: .ci/run starts Xvfb.
 ''' </summary>
 Public Class DialogTests
 
@@ -90,7 +90,7 @@ Public Class DialogTests
 
     ''' <summary>
     ''' Save &amp; Add Another starts the next payer with no state chosen, so that saving it without
-    ''' one is refused as a first New Payer is; under Mono the state list was left on Alabama (J2).
+    ''' one is refused as a first New Payer is; under Mono the state list was left on Alabama.
     ''' </summary>
     <Fact>
     Public Sub SaveAndAddAnotherStartsTheNextPayerWithNoState()
@@ -124,7 +124,7 @@ Public Class DialogTests
 
     ''' <summary>
     ''' Delete with a state chosen that has no State ID, after one was saved for another state,
-    ''' deletes nothing and says so (J2).
+    ''' deletes nothing and says so.
     ''' </summary>
     <Fact>
     Public Sub DeletingAStateWithNoStateIdKeepsTheOtherStatesId()
@@ -173,7 +173,7 @@ Public Class DialogTests
     ''' <summary>
     ''' Check Status of E-filed Forms with a product key the e-file service refuses (its stand-in,
     ''' started here, refuses every key): once the denial is answered the login has ended as a closed
-    ''' dialog does, so the main window that its ShowDialog disabled is enabled again (J9).
+    ''' dialog does, so the main window that its ShowDialog disabled is enabled again.
     ''' </summary>
     <Fact>
     Public Sub ARefusedEfileLoginGivesBackTheMainWindow()

@@ -5,7 +5,7 @@ Imports LanraNix.TaxSoftware.View
 Imports LanraNix.TaxSoftware.ViewModel
 
 ''' <summary>
-''' Print Tax Forms (J7) with its test-print help (RollOverMsg) as the screens run; needs a display.
+''' Print Tax Forms with its test-print help (RollOverMsg) as the screens run; needs a display.
 ''' </summary>
 Public Class TaxPrintHelpTests
 

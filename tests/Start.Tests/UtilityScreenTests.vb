@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports LanraNix.TaxSoftware.View
 Imports LanraNix.TaxSoftware.ViewModel
 
-''' <summary>The FTE Calculator (J6) and the tax form instructions (J20) as their screens run; need a display.</summary>
+''' <summary>The FTE Calculator and the tax form instructions as their screens run; need a display.</summary>
 Public Class UtilityScreenTests
 
     <Fact>
