@@ -4,7 +4,7 @@ Imports LanraNix.TaxSoftware.Model
 Imports LanraNix.Utilities
 
 ''' <summary>
-''' 008's Entity Framework contexts on a fresh copy of the shipped database, brought up to date by
+''' The model's Entity Framework contexts on a fresh copy of the shipped database, brought up to date by
 ''' the start's update scripts they read.
 ''' </summary>
 Public Class ModelContextTests
