@@ -6,4 +6,12 @@ namespace FireFormData.Forms2020
     public class _1099_INT_DatabaseOperations { }
     public class _1099_DIV_DatabaseOperations { }
     public class _1099_B_DatabaseOperations { }
+
+    // The table-valued parameters hold every value as text, so numbers and dates go in as
+    // invariant text whatever the process culture.
+    static class InvariantText
+    {
+        public static void Attach(System.Data.DataTable table) =>
+            table.ColumnChanging += (sender, e) => { if (e.ProposedValue is System.IFormattable value) e.ProposedValue = value.ToString(null, System.Globalization.CultureInfo.InvariantCulture); };
+    }
 }

@@ -633,7 +633,7 @@ namespace FireFormData.Forms2020
         {
 
             DataTable tableData = new DataTable();
-            tableData.ColumnChanging += (sender, e) => { if (e.ProposedValue is IFormattable value) e.ProposedValue = value.ToString(null, System.Globalization.CultureInfo.InvariantCulture); };
+            InvariantText.Attach(tableData);
             var columns = GetTableParameterColumnNames("Forms2020", "W-2_tbl");
             HashSet<String> setOfColumns = new HashSet<String>();
             // Columns.Add with only a name creates columns of type string. Decimal and Boolean

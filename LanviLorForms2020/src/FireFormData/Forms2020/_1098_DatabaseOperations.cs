@@ -7,7 +7,6 @@ namespace FireFormData.Forms2020
     using System.Data.SqlClient;
     using System.Data.Common;
     using System.Reflection;
-    using System.Globalization;
     using FireFormCode;
     using FireFormInterfaces;
     using FireFormInterfaces.Forms2020;
@@ -485,7 +484,7 @@ namespace FireFormData.Forms2020
         {
             DataTable dataTable = new DataTable();
             // Values are converted to text with invariant formatting, whatever the process culture.
-            dataTable.ColumnChanging += (sender, e) => { if (e.ProposedValue is IFormattable value) e.ProposedValue = value.ToString(null, CultureInfo.InvariantCulture); };
+            InvariantText.Attach(dataTable);
             var columnNames = GetTableParameterColumnNames("Forms2020", "1098_tbl");
             var lookup = new HashSet<string>();
             foreach (var columnName in columnNames)

@@ -396,7 +396,7 @@ namespace FireFormData.Forms2020
 		private DataTable GetDataIntoTableValue(List<I_1098_T> dataItems)
         {
             DataTable table = new DataTable();
-            table.ColumnChanging += (sender, e) => { if (e.ProposedValue is IFormattable value) e.ProposedValue = value.ToString(null, System.Globalization.CultureInfo.InvariantCulture); };
+            InvariantText.Attach(table);
 			List<string> cols = GetTableParameterColumnNames("Forms2020", "1098-T_tbl");
 			HashSet<string> q = new HashSet<string>();
 			foreach (string col in cols)

@@ -476,7 +476,7 @@ dataObject.VOID_ = row.Field<bool?>("VOID_");
 			// dates, decimals and flags, is held as text here and converted to the table type's
 			// column types by the server.
 			var table = new DataTable();
-			table.ColumnChanging += (sender, e) => { if (e.ProposedValue is IFormattable value) e.ProposedValue = value.ToString(null, System.Globalization.CultureInfo.InvariantCulture); };
+			InvariantText.Attach(table);
 			var names = GetTableParameterColumnNames("Forms2020", "1099-C_tbl");
 			var attachVariableNames = new HashSet<string>();
 

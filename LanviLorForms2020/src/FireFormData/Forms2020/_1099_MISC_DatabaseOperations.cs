@@ -500,7 +500,7 @@ namespace FireFormData.Forms2020
 			// Columns keep the DataTable default type, string, so the Id, the amounts and the
 			// flags are held as text in the table sent to the server.
 			DataTable dt = new DataTable();
-			dt.ColumnChanging += (sender, e) => { if (e.ProposedValue is IFormattable value) e.ProposedValue = value.ToString(null, System.Globalization.CultureInfo.InvariantCulture); };
+			InvariantText.Attach(dt);
 			List<string> parameterNames = GetTableParameterColumnNames("Forms2020", "1099-MISC_tbl");
 			HashSet<string> parameterNamesHash = new HashSet<string>();
 			foreach(string name in parameterNames)

@@ -5,7 +5,6 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Data.SqlClient;
 using System.Data;
-using System.Globalization;
 
 namespace FireFormData.Forms2020
 {
@@ -422,7 +421,7 @@ namespace FireFormData.Forms2020
 			//Set up datatable to hold data
 			DataTable table = new DataTable();
 			// Values are converted to text with invariant formatting, whatever the process culture.
-			table.ColumnChanging += (sender, e) => { if (e.ProposedValue is IFormattable value) e.ProposedValue = value.ToString(null, CultureInfo.InvariantCulture); };
+			InvariantText.Attach(table);
 
 			//Set up the columns in the datatable
 			//Get parameter names

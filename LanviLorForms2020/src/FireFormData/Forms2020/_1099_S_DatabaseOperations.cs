@@ -409,7 +409,7 @@ namespace FireFormData.Forms2020
 		private DataTable GetDataIntoTableValue(List<I_1099_S> dataItems)
 		{
 			DataTable tbl = new DataTable();
-			tbl.ColumnChanging += (sender, e) => { if (e.ProposedValue is IFormattable value) e.ProposedValue = value.ToString(null, System.Globalization.CultureInfo.InvariantCulture); };
+			InvariantText.Attach(tbl);
 			var columns = GetTableParameterColumnNames("Forms2020", "1099-S_tbl");
 			HashSet<string> columnsInTable = new HashSet<string>();
 			foreach (string column in columns)
