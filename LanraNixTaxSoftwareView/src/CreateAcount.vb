@@ -162,7 +162,6 @@ Public Class CreateAcount
                     GetLoginin = "getchange"
                 ElseIf wsResult = "ValidUser" Then
                     Vm.CreateNewEfileAccount(pEmail, BaeUrl, True, BaeUrl & "/forgot-password", True)
-                    GetLoginin = "getchange"
                     CreateAccountStep31.Label6.Text = "Valid E-File Account"
                     CreateAccountStep31.lblAccountMsg.Visible = False
                     CreateAccountStep31.lbCreateAcct.Visible = False
@@ -172,6 +171,7 @@ Public Class CreateAcount
                     Else
                         btnNextStep.Text = "E-file My Forms"
                     End If
+                    GetLoginin = "getchange"
                 ElseIf wsResult = "InValidUser" Then
                     ' One retry if no token came back.
                     Dim wsToken = GetToken(authReq, BaseUrlQaProd, BaeUrl)

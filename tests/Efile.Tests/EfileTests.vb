@@ -1,7 +1,10 @@
 Imports System.Configuration
 Imports System.Data.SQLite
 Imports System.Net
+Imports System.Reflection
 Imports System.Threading
+Imports System.Windows.Forms
+Imports LanraNix.TaxSoftware.View
 Imports LanraNix.TaxSoftware.ViewModel
 Imports LanraNix.Utilities
 
@@ -127,6 +130,11 @@ Public Class EfileTests
         Return WebApiCall.Login(BaseUrl, Site, NewToken(), _email, password, ProductKey)
     End Function
 
+    ''' <summary>A screen's control, which its designer keeps to the program (Friend).</summary>
+    Private Shared Function Part(Of T)(owner As Object, name As String) As T
+        Return CType(owner.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), T)
+    End Function
+
     Private Function Page(service As String) As String
         Dim url = WebApiCall.LandingPage(Site, WebApiCall.Token, service, WebApiCall.SessionToken)
         Using client As New WebClient
@@ -229,5 +237,29 @@ Public Class EfileTests
         Dim north = report.GetExportedPayerList().Rows.Cast(Of DataRow).Single(Function(r) r("PName").ToString().Trim() = "North Co")
         Assert.Equal({"Ada"}, report.GetExportedRecipientList(north("PId").ToString()).Rows.Cast(Of DataRow).Select(Function(r) r("Full Name").ToString()))
         Assert.Contains("Exported recipients: 2", Page("dashboard"))
+    End Sub
+
+    ''' <summary>
+    ''' Create an E-file Account opened from the export, for an e-mail that has an account: the
+    ''' wizard's three steps end on the upload of payers and recipients. Needs a display.
+    ''' </summary>
+    <Fact>
+    Public Sub AnExistingAccountOpenedFromTheExportGoesOnToTheUpload()
+        Assert.Equal("true", CreateAccount("Secret#1"))
+        Using wizard As New CreateAcount(_host) With {.GetLoginin = "getexport"}
+            wizard.Show()
+            Dim step1 = Part(Of UserControl)(wizard, "CreateAccountStep11"), step2 = Part(Of UserControl)(wizard, "CreateAccountStep21")
+            Part(Of TextBox)(step1, "txtEmail").Text = _email
+            Part(Of TextBox)(step1, "txtPassword").Text = "Secret#1"
+            Part(Of TextBox)(step1, "txtConfirmPass").Text = "Secret#1"
+            Dim nextStep = Part(Of Button)(wizard, "btnNextStep")
+            nextStep.PerformClick()
+            Part(Of TextBox)(step2, "txtName1").Text = "Ann"
+            Part(Of TextBox)(step2, "txtName2").Text = "Lee"
+            nextStep.PerformClick()
+            nextStep.PerformClick()
+
+            Assert.Equal("Upload Payers/Recipients", nextStep.Text)
+        End Using
     End Sub
 End Class
