@@ -387,6 +387,7 @@ Public Class EfileForms
                             RecipientsEfiled.SelectedIndex = -1
 
                             AddHandler RecipientsToEfile.SelectedIndexChanged, AddressOf RecipientsToEfile_SelectedIndexChanged
+                            AddHandler RecipientsEfiled.SelectedIndexChanged, AddressOf RecipientsEfiled_SelectedIndexChanged
                         End If
                     Else
                         cboPayer.Text = ""

@@ -262,4 +262,23 @@ Public Class EfileTests
             Assert.Equal("Upload Payers/Recipients", nextStep.Text)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Export with a single payer: once the payer is chosen, a recipient selected in the exported
+    ''' list is counted and may be reset. Needs a display.
+    ''' </summary>
+    <Fact>
+    Public Sub AnExportedRecipientOfTheChosenPayerCanBeSelectedForReset()
+        AddPayer("North Co", {"Ada", "Bob"})
+        Sql("UPDATE BusinessEntity SET CompIsSelfComp = 1 WHERE PersNameFirst = 'Bob'")
+        Using screen As New EfileForms(_host, New Form) With {.Text = "Export Payers & Recipients to E-file Site"}
+            screen.Show()
+            Part(Of RadioButton)(screen, "SinglePayer").Checked = True
+
+            screen.RecipientsEfiled.SetSelected(0, True)
+
+            Assert.Equal("1  Recipient(s) selected.", screen.labRecipentsOrPayers.Text)
+            Assert.True(screen.btnReset.Enabled)
+        End Using
+    End Sub
 End Class
