@@ -258,9 +258,9 @@ Partial Friend Class DataList
 #End Region
 
     Private Sub CmdCancel_Click(sender As System.Object, e As System.EventArgs) Handles CmdCancel.Click
-        ' This resets the 1099-MISC control's view model no matter which form type is selected.
+        ' This resets the hosted form's view model to a blank form of the payer.
         ' SelectedFiler must be set, or reading Id throws.
-        IrsForm1099MiscUc1.SetNewViewModelByBtn(SelectedFiler.Id)
+        HostedIrsForm().SetNewViewModelByBtn(SelectedFiler.Id)
         ' Cancel swaps the buttons back: delete becomes usable, and cancel hides itself until edit
         ' mode shows it again.
         cmdDelete.Enabled = True

@@ -1,5 +1,8 @@
 Imports System.Data.SQLite
 Imports System.IO
+Imports System.Windows.Forms
+Imports LanraNix.TaxSoftware.Enums
+Imports LanraNix.TaxSoftware.View
 Imports LanraNix.TaxSoftware.ViewModel
 Imports LanraNix.Utilities
 
@@ -132,6 +135,22 @@ Public Class TaxFormsTests
         Assert.Equal(1, dt.Rows.Count)
         If amount IsNot Nothing Then Assert.Equal(1234.5D, CDec(dt.Rows(0)(amountColumn)))
         If dateBox IsNot Nothing Then Assert.Equal(#3/15/2020#, CDate(dt.Rows(0)(dateColumn)))
+    End Sub
+
+    ''' <summary>Cancel in the form list empties the form being edited, whatever its type; needs a display.</summary>
+    <Fact>
+    Public Sub FormList_CancelEmptiesTheHostedFormOfItsType()
+        Dim type = GetType(IrsFormEntryUc(Of )).Assembly.GetType("LanraNix.TaxSoftware.View.DataList", True)
+        Using list = CType(Activator.CreateInstance(type, New MdiHostVm(), IrsFormType.Form1099Nec), Form)
+            list.Show()
+            Dim find = Function(name As String) list.Controls.Find(name, True).Single()
+            CType(find("cboCompany"), ComboBox).SelectedIndex = 1
+            CType(find("cmdNew"), Button).PerformClick()
+            Dim nec = CType(type.GetField("IrsForm1099NecUc1").GetValue(list), IrsForm1099NecUc)
+            nec.txtNonEmployeeCompensation.Text = "500.00"
+            CType(find("CmdCancel"), Button).PerformClick()
+            Assert.Equal("", nec.txtNonEmployeeCompensation.Text)
+        End Using
     End Sub
 
     <Fact>
