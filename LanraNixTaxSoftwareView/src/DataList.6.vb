@@ -77,9 +77,9 @@ Partial Class DataList
                                                      EnumUtil.GetEnumDescription(SelectedIrsForm), MyMsg.FlagType.vbQuestion, MyMsg.DefaultButton.Button3, 0, 0, "Yes", "No", "Cancel")
                 End If
 
-                ' This is set whether or not the prompt was shown. A Yes below therefore copies
-                ' the ready-list recipient rather than the not-ready one.
-                CurrentRecipientId = nIdReadyForFiling 'Set the currently selected tax payer id to be on ready for filing list 
+                ' This is set only for the forms that prompt. A Yes below therefore copies the
+                ' ready-list recipient rather than the not-ready one; the others get a blank form.
+                If UpdateExistingFormEntry Then CurrentRecipientId = nIdReadyForFiling 'Set the currently selected tax payer id to be on ready for filing list 
             End If
 
             ' Cancel returns before any selection is cleared or any control state changes, so the
