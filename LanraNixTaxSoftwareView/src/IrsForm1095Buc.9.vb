@@ -169,9 +169,10 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
 
       Dim txtTin3 As TextBox
       Dim dtp3 As TextBox
-      ' Row 17 never takes the TIN or birth date typed in the dialog. If the saved first and last
-      ' names match the recipient boxes, it copies txtTaxpayerNo and the recipient birth date.
-      ' Otherwise it clears both. The TaxId check still reads the view model, not txtTaxpayerNo.
+      ' If the saved first and last names match the recipient boxes, row 17 copies txtTaxpayerNo
+      ' and the recipient birth date. Otherwise it keeps the dialog's TIN and birth date like the
+      ' other rows, but clears each one that is the recipient's. The TaxId check still reads the
+      ' view model, not txtTaxpayerNo.
       If personNumber = "17" Then
         Dim txtTinCtrl As Control = Me.Controls.Find("txtL" & personNumValue & "_TIN", True).FirstOrDefault()
         txtTin3 = TryCast(txtTinCtrl, TextBox)
@@ -184,8 +185,8 @@ Partial Public Class IrsForm1095Buc : Inherits UserControl
 
           dtp3.Text = txtRecipientDob.Text.Trim
         Else
-          txtTin3.Text = ""
-          dtp3.Text = ""
+          txtTin3.Text = If(form.txtSSN.Text.Trim = txtTaxpayerNo.Text.Trim, "", form.txtSSN.Text.Trim)
+          dtp3.Text = If(form.txtDOB.Text.Trim = txtRecipientDob.Text.Trim, "", form.txtDOB.Text.Trim)
         End If
       Else
         Dim txtTinCtrl As Control = Me.Controls.Find("txtL" & personNumValue & "_TIN", True).FirstOrDefault()
