@@ -20,9 +20,11 @@ Partial Public Class IrsForm1099GUc
         ' CBool throws on DBNull, so every flag column read in this method needs a value.
         chkIsCorrected.CheckState = If(CBool(BaseIrsFormVm.DtTax.Rows(0)("IsCorrected")), CheckState.Checked, CheckState.Unchecked)
         Vm.TransId = BaseIrsFormVm.DtTax.Rows(0)("ClientId").ToString()
-        ' Setting CheckState raises CheckedChanged, so loading a row stored as void runs
-        ' chkIsVoid_CheckedChanged and its delete prompt.
+        ' Setting CheckState raises CheckedChanged, so the delete prompt is unhooked while a row
+        ' stored as void loads; it answers only the user's check.
+        RemoveHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
         chkIsVoid.CheckState = If(CBool(BaseIrsFormVm.DtTax.Rows(0)("IsVoid")), CheckState.Checked, CheckState.Unchecked)
+        AddHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
         'OLD FIEDLS
         txtAccountNumber.Text = BaseIrsFormVm.DtTax.Rows(0)("AccountNumber").ToString()
         txtAmtUnemployment.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("AmtUnemployment").ToString())
