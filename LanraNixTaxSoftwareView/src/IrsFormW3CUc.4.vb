@@ -105,17 +105,20 @@ Partial Public Class IrsFormW3CUc
             If Not cbIs941.Checked And Not cbIsMilitary.Checked And Not cbIs943.Checked And Not cbIs944.Checked And
                 Not cbIsCT1.Checked And Not cbIsHshld.Checked And Not cbIsMedicare.Checked Then
                 MsgBox("Box C - Kind of Payer is a required field.", MsgBoxStyle.OkCancel, "Warning")
+                Return Nothing
 
             ElseIf String.IsNullOrEmpty(Me.cbbYearCorrect.Text) Then
                 MsgBox("Box a must contain all 4 digits of the year of the form you are correcting.", MsgBoxStyle.OkCancel, "Warning")
+                Return Nothing
 
             ElseIf Not cbIsNoneApply.Checked And Not cbIs501c.Checked And Not cbIsStateLocalNon501c.Checked And Not cbIsStateLocal501c.Checked And Not cbIsFederal.Checked Then
                 MsgBox("Box C - Kind of Employer is a required field.", MsgBoxStyle.OkCancel, "Warning")
+                Return Nothing
             Else
-                Vm.UpdateTaxData()
+                dicErrorFields = Vm.UpdateTaxData()
             End If
 
-            BChange = False
+            If dicErrorFields.Count = 0 Then BChange = False
 
         End If
         Return dicErrorFields

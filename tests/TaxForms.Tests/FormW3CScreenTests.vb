@@ -30,4 +30,25 @@ Partial Public Class TaxFormsTests
         Assert.Equal("TX-123", Scalar("SELECT StateIdCorrect FROM IrsFormDataW3c"))
     End Sub
 
+    ''' <summary>
+    ''' Saving a W-3C with no kind of payer checked warns (the timer answers it), saves nothing and
+    ''' does not tell the form list that the save went through; the edit still counts as unsaved.
+    ''' </summary>
+    <Fact>
+    Public Sub FormW3CScreen_SaveWithoutAKindOfPayerIsNoSuccess()
+        Dim filer = _filerId
+        Using host As New Form(), screen As New IrsFormW3CUc(), answer As New Timer With {.Interval = 300, .Enabled = True}
+            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList().ForEach(Sub(f) f.Close())
+            host.Controls.Add(screen)
+            host.Show()
+            screen.SetViewModel(filer, 0)
+            screen.Controls.Find("cbbYearCorrect", True).Single().Text = "2019"
+            screen.Vm.YearCorrected = "2019"
+            screen.Controls.Find("txtExplanation1", True).Single().Text = "Wrong state ID"
+            Assert.Null(screen.Save())
+            Assert.True(screen.Changes())
+        End Using
+        Assert.Equal(0L, Scalar("SELECT COUNT(1) FROM IrsFormDataW3c"))
+    End Sub
+
 End Class
