@@ -32,7 +32,9 @@ Partial Class IrsForm1095Buc
             ' column.
             Vm.RecipientId = ViewModel.BaseIrsFormVm.DtTax.Rows(0)("RecipientId").ToString()
             Vm.TransId = ViewModel.BaseIrsFormVm.DtTax.Rows(0)("ClientId").ToString()
+            RemoveHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             chkIsVoid.CheckState = If(CBool(ViewModel.BaseIrsFormVm.DtTax.Rows(0)("IsVoid")), CheckState.Checked, CheckState.Unchecked)
+            AddHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             ' A null column becomes an empty string through ToString, so a missing recipient date
             ' skips this block and txtRecipientDob keeps its earlier text. Any non-empty value
             ' must parse as a date, or CDate throws InvalidCastException. Whitespace alone counts

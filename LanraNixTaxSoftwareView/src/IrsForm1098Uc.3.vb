@@ -252,7 +252,9 @@ Partial Public Class IrsForm1098Uc
             Vm.RecipientId = BaseIrsFormVm.DtTax.Rows(0)("RecipientId").ToString()
             ' TransId comes from the ClientId column. ResetTaxData clears it.
             Vm.TransId = BaseIrsFormVm.DtTax.Rows(0)("ClientId").ToString()
+            RemoveHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             chkIsVoid.CheckState = If(CBool(BaseIrsFormVm.DtTax.Rows(0)("IsVoid")), CheckState.Checked, CheckState.Unchecked)
+            AddHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             chkHasSameAddress.CheckState = If(CBool(BaseIrsFormVm.DtTax.Rows(0)("IsSameAddress")), CheckState.Checked, CheckState.Unchecked)
             txtMortage.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("AmtMortgageInterest").ToString())
             txtOutStandingMor.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("AmtOutstanding").ToString())

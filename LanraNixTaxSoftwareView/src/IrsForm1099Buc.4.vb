@@ -143,7 +143,9 @@ Partial Public Class IrsForm1099Buc
 		' An empty TransId is what Recipient_Click uses to choose the not-ready-for-filing grid
 		' over the ready one.
 		Vm.TransId = BaseIrsFormVm.DtTax.Rows(0)("ClientId").ToString()
+		RemoveHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
 		chkIsVoid.CheckState = If(CBool(BaseIrsFormVm.DtTax.Rows(0)("IsVoid")), 1, 0)
+		AddHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
 		txtAccountNumber.Text = BaseIrsFormVm.DtTax.Rows(0)("AccountNumber").ToString()
 		txtCUSIP.Text = BaseIrsFormVm.DtTax.Rows(0)("CUSIP").ToString()
 		' CDate parses the stored text with the current culture, and the "/" in the format is

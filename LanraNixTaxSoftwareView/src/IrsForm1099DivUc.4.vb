@@ -31,7 +31,9 @@ Partial Public Class IrsForm1099DivUc
             ' as a form in the ready-for-filing grid and an empty one as a form in the not-ready
             ' grid.
             Vm.TransId = BaseIrsFormVm.DtTax.Rows(0)("ClientId").ToString
+            RemoveHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             chkIsVoid.CheckState = If(BaseIrsFormVm.DtTax.Rows(0)("IsVoid"), CheckState.Checked, CheckState.Unchecked)
+            AddHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             '===============================ROW No 1=============================
             txtAccountNumber.Text = BaseIrsFormVm.DtTax.Rows(0)("AccountNumber").ToString.Trim()
             '===============================ROW No 2=============================

@@ -15,7 +15,9 @@ Partial Public Class IrsForm1099IntUc
             chkIsCorrected.CheckState = If(CBool(TaxSoftware.ViewModel.BaseIrsFormVm.DtTax.Rows(0)("IsCorrected")), CheckState.Checked, CheckState.Unchecked)
             Vm.RecipientId = CInt(ViewModel.BaseIrsFormVm.DtTax.Rows(0)("RecipientId").ToString)
             Vm.TransId = ViewModel.BaseIrsFormVm.DtTax.Rows(0)("ClientId").ToString
+            RemoveHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             chkIsVoid.CheckState = If(CBool(TaxSoftware.ViewModel.BaseIrsFormVm.DtTax.Rows(0)("IsVoid")), CheckState.Checked, CheckState.Unchecked)
+            AddHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             txtAccountNumber.Text = ViewModel.BaseIrsFormVm.DtTax.Rows(0)("AccountNumber").ToString
             txtPayerRTN.Text = ViewModel.BaseIrsFormVm.DtTax.Rows(0)("PayerRTN").ToString
             txtInterestIncome.Text = GetNumEmpty(ViewModel.BaseIrsFormVm.DtTax.Rows(0)("InterestIncome").ToString)

@@ -304,7 +304,9 @@ Partial Public Class IrsForm1099PatrUc
             txtAmtOtherCredits.Text = GetNumEmpty(ViewModel.BaseIrsFormVm.DtTax.Rows(0).Item("AmtOtherCredits").ToString())
             txtOtherCredits.Text = Utilities.StringUtil.GetLeft(ViewModel.BaseIrsFormVm.DtTax.Rows(0).Item("OtherCredits").ToString().Trim(), 15)
             chkIsCoop.CheckState = If(CBool(ViewModel.BaseIrsFormVm.DtTax.Rows(0).Item("IsCoop")), CheckState.Checked, CheckState.Unchecked)
+            RemoveHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             chkIsVoid.CheckState = If(CBool(ViewModel.BaseIrsFormVm.DtTax.Rows(0).Item("IsVoid")), CheckState.Checked, CheckState.Unchecked)
+            AddHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             ' This replaces any account number that FillData took from ControlId.
             txtAccountNumber.Text = ViewModel.BaseIrsFormVm.DtTax.Rows(0).Item("AccountNumber").ToString()
             chkIsSecondTaxIdNotice.CheckState = If(CBool(ViewModel.BaseIrsFormVm.DtTax.Rows(0).Item("IsSecondTaxIdNoticed")), CheckState.Checked, CheckState.Unchecked)

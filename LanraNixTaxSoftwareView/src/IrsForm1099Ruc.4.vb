@@ -21,6 +21,7 @@ Partial Public Class IrsForm1099Ruc
             ' RecipientId must be numeric text; an empty value makes CInt throw.
             Vm.RecipientId = CInt(BaseIrsFormVm.DtTax.Rows(0)("RecipientId").ToString)
             Vm.TransId = BaseIrsFormVm.DtTax.Rows(0)("ClientId").ToString
+            RemoveHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             chkIsVoid.CheckState = If(CBool(BaseIrsFormVm.DtTax.Rows(0)("IsVoid")), CheckState.Checked, CheckState.Unchecked)
             txtAccountNumber.Text = BaseIrsFormVm.DtTax.Rows(0)("AccountNumber").ToString().Trim()
             txtAmtCapitalGain.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("AmtCapitalGain").ToString)
@@ -50,6 +51,7 @@ Partial Public Class IrsForm1099Ruc
             txtLocalDistribution1.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("LocalDistribution1").ToString().Trim())
             txtLocalDistribution2.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("LocalDistribution2").ToString().Trim())
             chkIsVoid.CheckState = If(CBool(BaseIrsFormVm.DtTax.Rows(0)("IsVoid")), CheckState.Checked, CheckState.Unchecked)
+            AddHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             chkIsIRASEPSIMPLE.CheckState = If(CBool(BaseIrsFormVm.DtTax.Rows(0)("IsIRASEPSIMPLE")), CheckState.Checked, CheckState.Unchecked)
             chkIsTotalDistribution.CheckState = If(CBool(BaseIrsFormVm.DtTax.Rows(0)("IsTotalDistribution")), CheckState.Checked, CheckState.Unchecked)
             chkIsNotDetermined.CheckState = If(CBool(BaseIrsFormVm.DtTax.Rows(0)("IsNotDetermined")), CheckState.Checked, CheckState.Unchecked)

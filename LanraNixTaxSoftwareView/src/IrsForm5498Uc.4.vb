@@ -22,7 +22,9 @@ Partial Public Class IrsForm5498Uc
 
         ' A non-empty TransId makes Recipient_Click work with the ready-for-filing grid.
         Vm.TransId = ViewModel.BaseIrsFormVm.dtTax.Rows(0)("ClientId").ToString
+        RemoveHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
         chkIsVoid.CheckState = If(CBool(ViewModel.BaseIrsFormVm.DtTax.Rows(0)("IsVoid")), CheckState.Checked, CheckState.Unchecked)
+        AddHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
 
         txtAccountNumber.Text = ViewModel.BaseIrsFormVm.DtTax.Rows(0)("AccountNumber").ToString.Trim
 

@@ -15,9 +15,11 @@ Partial Public Class IrsFormw2Uc
             ' grid instead of the not-ready grid.
             Vm.TransId = BaseIrsFormVm.DtTax.Rows(0).Item("ClientId").ToString()
 
+            RemoveHandler cbIsVoid.CheckedChanged, AddressOf cbIsVoid_CheckedChanged
             ' IsVoid goes through ToString before CBool, so the column must hold text CBool
             ' accepts, such as True, False or a number.
             cbIsVoid.CheckState = If(CBool(BaseIrsFormVm.DtTax.Rows(0).Item("IsVoid").ToString()), CheckState.Checked, CheckState.Unchecked)
+            AddHandler cbIsVoid.CheckedChanged, AddressOf cbIsVoid_CheckedChanged
             txtControlNumber.Text = BaseIrsFormVm.DtTax.Rows(0).Item("ControlNo").ToString()
             txtWages.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0).Item("AmtWages").ToString())
             txtFedIncomeTWH.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0).Item("AmtFedIncomeTWH").ToString())

@@ -97,8 +97,10 @@ Partial Public Class IrsForm1099OidUc
 
             ' A non-empty TransId later marks this form as one in the ready-for-filing grid.
             Vm.TransId = BaseIrsFormVm.DtTax.Rows(0)("ClientId").ToString()
+            RemoveHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             chkIsVoid.CheckState = If(CBool(BaseIrsFormVm.DtTax.Rows(0)("IsVoid")),
                           CheckState.Checked, CheckState.Unchecked)
+            AddHandler chkIsVoid.CheckedChanged, AddressOf chkIsVoid_CheckedChanged
             txtAccountNumber.Text = BaseIrsFormVm.DtTax.Rows(0)("AccountNumber").ToString().Trim
 
             txtAmtOriginalIssue.Text = GetNumEmpty(BaseIrsFormVm.DtTax.Rows(0)("AmtOriginalIssue").ToString())
