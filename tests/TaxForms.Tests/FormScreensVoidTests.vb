@@ -6,26 +6,6 @@ Imports LanraNix.Utilities
 Partial Public Class TaxFormsTests
 
     ''' <summary>
-    ''' Opening a saved 1099-G that is stored as void shows it void and keeps it: the delete prompt
-    ''' (answered by the timer) is the user's to raise; needs a display.
-    ''' </summary>
-    <Fact>
-    Public Sub Form1099GScreen_OpensAVoidFormWithoutDeletingIt()
-        ' The first start's database update adds the column the screen reads.
-        DbUtils.ExecuteSqLiteNonQuery(_connection, QueryBuilder.CreateTable1099G)
-        Dim vm As New IrsForm1099GVm() With {.IsVoid = True, .AmtUnemployment = "100"}
-        vm.RetrievePayerData(_filerId)
-        vm.RetrieveRecipientData(_recipientId, _filerId)
-        Assert.Empty(vm.UpdateTaxData())
-        Using screen As New IrsForm1099GUc(), answer As New Timer With {.Interval = 300, .Enabled = True}
-            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList().ForEach(Sub(f) f.Close())
-            screen.SetViewModel(_recipientId, _filerId, vm.TransId)
-            Assert.True(CType(screen.Controls.Find("chkIsVoid", True).Single(), CheckBox).Checked)
-        End Using
-        Assert.Equal(1L, Scalar("SELECT COUNT(1) FROM IrsFormData1099G"))
-    End Sub
-
-    ''' <summary>
     ''' Each screen that loads the stored void flag opens a saved form stored as void showing it void
     ''' and keeps it: the delete prompt (closed by the timer) is the user's to raise; needs a display.
     ''' </summary>
@@ -36,7 +16,8 @@ Partial Public Class TaxFormsTests
             {Function() New IrsForm1099DivUc(), New IrsForm1099DivVm()}, {Function() New IrsForm1099IntUc(), New IrsForm1099IntVm()},
             {Function() New IrsForm1099OidUc(), New IrsForm1099OidVm()}, {Function() New IrsForm1099PatrUc(), New IrsForm1099PatrVm()},
             {Function() New IrsForm1099Ruc(), New IrsForm1099RVm()}, {Function() New IrsForm5498Uc(), New IrsForm5498Vm()},
-            {Function() New IrsForm1095Buc(), New IrsForm1095BVm()}, {Function() New IrsFormW2Uc(), New IrsFormW2Vm()}}
+            {Function() New IrsForm1095Buc(), New IrsForm1095BVm()}, {Function() New IrsFormW2Uc(), New IrsFormW2Vm()},
+            {Function() New IrsForm1099GUc(), New IrsForm1099GVm()}}
         ' The first start's database update adds the columns the screens read.
         Call New DbUpdateVm().Update()
         ' The W-2 asks for the payer's kinds before it loads.
